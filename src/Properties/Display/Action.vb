@@ -1,0 +1,92 @@
+Imports Zeus_Hardware.Display.PageItem
+Imports Zeus_Hardware.Display.Action
+Imports Zeus_UI_Comp.Properties.Display.Actions
+Namespace Properties.Display
+Public Class Action
+
+#Region " Local Variables "
+	Private _EditMode As EDIT_MODE = EDIT_MODE.NOT_SET
+	Private _PageItem As Zeus_Hardware.Display.PageItem.Base
+	Private _Action As Zeus_Hardware.Display.Action.Base
+	Private _ActionCtl As IAction
+	Private _CancelClose As Boolean = False
+#End Region
+
+#Region " Public Interface "
+	Public Sub New(ByVal EditMode As EDIT_MODE, ByRef PageItem As Zeus_Hardware.Display.PageItem.Base, Optional ByRef Action As Zeus_Hardware.Display.Action.Base = Nothing)
+
+		' This call is required by the Windows Form Designer.
+		InitializeComponent()
+
+		' Add any initialization after the InitializeComponent() call.
+		_EditMode = EditMode
+		_PageItem = PageItem
+
+		Select Case _EditMode
+			Case EDIT_MODE.EDIT
+				_Action = Action
+				Me.Text = "Edit Action"
+				' Setting the index raises SelectedIndexChanged, which builds the editor panel, so
+				' Type must be 0 to 5 in the combo's item order.
+				Me.cboAction.SelectedIndex = _Action.Type
+			Case EDIT_MODE.NEW
+				Me.Text = "New Action"
+				' In new mode _Action stays Nothing and each panel receives it so.
+				Me.cboAction.SelectedIndex = 0
+			Case Else
+				Me.Close()
+		End Select
+	End Sub
+
+	Public ReadOnly Property EditMode() As EDIT_MODE
+		Get
+			Return _EditMode
+		End Get
+	End Property
+#End Region
+
+	''' <summary>
+	''' OK's DialogResult closes the form even when Save fails, so that one close is cancelled and
+	''' the flag reset.
+	''' </summary>
+	Private Sub Action_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
+		If _CancelClose = True Then
+			e.Cancel = True
+			_CancelClose = False
+		End If
+	End Sub
+
+	Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
+		If _ActionCtl.Save() = False Then
+			_CancelClose = True
+		End If
+	End Sub
+
+	Private Sub cboAction_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboAction.SelectedIndexChanged
+		Me.Controls.Remove(_ActionCtl)
+
+		_ActionCtl = Nothing
+		' Cases follow the combo item order.
+		Select Case Me.cboAction.SelectedIndex
+			Case 0
+				_ActionCtl = New Zeus_UI_Comp.Properties.Display.Actions.ChangeSet(_PageItem, _Action)
+			Case 1
+				_ActionCtl = New Zeus_UI_Comp.Properties.Display.Actions.GotoPage(_PageItem, _Action)
+			Case 2
+				_ActionCtl = New Zeus_UI_Comp.Properties.Display.Actions.Execute(_PageItem, _Action)
+			Case 3
+				_ActionCtl = New Zeus_UI_Comp.Properties.Display.Actions.ChangePageItem(_PageItem, _Action)
+			Case 4
+				_ActionCtl = New Zeus_UI_Comp.Properties.Display.Actions.SetLogging(_PageItem, _Action)
+			Case 5
+				_ActionCtl = New Zeus_UI_Comp.Properties.Display.Actions.ChangeDataItem(_PageItem, _Action)
+		End Select
+
+		_ActionCtl.Control.Dock = DockStyle.Fill
+		Me.Controls.Add(_ActionCtl)
+		' Docking runs from the back of the z-order, so bringing the panel forward makes it fill
+		' the space between pnlAction and pnlButtons.
+		_ActionCtl.Control.BringToFront()
+	End Sub
+End Class
+End Namespace
