@@ -53,6 +53,8 @@ Public Class Splash
         _BuildNo = BuildNo
         _LicenseKey = LicenseKey
         _RegisteredUser = RegisteredUser
+        timFade.SynchronizingObject = Me
+        timAutoClose.SynchronizingObject = Me
 
         If AutoCloseTime > 0 Then
 
@@ -64,13 +66,13 @@ Public Class Splash
 
         If FadeIn Then
 
-            Me.Opacity = 10
+            Me.Opacity = 0.1
 
             timFade.Interval = 300
             timFade.Enabled = True
         Else
 
-            Me.Opacity = 100
+            Me.Opacity = 1
 
         End If
 
@@ -128,9 +130,9 @@ Public Class Splash
     Private _FadeStep As Object = 1
     Private Sub timFade_Elapsed(ByVal sender As Object, ByVal e As System.Timers.ElapsedEventArgs) Handles timFade.Elapsed
 
-        If Me.Opacity < 100 Then
+        If Me.Opacity < 1 Then
 
-            Me.Opacity = Me.Opacity + _FadeStep
+            Me.Opacity = Me.Opacity + _FadeStep / 100
             _FadeStep = _FadeStep + 1
 
         Else

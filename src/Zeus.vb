@@ -191,6 +191,10 @@ Partial Public Class WindowPosition
     Public Location As Point
     Public Size As Size
 
+    Public Sub New(ByVal State As System.Windows.Forms.FormWindowState)
+        WindowState = State
+    End Sub
+
     ''' <summary>
     ''' For example, Maximized at (10,20) with size 800x600 gives "2;10,20;800,600", since Maximized
     ''' converts to 2.

@@ -1,0 +1,40 @@
+Imports System.Reflection
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>Drives the forms as a user would where a control gives no public way in.</summary>
+Module Ui
+
+    ''' <summary>Calls a control's protected On... method, as the user's action would.</summary>
+    Public Sub Raise(ByVal Target As Object, ByVal Method As String, ByVal Args As EventArgs)
+        Target.GetType().GetMethod(Method, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public, Nothing, New Type() {Args.GetType()}, Nothing).Invoke(Target, New Object() {Args})
+    End Sub
+
+    ''' <summary>Runs Action while a timer closes each message box it opens; returns their texts.</summary>
+    Public Function Answering(ByVal Action As Action) As List(Of String)
+        Dim Seen As New List(Of String)
+        Dim Known As New List(Of Form)(Application.OpenForms.Cast(Of Form)())
+        Dim T As New Timer With {.Interval = 200}
+        AddHandler T.Tick, Sub()
+                               For Each F As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                   If Not Known.Contains(F) AndAlso F.Modal Then
+                                       Seen.Add(F.Text & ": " & String.Join(" ", F.Controls.Cast(Of Control)().Select(Function(C) C.Text)))
+                                       F.Close()
+                                   End If
+                               Next
+                           End Sub
+        T.Start()
+        Try
+            Action()
+        Finally
+            T.Stop() : T.Dispose()
+        End Try
+        Return Seen
+    End Function
+
+    Public Function NewSettings() As Zeus
+        Microsoft.Win32.Registry.CurrentUser.CreateSubKey("SOFTWARE").Close()
+        Return New Zeus("3.0", IO.Path.Combine(IO.Path.GetTempPath(), "ZeusTests"), AppDomain.CurrentDomain.BaseDirectory)
+    End Function
+
+End Module

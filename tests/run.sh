@@ -1,0 +1,8 @@
+#!/usr/bin/env bash
+# Builds everything and runs the xunit tests under Mono with a virtual display.
+set -euo pipefail
+cd "$(dirname "$0")/.."
+dotnet build ZeusUIComp.sln -nologo -v q
+export MONO_IOMAP=all
+runner=$(ls -d "${NUGET_PACKAGES:-$HOME/.nuget/packages}"/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
+xvfb-run -a mono "$runner" tests/bin/Debug/net48/Tests.dll
