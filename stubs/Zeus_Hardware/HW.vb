@@ -8,9 +8,14 @@ Public Enum HW_STATE
     Connected
 End Enum
 
-Public Class HW
+Partial Public Class HW
 
     Private ReadOnly _Devices As DEVICE.DeviceCollection
+    Public ReadOnly A429_RxChannels As New ChannelCollection(Of A429.RxChannel)(Me, "ARINC 429 Rx")
+    Public ReadOnly A429_TxChannels As New ChannelCollection(Of A429.TxChannel)(Me, "ARINC 429 Tx")
+    Public ReadOnly A717_RxChannels As New ChannelCollection(Of A717.RxChannel)(Me, "ARINC 717 Rx")
+    Public ReadOnly A717_TxChannels As New ChannelCollection(Of A717.TxChannel)(Me, "ARINC 717 Tx")
+    Public ReadOnly M1553_Channels As New ChannelCollection(Of M1553.Channel)(Me, "MIL-STD-1553")
     Private _State As HW_STATE = HW_STATE.Connected
     Private ReadOnly _Package As Package
 
@@ -59,5 +64,46 @@ Public Class HW
         _State = HW_STATE.Connected
         Return 0
     End Function
+
+    ''' <summary>Empties the channels, as a new package starts.</summary>
+    Friend Sub ClearChannels()
+        A429_RxChannels.Clear() : A429_TxChannels.Clear()
+        A717_RxChannels.Clear() : A717_TxChannels.Clear()
+        M1553_Channels.Clear()
+    End Sub
+
+    Friend Sub WriteXml(ByVal X As Xml.XmlElement)
+        A429_RxChannels.WriteXml(X, "A429Rx")
+        A429_TxChannels.WriteXml(X, "A429Tx")
+        A717_RxChannels.WriteXml(X, "A717Rx")
+        A717_TxChannels.WriteXml(X, "A717Tx")
+        M1553_Channels.WriteXml(X, "M1553")
+    End Sub
+
+    Friend Sub ReadXml(ByVal X As Xml.XmlElement)
+        ClearChannels()
+        A429_RxChannels.ReadXml(X, "A429Rx", Function(E) A429_RxChannels.Add(E.GetAttribute("Name"), False))
+        A429_TxChannels.ReadXml(X, "A429Tx", Function(E) A429_TxChannels.Add(E.GetAttribute("Name"), False))
+        A717_RxChannels.ReadXml(X, "A717Rx", Function(E) A717_RxChannels.Add(E.GetAttribute("Name"), False))
+        A717_TxChannels.ReadXml(X, "A717Tx", Function(E) A717_TxChannels.Add(E.GetAttribute("Name"), False))
+        M1553_Channels.ReadXml(X, "M1553", Function(E) M1553_Channels.Add(E.GetAttribute("Name"), False))
+    End Sub
+
+    ''' <summary>One step of the simulated device while it is open: Time is in ms since it opened.
+    ''' Each bus carries its traffic in its own part.</summary>
+    Friend Sub Run(ByVal Time As Double)
+        SyncLock Me
+            RunA429(Time)
+            RunA717(Time)
+            RunM1553(Time)
+        End SyncLock
+    End Sub
+
+    Partial Private Sub RunA429(ByVal Time As Double)
+    End Sub
+    Partial Private Sub RunA717(ByVal Time As Double)
+    End Sub
+    Partial Private Sub RunM1553(ByVal Time As Double)
+    End Sub
 
 End Class

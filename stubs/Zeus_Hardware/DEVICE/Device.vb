@@ -16,6 +16,7 @@ Namespace DEVICE
         Private ReadOnly _Owner As DeviceCollection
         Private _Status As DEVICE_STATUS = DEVICE_STATUS.Closed
         Private ReadOnly _Clock As New Diagnostics.Stopwatch
+        Private _Timer As Threading.Timer
         Friend _MessageCount As Long
         Friend _BufferOverflowCount As Long
         Friend _ComsErrorCount As Long
@@ -83,6 +84,7 @@ Namespace DEVICE
             If _Status = DEVICE_STATUS.Opened Then Return 0
             _Status = DEVICE_STATUS.Opened
             _Clock.Start()
+            _Timer = New Threading.Timer(Sub() _Owner._HW.Run(_Clock.Elapsed.TotalMilliseconds), Nothing, 0, 10)
             Return 0
         End Function
 
@@ -90,6 +92,7 @@ Namespace DEVICE
         Public Function Close(ByVal Visible As Boolean) As Integer
             _Status = DEVICE_STATUS.Closed
             _Clock.Stop()
+            If _Timer IsNot Nothing Then _Timer.Dispose() : _Timer = Nothing
             Return 0
         End Function
 
@@ -103,7 +106,7 @@ Namespace DEVICE
     Public Class DeviceCollection
         Implements IEnumerable
 
-        Private ReadOnly _HW As HW
+        Friend ReadOnly _HW As HW
         Private ReadOnly _List As New List(Of Device)
         Friend _Active As Device
 
