@@ -30,6 +30,7 @@ Namespace DEVICE
         Public ReadOnly ID As Integer = 1
         Public ReadOnly Type As String = "80583"
         Public ReadOnly Description As String = "Simulated bus analyser"
+        Public ReadOnly Name As String = "Simulated device"
         Public ReadOnly FirmwareVersion As String = "1.0"
         Public ReadOnly M1553ChannelCount As Integer = 2
         Public ReadOnly A429RxChannelCount As Integer = 4

@@ -1,0 +1,24 @@
+Imports System.Xml
+
+''' <summary>The package's own parts beside the channels: its functions and display page groups.</summary>
+Partial Public Class Package
+
+    Public ReadOnly Functions As New DEVICE.FunctionCollection
+    Public ReadOnly PageGroups As New Display.PageGroupCollection
+
+    Private Sub ClearParts()
+        Functions.Clear()
+        PageGroups.Clear()
+    End Sub
+
+    Private Sub WriteParts(ByVal X As XmlElement)
+        Functions.WriteXml(X, "Function")
+        PageGroups.WriteXml(X, "PageGroup")
+    End Sub
+
+    Private Sub ReadParts(ByVal X As XmlElement)
+        Functions.ReadXml(X, "Function", Function(E) Functions.Add(E.GetAttribute("Name"), CInt(E.GetAttribute("Index")), False))
+        PageGroups.ReadXml(X, "PageGroup", Function(E) PageGroups.Add(E.GetAttribute("Name")))
+    End Sub
+
+End Class
