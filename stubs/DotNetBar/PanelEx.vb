@@ -24,6 +24,7 @@ Public Class ItemStyle
     Public ReadOnly BorderColor As New ColorEx
     Public ReadOnly ForeColor As New ColorEx
     Public GradientAngle As Integer = 0
+    Public BorderWidth As Integer = 1
 End Class
 
 Public Class PanelEx

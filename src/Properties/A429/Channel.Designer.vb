@@ -46,7 +46,7 @@ Partial Class Channel
         Me.tabStatistics = New System.Windows.Forms.TabPage
         Me.btnRefresh = New System.Windows.Forms.Button
         Me.tabNotes = New System.Windows.Forms.TabPage
-        Me.ctlNotes = New Zeus_UI_Comp.Notes
+        Me.ctlNotes = New Properties.Notes
         Me.imlIcon = New System.Windows.Forms.ImageList(Me.components)
         Me.tabProperty.SuspendLayout()
         Me.tabGeneral.SuspendLayout()
@@ -392,7 +392,7 @@ Partial Class Channel
     Friend WithEvents btnRefresh As System.Windows.Forms.Button
     Friend WithEvents Label7 As System.Windows.Forms.Label
     Friend WithEvents tabNotes As System.Windows.Forms.TabPage
-    Friend WithEvents ctlNotes As Zeus_UI_Comp.Notes
+    Friend WithEvents ctlNotes As Properties.Notes
     Friend WithEvents chkEnabled As System.Windows.Forms.CheckBox
     Friend WithEvents grpChannelPolicy As System.Windows.Forms.GroupBox
     Friend WithEvents chkParityError As System.Windows.Forms.CheckBox

@@ -720,7 +720,7 @@ Public Class DataItem
         For I As Integer = 0 To 15
             Dim drvNewRow As DataRowView = dvFormats.AddNew()
             If _DataItem.Triggers.Count > I Then 'just to be sure of what we're doing...
-                drvNewRow.Item("Comparitor") = Zeus_UI_Comp.GetComparitorString(CInt((_DataItem.Triggers.Item(I).Comparitor)))
+                drvNewRow.Item("Comparitor") = GetComparitorString(CInt((_DataItem.Triggers.Item(I).Comparitor)))
                 drvNewRow.Item("Value") = _DataItem.Triggers.Item(I).ComparitorValue
                 drvNewRow.Item("Text") = _DataItem.Triggers.Item(I).Text
             End If
@@ -830,7 +830,7 @@ Public Class DataItem
 
         'Deal with the Name of New Items (i.e. just convert the "DEFAULT" label to an appropriate text string
         If _DataItem.Number = 0 Then
-            If _DataItem.Label.Name = "" Then ItemName = "Label " + _DataItem.Label.ToString Else ItemName = _DataItem.Label.Name()
+            If _DataItem.Label.Name = "" Then ItemName = "Label " + _DataItem.Label.ToString Else ItemName = _DataItem.Label.Name
         End If
 
         'Write the Item Properties to the User Interface
@@ -929,30 +929,30 @@ Public Class DataItem
         'If the nothing to recoqnise the sign status has been specified, fill them in appropriately
         If EditMode = EDIT_MODE.NEW _
         And _DataItem.Label.DataItems.Count = 1 _
-        And _DataItem.Label.SSMName(Zeus_Hardware.A429.SSM_VALUES.SSM_0) = "" _
-        And _DataItem.Label.SSMName(Zeus_Hardware.A429.SSM_VALUES.SSM_1) = "" _
-        And _DataItem.Label.SSMName(Zeus_Hardware.A429.SSM_VALUES.SSM_2) = "" _
-        And _DataItem.Label.SSMName(Zeus_Hardware.A429.SSM_VALUES.SSM_3) = "" _
+        And _DataItem.Label.SSMName(Zeus_Hardware.A429.SSM_VALUES.SSM_00) = "" _
+        And _DataItem.Label.SSMName(Zeus_Hardware.A429.SSM_VALUES.SSM_01) = "" _
+        And _DataItem.Label.SSMName(Zeus_Hardware.A429.SSM_VALUES.SSM_10) = "" _
+        And _DataItem.Label.SSMName(Zeus_Hardware.A429.SSM_VALUES.SSM_11) = "" _
         Then
             ' Default SSM names are filled in only for a new item that is the only data item in
             ' its label, and only while all four names are empty. The names chosen depend on the
             ' conversion type.
             Select Case _DataItem.ConversionType
-                Case CONVERSION_TYPE.BCD_NOSIGN, CONVERSION_TYPE.BCD_TIME
-                    _DataItem.Label.SSMName(Zeus_Hardware.A429.SSM_VALUES.SSM_0) = "Failure Warning"
-                    _DataItem.Label.SSMName(Zeus_Hardware.A429.SSM_VALUES.SSM_1) = "No Computed Data"
-                    _DataItem.Label.SSMName(Zeus_Hardware.A429.SSM_VALUES.SSM_2) = "Failure Test"
-                    _DataItem.Label.SSMName(Zeus_Hardware.A429.SSM_VALUES.SSM_3) = "Normal Operation"
                 Case CONVERSION_TYPE.BINARY_TWOS_COMPLEMENT, CONVERSION_TYPE.BINARY_SIGNED, CONVERSION_TYPE.BINARY_UNSIGNED, CONVERSION_TYPE.BINARY_TIME
-                    _DataItem.Label.SSMName(Zeus_Hardware.A429.SSM_VALUES.SSM_0) = "Plus"
-                    _DataItem.Label.SSMName(Zeus_Hardware.A429.SSM_VALUES.SSM_1) = "No Computed Data"
-                    _DataItem.Label.SSMName(Zeus_Hardware.A429.SSM_VALUES.SSM_2) = "Failure Test"
-                    _DataItem.Label.SSMName(Zeus_Hardware.A429.SSM_VALUES.SSM_3) = "Minus"
+                    _DataItem.Label.SSMName(Zeus_Hardware.A429.SSM_VALUES.SSM_00) = "Failure Warning"
+                    _DataItem.Label.SSMName(Zeus_Hardware.A429.SSM_VALUES.SSM_01) = "No Computed Data"
+                    _DataItem.Label.SSMName(Zeus_Hardware.A429.SSM_VALUES.SSM_10) = "Functional Test"
+                    _DataItem.Label.SSMName(Zeus_Hardware.A429.SSM_VALUES.SSM_11) = "Normal Operation"
+                Case CONVERSION_TYPE.BCD_NOSIGN, CONVERSION_TYPE.BCD_TIME
+                    _DataItem.Label.SSMName(Zeus_Hardware.A429.SSM_VALUES.SSM_00) = "Plus"
+                    _DataItem.Label.SSMName(Zeus_Hardware.A429.SSM_VALUES.SSM_01) = "No Computed Data"
+                    _DataItem.Label.SSMName(Zeus_Hardware.A429.SSM_VALUES.SSM_10) = "Functional Test"
+                    _DataItem.Label.SSMName(Zeus_Hardware.A429.SSM_VALUES.SSM_11) = "Minus"
                 Case CONVERSION_TYPE.ENUMERATED_LIST, CONVERSION_TYPE.DISCRETE
-                    _DataItem.Label.SSMName(Zeus_Hardware.A429.SSM_VALUES.SSM_0) = "Normal Operation"
-                    _DataItem.Label.SSMName(Zeus_Hardware.A429.SSM_VALUES.SSM_1) = "No Computed Data"
-                    _DataItem.Label.SSMName(Zeus_Hardware.A429.SSM_VALUES.SSM_2) = "Failure Test"
-                    _DataItem.Label.SSMName(Zeus_Hardware.A429.SSM_VALUES.SSM_3) = "Failure Warning"
+                    _DataItem.Label.SSMName(Zeus_Hardware.A429.SSM_VALUES.SSM_00) = "Normal Operation"
+                    _DataItem.Label.SSMName(Zeus_Hardware.A429.SSM_VALUES.SSM_01) = "No Computed Data"
+                    _DataItem.Label.SSMName(Zeus_Hardware.A429.SSM_VALUES.SSM_10) = "Functional Test"
+                    _DataItem.Label.SSMName(Zeus_Hardware.A429.SSM_VALUES.SSM_11) = "Failure Warning"
             End Select
         End If
 

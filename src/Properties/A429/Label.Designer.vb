@@ -43,7 +43,7 @@ Namespace Properties.A429
 		Friend WithEvents chkLogged As System.Windows.Forms.CheckBox
 		Friend WithEvents Label3 As System.Windows.Forms.Label
 		Friend WithEvents btnRefresh As System.Windows.Forms.Button
-		Friend WithEvents ctlRuntimeLabel As Zeus_UI_Comp.Properties.RuntimeLabel
+		Friend WithEvents ctlRuntimeLabel As Zeus_UI_Comp.Properties.A429.RuntimeLabel
 		Friend WithEvents tabNotes As System.Windows.Forms.TabPage
 		Friend WithEvents ctlNotes As Zeus_UI_Comp.Properties.Notes
 		Friend WithEvents imlIcon As System.Windows.Forms.ImageList
@@ -85,7 +85,7 @@ Namespace Properties.A429
 			Me.Label4 = New System.Windows.Forms.Label
 			Me.Label3 = New System.Windows.Forms.Label
 			Me.tabStatistics = New System.Windows.Forms.TabPage
-			Me.ctlRuntimeLabel = New Zeus_UI_Comp.Properties.RuntimeLabel
+			Me.ctlRuntimeLabel = New Zeus_UI_Comp.Properties.A429.RuntimeLabel
 			Me.btnRefresh = New System.Windows.Forms.Button
 			Me.tabNotes = New System.Windows.Forms.TabPage
 			Me.ctlNotes = New Zeus_UI_Comp.Properties.Notes

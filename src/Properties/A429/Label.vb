@@ -27,7 +27,7 @@ Namespace Properties.A429
 			Me.Initialise(EditMode, "Label")
 			tabProperty.SelectedIndex = Tab
 			'Set the icon
-			If _Label.Flow = FLOW_TYPE.RECEIVE Then
+			If _Label.Flow = FLOW_TYPE.RX Then
 				ItemIcon = imlIcon.Images.Item(0)
 			Else
 				ItemIcon = imlIcon.Images.Item(1)

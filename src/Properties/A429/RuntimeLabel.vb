@@ -24,7 +24,7 @@ Public Class RuntimeLabel
 
 #End Region
 #Region " Private Property "
-    Private _DataItem As DataItem = Nothing
+    Private _DataItem As Zeus_Hardware.A429.DataItem = Nothing
     Private _Label As BaseLabel = Nothing
 
     Public Property Label() As Zeus_Hardware.A429.BaseLabel

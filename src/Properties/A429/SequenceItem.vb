@@ -324,7 +324,7 @@ Namespace Properties.A429
 			If grdTransmitValues.ReadOnly = True Or grdTransmitValues.VisibleRowCount = 0 Then Return
 
 			Dim inbounds As Rectangle = grdTransmitValues.GetCellBounds(grdTransmitValues.CurrentCell.RowNumber, grdTransmitValues.CurrentCell.ColumnNumber)
-			Dim i As DataItem
+			Dim i As Zeus_Hardware.A429.DataItem
 
 			btnDropDown.Visible = False
 			lstDropDown.Visible = False
@@ -476,7 +476,7 @@ Namespace Properties.A429
 
 			Dim Decoder As Zeus_Hardware.Data.Convert
 			Dim Output As String
-			Dim i As DataItem
+			Dim i As Zeus_Hardware.A429.DataItem
 
 			For Each i In _Label.DataItems
 				With Decoder
@@ -502,7 +502,7 @@ Namespace Properties.A429
 		Private Function ValidateTransmitValue(ByVal RowNumber As Integer) As Boolean
 
 			Dim Decoder As Zeus_Hardware.Data.Convert
-			Dim i As DataItem = _Label.DataItems(RowNumber)
+			Dim i As Zeus_Hardware.A429.DataItem = _Label.DataItems(RowNumber)
 			Dim ExtremeMin As String
 			Dim ExtremeMax As String
 			Dim ReturnValue As Integer
