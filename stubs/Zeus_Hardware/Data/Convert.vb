@@ -5,8 +5,8 @@ Namespace Data
     ''' <summary>Converts between a data item's value and its bit field in a word of up to 32 bits
     ''' (an ARINC 429 word, a 12-bit ARINC 717 word, a 16-bit or double 1553 word). Bits count from
     ''' 1, the least significant; the field runs from MSB_Pos down over Length bits, and a sign bit,
-    ''' when there is one, sits at Sign_Pos (0 = none). Callers set the shared settings, then call
-    ''' GetRange, Decode or Encode.</summary>
+    ''' when there is one, sits at Sign_Pos (0 = none; the signed binary types then use the bit above
+    ''' the MSB). Callers set the shared settings, then call GetRange, Decode or Encode.</summary>
     Public Class Convert
 
         Public Shared MSB_Pos As Integer
@@ -63,9 +63,9 @@ Namespace Data
                 Dim V As Double
                 Select Case Type
                     Case CONVERSION_TYPE.BINARY_TWOS_COMPLEMENT
-                        V = N * Lsb - If(Bit(Raw, Sign_Pos), Top * Lsb, 0)
+                        V = N * Lsb - If(Bit(Raw, SignBit), Top * Lsb, 0)
                     Case CONVERSION_TYPE.BINARY_SIGNED
-                        V = If(Bit(Raw, Sign_Pos), -N * Lsb, N * Lsb)
+                        V = If(Bit(Raw, SignBit), -N * Lsb, N * Lsb)
                     Case CONVERSION_TYPE.LAT_SIGN, CONVERSION_TYPE.LONG_SIGN
                         V = If(N >= Top \ 2, N - Top, N) * Lsb
                     Case CONVERSION_TYPE.HEADING
@@ -117,11 +117,11 @@ Namespace Data
                 Dim M As Long = CLng(Math.Round(If(Type = CONVERSION_TYPE.HEADING, V + 100, V / Lsb)))
                 Select Case Type
                     Case CONVERSION_TYPE.BINARY_TWOS_COMPLEMENT
-                        If M < 0 And Sign_Pos = 0 Then Return 1
+                        If M < 0 And SignBit = 0 Then Return 1
                         Sign = If(M < 0, 1, 0)
                         N = If(M < 0, M + Top, M)
                     Case CONVERSION_TYPE.BINARY_SIGNED
-                        If M < 0 And Sign_Pos = 0 Then Return 1
+                        If M < 0 And SignBit = 0 Then Return 1
                         Sign = If(M < 0, 1, 0)
                         N = Math.Abs(M)
                     Case CONVERSION_TYPE.LAT_SIGN, CONVERSION_TYPE.LONG_SIGN
@@ -178,8 +178,8 @@ Namespace Data
             Dim Mask As Long = (Top - 1) << (MSB_Pos - Length)
             Dim R As Long = (CLng(Raw) And Not Mask) Or (N << (MSB_Pos - Length))
             If Sign >= 0 Then
-                If Sign_Pos > 0 Then
-                    R = (R And Not (1L << (Sign_Pos - 1))) Or (CLng(Sign) << (Sign_Pos - 1))
+                If SignBit > 0 And Type <> CONVERSION_TYPE.BCD_SSM Or Sign_Pos > 0 Then
+                    R = (R And Not (1L << (SignBit - 1))) Or (CLng(Sign) << (SignBit - 1))
                 ElseIf Type = CONVERSION_TYPE.BCD_SSM And MSB_Pos <= 29 Then
                     R = (R And Not &H60000000L) Or If(Sign = 1, &H60000000L, 0)
                 End If
@@ -191,6 +191,15 @@ Namespace Data
         Private Shared Function Valid() As Boolean
             Return Length >= 1 AndAlso MSB_Pos <= 32 AndAlso MSB_Pos - Length >= 0 AndAlso Sign_Pos >= 0 AndAlso Sign_Pos <= 32
         End Function
+
+        ''' <summary>The sign bit of the signed binary types: Sign_Pos, or with none set the bit
+        ''' above the MSB (0 when the MSB is bit 32).</summary>
+        Private Shared ReadOnly Property SignBit() As Integer
+            Get
+                If Sign_Pos > 0 Then Return Sign_Pos
+                Return If(MSB_Pos < 32, MSB_Pos + 1, 0)
+            End Get
+        End Property
 
         Private Shared Function Bit(ByVal Raw As Long, ByVal Pos As Integer) As Boolean
             Return Pos > 0 AndAlso ((Raw >> (Pos - 1)) And 1L) = 1
@@ -219,7 +228,7 @@ Namespace Data
                 Case CONVERSION_TYPE.BINARY_TWOS_COMPLEMENT, CONVERSION_TYPE.BINARY_SIGNED, CONVERSION_TYPE.BINARY_UNSIGNED
                     Lsb = MSB_Weight / (Top \ 2)
                     Hi = (Top - 1) * Lsb
-                    If Sign_Pos > 0 And Type <> CONVERSION_TYPE.BINARY_UNSIGNED Then Lo = If(Type = CONVERSION_TYPE.BINARY_SIGNED, -Hi, -Top * Lsb)
+                    If Type <> CONVERSION_TYPE.BINARY_UNSIGNED Then Lo = If(Type = CONVERSION_TYPE.BINARY_SIGNED, -Hi, -Top * Lsb)
                 Case CONVERSION_TYPE.LAT_SIGN, CONVERSION_TYPE.LONG_SIGN
                     Lsb = 180 / (Top \ 2)
                     Lo = -180 : Hi = (Top \ 2 - 1) * Lsb
