@@ -345,6 +345,10 @@ Public Class DataItem
 
     Private Sub txtSign_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtSign.Validating
 
+        ' A disabled box (no sign bit, 0) is not checked: Mono validates every child as the form
+        ' closes, disabled ones too.
+        If Not txtSign.Enabled Then Exit Sub
+
         'Validate Conditions
         e.Cancel = NotWithinRange(sender, "Sign Position", DataItemEntry.MinSIGNPosition, DataItemEntry.MaxSIGNPosition, _SIGNPOS_DEFAULT)
         If Not e.Cancel Then

@@ -493,7 +493,9 @@ Namespace Properties.A429
 				dsTransmitValues.Tables("TransmitValue").Rows.Add(New String() {i.Name, Zeus_Hardware.Helper.GetConversionText(i.ConversionType), Output})
 			Next i
 
-			If dsTransmitValues.Tables("TransmitValue").Rows.Count > 0 Then
+			' Mono's grid refuses a current cell before its handle exists (while loading); it then
+			' starts at the first row.
+			If dsTransmitValues.Tables("TransmitValue").Rows.Count > 0 AndAlso grdTransmitValues.IsHandleCreated Then
 				grdTransmitValues.CurrentCell = New DataGridCell(Row, 2)
 			End If
 
@@ -545,7 +547,9 @@ Namespace Properties.A429
 					Return True
 				End If
 
-				FormattedRaw = Main.ToHex(Raw, 8, False)
+				' The word gets the selected SSM and parity again, as a typed raw word does.
+				_TransmitItem.SetValue(Raw, CType(cboSSM.SelectedIndex, Zeus_Hardware.A429.SSM_VALUES), CType(cboParity.SelectedIndex, Zeus_Hardware.TX_PARITY))
+				FormattedRaw = Main.ToHex(_TransmitItem.Raw, 8, False)
 
 				' When the raw word changes, every item is re-decoded from the new text and the
 				' current row is kept. Otherwise only the typed value is stored.
