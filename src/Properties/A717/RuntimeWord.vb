@@ -24,7 +24,7 @@ Public Class RuntimeWord
 
   Private _DataItem As Zeus_Hardware.A717.DataItem
   Private _Word As Zeus_Hardware.A717.Word
-  Private _DisplayFormat As Display.DISPLAY_FORMAT = Display.DISPLAY_FORMAT.HEX
+  Private _DisplayFormat As Zeus_UI_Comp.Display.DISPLAY_FORMAT = Zeus_UI_Comp.Display.DISPLAY_FORMAT.HEX
 
   Public Property Word() As Zeus_Hardware.A717.Word
     Get
@@ -52,11 +52,11 @@ Public Class RuntimeWord
   End Property
 
 
-  Public Property DisplayFormat() As Display.DISPLAY_FORMAT
+  Public Property DisplayFormat() As Zeus_UI_Comp.Display.DISPLAY_FORMAT
     Get
       Return _DisplayFormat
     End Get
-    Set(ByVal Value As Display.DISPLAY_FORMAT)
+    Set(ByVal Value As Zeus_UI_Comp.Display.DISPLAY_FORMAT)
       ' A new format only appears after the next RefreshDisplay.
       _DisplayFormat = Value
     End Set

@@ -247,7 +247,7 @@ Public Class SequenceItem
         'enter with the data grid having the focus
         'display drop down button only if it is applicable to an exisiting value
         Dim CellRect As Rectangle
-        Dim DataItem As DataItem
+        Dim DataItem As Zeus_Hardware.A717.DataItem
 
         If grdTransmitValues.ReadOnly Or grdTransmitValues.VisibleRowCount = 0 Then Exit Sub
         CellRect = grdTransmitValues.GetCellBounds(grdTransmitValues.CurrentCell.RowNumber, grdTransmitValues.CurrentCell.ColumnNumber)

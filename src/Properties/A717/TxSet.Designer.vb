@@ -29,7 +29,7 @@ Partial Class TxSet
 	Friend WithEvents Label2 As System.Windows.Forms.Label
 	Friend WithEvents btnReset As System.Windows.Forms.Button
 	Friend WithEvents tabNotes As System.Windows.Forms.TabPage
-	Friend WithEvents ctlNotes As Zeus_UI_Comp.Notes
+	Friend WithEvents ctlNotes As Properties.Notes
 	Friend WithEvents grpSetParameters As System.Windows.Forms.GroupBox
 	Friend WithEvents txtAmplitude As System.Windows.Forms.TextBox
 	Friend WithEvents cboWordRate As System.Windows.Forms.ComboBox
@@ -53,7 +53,7 @@ Partial Class TxSet
 		Me.lblNumber = New System.Windows.Forms.Label
 		Me.Label1 = New System.Windows.Forms.Label
 		Me.tabNotes = New System.Windows.Forms.TabPage
-		Me.ctlNotes = New Zeus_UI_Comp.Notes
+		Me.ctlNotes = New Properties.Notes
 		Me.imlIcon = New System.Windows.Forms.ImageList(Me.components)
 		Me.tabProperty.SuspendLayout()
 		Me.tabGeneral.SuspendLayout()
