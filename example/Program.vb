@@ -22,6 +22,10 @@ Module Program
             Case "a429-dataitem" : ShowA429(New Properties.A429.DataItem(A429Mode(Args, 5), If(Args(5) = "new", A429Channel(Args).Labels(Library.OctalToDecimal(Args(4))).DataItems.Add(), A429Channel(Args).Labels(Library.OctalToDecimal(Args(4))).DataItems(CInt(Args(5))))))
             Case "a429-txset" : ShowA429(New Properties.A429.TxSet(A429Mode(Args, 3), If(Args(3) = "new", A429Tx(Args).Sets.Add("", 0), A429Tx(Args).Sets(CInt(Args(3)) - 1))))
             Case "a429-sequence" : ShowA429(New Properties.A429.SequenceItem(A429Mode(Args, 5), If(Args(5) = "new", A429Tx(Args).Sets(CInt(Args(3)) - 1).MinorCycles(CInt(Args(4)) - 1).SequenceItems.Add(), A429Tx(Args).Sets(CInt(Args(3)) - 1).MinorCycles(CInt(Args(4)) - 1).SequenceItems(CInt(Args(5)) - 1))))
+            Case "a717-channel" : ShowA429(New Properties.A717.Channel(A429Mode(Args, 3), A717Channel(Args)))
+            Case "a717-item" : ShowA429(New Properties.A717.DataItem(A429Mode(Args, 6), If(Args(6) = "new", A717Word(Args).DataItems.Add(), A717Word(Args).DataItems(CInt(Args(6)))), If(Args.Length > 7, 1, 0)))
+            Case "a717-txset" : ShowA429(New Properties.A717.TxSet(A429Mode(Args, 3), If(Args(3) = "new", A717Tx(Args).Sets.Add(""), A717Tx(Args).Sets(CInt(Args(3)) - 1))))
+            Case "a717-sequence" : ShowA429(New Properties.A717.SequenceItem(A429Mode(Args, 5), If(Args(5) = "new", A717Tx(Args).Sets(CInt(Args(3)) - 1).SubFrames(CInt(Args(4)) - 1).SequenceItems.Add(), A717Tx(Args).Sets(CInt(Args(3)) - 1).SubFrames(CInt(Args(4)) - 1).SequenceItems(CInt(Args(5)) - 1))))
             Case Else : Console.Error.WriteLine("Unknown command: " & Cmd) : Environment.ExitCode = 2
         End Select
     End Sub
@@ -66,6 +70,33 @@ Module Program
             Return Properties.Base.EDIT_MODE.EDIT_RUNTIME
         End If
         Return If(Args.Length > Item AndAlso Args(Item) = "new", Properties.Base.EDIT_MODE.NEW, Properties.Base.EDIT_MODE.EDIT)
+    End Function
+
+    ' ARINC 717 commands, in the same way: a717-<dialog> <package> [rx|tx] <channel> ...; a missing
+    ' package is made with two ARINC 717 channels each way, each Tx channel with "Set 1".
+    Private Function A717Channel(ByVal Args() As String) As Zeus_Hardware.A717.BaseChannel
+        If Not IO.File.Exists(Args(1)) Then
+            Hardware.Package.[New]("Example")
+            For I As Integer = 1 To 2
+                Hardware.A717_RxChannels.Add("", False)
+                Hardware.A717_TxChannels.Add("", False).Sets.Add("Set 1")
+            Next
+            Hardware.Package.Save(Args(1))
+        ElseIf Hardware.Package.FileName <> Args(1) AndAlso Hardware.Package.Open(Args(1), False) <> 0 Then
+            Throw New IO.InvalidDataException("Not a package: " & Args(1))
+        End If
+        If Args(2) = "rx" Then Return Hardware.A717_RxChannels(CInt(Args(3)) - 1)
+        Return Hardware.A717_TxChannels(CInt(Args(3)) - 1)
+    End Function
+
+    ''' <summary>The Tx channel of a717-txset and a717-sequence: package channel ...</summary>
+    Private Function A717Tx(ByVal Args() As String) As Zeus_Hardware.A717.TxChannel
+        Return A717Channel(New String() {Args(0), Args(1), "tx", Args(2)})
+    End Function
+
+    ''' <summary>The word of a717-item: package rx|tx channel sub-frame word ...</summary>
+    Private Function A717Word(ByVal Args() As String) As Zeus_Hardware.A717.Word
+        Return A717Channel(Args).SubFrames(CInt(Args(4)) - 1).Words(CInt(Args(5)) - 1)
     End Function
 
     Private Sub ShowA429(ByVal Dialog As Properties.Base)
