@@ -242,7 +242,7 @@ Public Class BCSequenceItem
     End Sub
 
     Private Sub cboSourceRT_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboSourceRT.SelectedIndexChanged
-        Dim CurDest As Integer, CurMsg As Integer, RT As RT, TxMessage As TxMessage
+        Dim CurDest As Integer, CurMsg As Integer, RT As Zeus_Hardware.M1553.RT, TxMessage As TxMessage
 
         'When the source RT is changed, reload the list of valid send messages
         CurDest = cboDestinationRT.SelectedIndex
@@ -302,7 +302,7 @@ Public Class BCSequenceItem
 
     Private Sub cboDestinationRT_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboDestinationRT.SelectedIndexChanged
         Dim CurMsg As Integer
-        Dim RT As RT, RxMessage As RxMessage
+        Dim RT As Zeus_Hardware.M1553.RT, RxMessage As RxMessage
 
         CurMsg = cboDestinationMsg.SelectedIndex
         If cboDestinationRT.Text = "Bus Controller" Then
@@ -345,7 +345,7 @@ Public Class BCSequenceItem
 
     Private Sub cboSourceMsg_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboSourceMsg.SelectedIndexChanged
         Dim CurDest, CurWord As Integer
-        Dim TxMessage As BaseMessage, RT As RT
+        Dim TxMessage As BaseMessage, RT As Zeus_Hardware.M1553.RT
         Dim I As Integer
         CurDest = cboDestinationRT.SelectedIndex
         CurWord = cboWordCount.SelectedIndex
@@ -450,7 +450,7 @@ Public Class BCSequenceItem
             End If
 
         Else
-            RxMessage = _SequenceItem.MinorCycle.Set.Channel.RTs(cboDestinationRT.SelectedIndex).RxMessages(cboDestinationMsg.SelectedIndex)
+            RxMessage = _SequenceItem.MinorCycle.Set.Channel.RTs(cboDestinationRT.SelectedIndex + (cboSourceRT.SelectedIndex > 0)).RxMessages(cboDestinationMsg.SelectedIndex - (cboSourceRT.SelectedIndex > 0))
 
             cboWordCount.DropDownWidth = cboWordCount.Width
             Label4.Text = "Word Count:"
@@ -491,7 +491,7 @@ Public Class BCSequenceItem
 
     Private Sub RepositionDropDownButton()
         Dim DB As Rectangle
-        Dim DI As DataItem
+        Dim DI As Zeus_Hardware.M1553.DataItem
 
         If grdTransmitValues.ReadOnly Or grdTransmitValues.VisibleRowCount = 0 Then Exit Sub
 
@@ -701,7 +701,7 @@ Public Class BCSequenceItem
     End Sub
 
     Private Sub RebuildDataItemGrid(Optional ByVal Row As Integer = 0)
-        Dim DataItem As DataItem
+        Dim DataItem As Zeus_Hardware.M1553.DataItem
         If cboSourceRT.SelectedIndex <> 0 Then Exit Sub
 
         dsTransmitValues.Tables("TransmitValue").Rows.Clear()
@@ -736,7 +736,7 @@ Public Class BCSequenceItem
         End If
     End Sub
 
-    Private Sub AddDataItem(ByRef di As DataItem)
+    Private Sub AddDataItem(ByRef di As Zeus_Hardware.M1553.DataItem)
         Dim Convert As Zeus_Hardware.Data.Convert
         Dim PhysicalValue As String
         Dim Words() As String
@@ -776,7 +776,7 @@ Public Class BCSequenceItem
     Private Function ValidateTransmitValue(ByVal RowNumber As Integer) As Boolean
         Dim PhysicalValue, RawValue, RawParity, MinValueStr, MaxValueStr As String
         Dim DR() As DataRow
-        Dim DI As DataItem
+        Dim DI As Zeus_Hardware.M1553.DataItem
         Dim RawValueUInt32 As UInt32
         Dim RawValueUInt16 As UInt16
         Dim Convert As Zeus_Hardware.Data.Convert
@@ -832,7 +832,7 @@ Public Class BCSequenceItem
             If DI.DoubleWord And dsTransmitValuesRaw.Tables("TransmitValueRaw").Rows.Count > DI.WordNumber + 1 Then
                 ' The first four digits of the same string are the high half for the next word,
                 ' "0001" in that example.
-                RawValue = Mid(Main.ToHex(RawValueUInt32, 4, False), 1, 4)
+                RawValue = Mid(Main.ToHex(RawValueUInt32, 8, False), 1, 4)
                 If RawValue <> dsTransmitValuesRaw.Tables("TransmitValueRaw").Rows(DI.WordNumber + 1)("Raw") Then
                     dsTransmitValuesRaw.Tables("TransmitValueRaw").Rows(DI.WordNumber + 1)("Raw") = RawValue
                     RebuildDataItemGrid(RowNumber)
@@ -889,7 +889,7 @@ Public Class BCSequenceItem
         End If
 
         cboSourceRT.Items.Add("Bus Controller")
-        For Each RT As RT In _SequenceItem.MinorCycle.Set.Channel.RTs
+        For Each RT As Zeus_Hardware.M1553.RT In _SequenceItem.MinorCycle.Set.Channel.RTs
             ' RT 31 is never offered as a source.
             If RT.Number <> 31 Then cboSourceRT.Items.Add(Format(RT.Number, "00") & " " & RT.Name)
         Next
@@ -918,7 +918,7 @@ Public Class BCSequenceItem
         End If
 
         If cboDestinationRT.Text <> "Bus Controller" Then
-            Dim RT As RT
+            Dim RT As Zeus_Hardware.M1553.RT
 
             ' A leading "Bus Controller" entry shifts every RT down one place in the destination
             ' list.
@@ -974,7 +974,7 @@ Public Class BCSequenceItem
     ''' on this sequence step, so values carry over when only the selection changes. Past the end,
     ''' or with no item, Nothing is returned and the caller uses "0000" and Good.
     ''' </summary>
-    Public Function GetExistingDataWord(ByVal Index As Integer) As DataWord
+    Public Function GetExistingDataWord(ByVal Index As Integer) As BusController.DataWord
         Dim TI As TransmitItem
         If Not _SequenceItem.TransmitItem Is Nothing Then TI = _SequenceItem.TransmitItem
         If _TransmitItemNotNew Then TI = _TransmitItem
@@ -1074,7 +1074,7 @@ Public Class BCSequenceItem
     End Sub
 
     Protected Overrides Sub OnSave(ByRef Cancel As Boolean)
-        Dim Index As Integer, TI As TransmitItem, W As DataWord, DR As DataRow
+        Dim Index As Integer, TI As TransmitItem, W As BusController.DataWord, DR As DataRow
 
         Index = cboSourceRT.SelectedIndex
 

@@ -24,7 +24,7 @@ Namespace Properties.M1553
         Friend WithEvents grpSetParameters As System.Windows.Forms.GroupBox
         Friend WithEvents Label3 As System.Windows.Forms.Label
         Friend WithEvents tabNotes As System.Windows.Forms.TabPage
-        Friend WithEvents ctlNotes As Zeus_UI_Comp.Properties.M1553.Notes
+        Friend WithEvents ctlNotes As Zeus_UI_Comp.Properties.Notes
         Friend WithEvents imlIcon As System.Windows.Forms.ImageList
 
         'Required by the Windows Form Designer
@@ -65,7 +65,7 @@ Namespace Properties.M1553
             Me.lblNumber = New System.Windows.Forms.Label
             Me.Label1 = New System.Windows.Forms.Label
             Me.tabNotes = New System.Windows.Forms.TabPage
-            Me.ctlNotes = New Zeus_UI_Comp.Properties.M1553.Notes
+            Me.ctlNotes = New Zeus_UI_Comp.Properties.Notes
             Me.imlIcon = New System.Windows.Forms.ImageList(Me.components)
             Me.tabProperty.SuspendLayout()
             Me.tabGeneral.SuspendLayout()

@@ -91,11 +91,11 @@ Namespace Properties.M1553
             chkEnablePrimaryUSBPower.Checked = (_Channel.ExtendedProperties And Zeus_Hardware.M1553.Channel.EXTENDED_PROPERTIES.EXT_USB_POWER) <> 0
 
             ' The masked value converts to Boolean, so any non-zero result ticks the box.
-            chkParityError.Checked = (_Channel.Policy And Zeus_Hardware.M1553.Channel.POLICY.PARITY_ERROR)
-            chkManchesterError.Checked = (_Channel.Policy And Zeus_Hardware.M1553.Channel.POLICY.MANCHESTER_ERROR)
-            chkMissingStatusResponse.Checked = (_Channel.Policy And Zeus_Hardware.M1553.Channel.POLICY.MISSING_STATUS_RESPONSE)
-            chkMsgErrorBitSet.Checked = (_Channel.Policy And Zeus_Hardware.M1553.Channel.POLICY.MESSAGE_ERROR_BIT_SET)
-            chkStatusRespNotClear.Checked = (_Channel.Policy And Zeus_Hardware.M1553.Channel.POLICY.STATUS_RESPONSE_NOT_CLEAR)
+            chkParityError.Checked = (_Channel.ChannelPolicy And Zeus_Hardware.M1553.Channel.POLICY.PARITY_ERROR)
+            chkManchesterError.Checked = (_Channel.ChannelPolicy And Zeus_Hardware.M1553.Channel.POLICY.MANCHESTER_ERROR)
+            chkMissingStatusResponse.Checked = (_Channel.ChannelPolicy And Zeus_Hardware.M1553.Channel.POLICY.MISSING_STATUS_RESPONSE)
+            chkMsgErrorBitSet.Checked = (_Channel.ChannelPolicy And Zeus_Hardware.M1553.Channel.POLICY.MESSAGE_ERROR_BIT_SET)
+            chkStatusRespNotClear.Checked = (_Channel.ChannelPolicy And Zeus_Hardware.M1553.Channel.POLICY.STATUS_RESPONSE_NOT_CLEAR)
 
         End Sub
         Protected Overrides Sub InitialiseProperties()
@@ -173,7 +173,7 @@ Namespace Properties.M1553
                 Policy = Policy + Zeus_Hardware.M1553.Channel.POLICY.STATUS_RESPONSE_NOT_CLEAR
             End If
 
-            _Channel.Policy = Policy
+            _Channel.ChannelPolicy = Policy
         End Sub
         ''' <summary>
         ''' txtAmplitude is not listed because the designer leaves it disabled.

@@ -64,7 +64,7 @@ Partial Class DataItem
 		Me.Label5 = New System.Windows.Forms.Label()
 		Me.Label6 = New System.Windows.Forms.Label()
 		Me.tabStatistics = New System.Windows.Forms.TabPage()
-		Me.ctlRuntimeMessage = New Zeus_UI_Comp.RuntimeMessage()
+		Me.ctlRuntimeMessage = New RuntimeMessage()
 		Me.btnRefresh = New System.Windows.Forms.Button()
 		Me.tabTriggers = New System.Windows.Forms.TabPage()
 		Me.grpTriggers = New System.Windows.Forms.GroupBox()
@@ -74,7 +74,7 @@ Partial Class DataItem
 		Me.grdTriggers = New Zeus_UI_Comp.Ex_DataGrid()
 		Me.chkEnableTriggers = New System.Windows.Forms.CheckBox()
 		Me.tabNotes = New System.Windows.Forms.TabPage()
-		Me.ctlNotes = New Zeus_UI_Comp.Notes()
+		Me.ctlNotes = New Zeus_UI_Comp.Properties.Notes()
 		Me.ttpProperties = New System.Windows.Forms.ToolTip(Me.components)
 		Me.imlIcon = New System.Windows.Forms.ImageList(Me.components)
 		Me.tabProperty.SuspendLayout()
@@ -740,7 +740,7 @@ Partial Class DataItem
     Friend WithEvents txtPrecision As System.Windows.Forms.TextBox
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents cboNegative As System.Windows.Forms.ComboBox
-    Friend WithEvents ctlRuntimeMessage As Zeus_UI_Comp.RuntimeMessage
+    Friend WithEvents ctlRuntimeMessage As RuntimeMessage
     Friend WithEvents Label6 As System.Windows.Forms.Label
     Friend WithEvents lblMinimum As System.Windows.Forms.Label
     Friend WithEvents lblMaximum As System.Windows.Forms.Label
@@ -760,7 +760,7 @@ Partial Class DataItem
     Friend WithEvents grdTriggers As Zeus_UI_Comp.Ex_DataGrid
     Friend WithEvents chkEnableTriggers As System.Windows.Forms.CheckBox
     Friend WithEvents tabNotes As System.Windows.Forms.TabPage
-    Friend WithEvents ctlNotes As Zeus_UI_Comp.Notes
+    Friend WithEvents ctlNotes As Zeus_UI_Comp.Properties.Notes
     Friend WithEvents Label4 As System.Windows.Forms.Label
     Friend WithEvents imlIcon As System.Windows.Forms.ImageList
     Friend WithEvents Label7 As System.Windows.Forms.Label

@@ -451,10 +451,10 @@ Namespace Properties.M1553
 				Dim Word As Zeus_Hardware.M1553.RTEmulator.DataWord
 				Word = _Message.DataWords(cboModeCode.SelectedIndex)
 				' The raw column holds hex text, which later code parses back with an &H prefix.
-				dsTransmitValuesRaw.Tables("TransmitValueRaw").Rows.Add(New String() {"00", Word.Name, ToHex(Word.Raw.ToString, 4), StrConv(Word.Parity.ToString, vbProperCase)})
+				dsTransmitValuesRaw.Tables("TransmitValueRaw").Rows.Add(New String() {"00", Word.Name, ToHex(Word.Raw.ToString, 4, False), StrConv(Word.Parity.ToString, vbProperCase)})
 			Else
 				For Each Word As Zeus_Hardware.M1553.RTEmulator.DataWord In _Message.DataWords
-					dsTransmitValuesRaw.Tables("TransmitValueRaw").Rows.Add(New String() {Format(Word.WordNumber, "00"), Word.Name, ToHex(Word.Raw.ToString, 4), StrConv(Word.Parity.ToString, vbProperCase)})
+					dsTransmitValuesRaw.Tables("TransmitValueRaw").Rows.Add(New String() {Format(Word.WordNumber, "00"), Word.Name, ToHex(Word.Raw.ToString, 4, False), StrConv(Word.Parity.ToString, vbProperCase)})
 				Next
 			End If
 
@@ -525,7 +525,7 @@ Namespace Properties.M1553
 					rows = dsTransmitValues.Tables("TransmitValue").Select()
 
 					' Now get the value entered in the selected cell.
-					grdTransmitValues.EndEdit(grdTransmitValues.TableStyles(1).GridColumnStyles(2), RowNumber, False)
+					grdTransmitValues.EndEdit(grdTransmitValues.TableStyles(1).GridColumnStyles(3), RowNumber, False)
 					Dim strNewValue As String = rows(RowNumber).Item("Value")
 
 					' Now work out if the value in the cell is out of range.
@@ -557,7 +557,7 @@ Namespace Properties.M1553
 					Else
 
 						' If everything is ok on our side then check the raw value.
-						Dim strNewValueHex As String = ToHex(lngValue, 4)
+						Dim strNewValueHex As String = ToHex(lngValue, 4, False)
 						' The grid is rebuilt only when the encoded word really changes, because
 						' other items packed into the same word may now decode differently.
 						' Otherwise only the typed text is kept.
@@ -620,7 +620,7 @@ Namespace Properties.M1553
 
 					' Stored back in the same hex form that ToHex gives the data item path, so the
 					' string compare there sees equal values as equal.
-					rows(RowNumber).Item("Raw") = ToHex(iNewValue, 4)
+					rows(RowNumber).Item("Raw") = ToHex(iNewValue, 4, False)
 
 					' Rebuild the data item grid.
 					RebuildDataItemGrid(0)

@@ -31,7 +31,7 @@ Partial Class RTSet
         Me.lblNumber = New System.Windows.Forms.Label
         Me.Label1 = New System.Windows.Forms.Label
         Me.tabNotes = New System.Windows.Forms.TabPage
-        Me.ctlNotes = New Zeus_UI_Comp.Properties.M1553.Notes
+        Me.ctlNotes = New Zeus_UI_Comp.Properties.Notes
         Me.imlIcon = New System.Windows.Forms.ImageList(Me.components)
         Me.tabProperty.SuspendLayout()
         Me.tabGeneral.SuspendLayout()
@@ -166,7 +166,7 @@ Partial Class RTSet
     Friend WithEvents chkActive As System.Windows.Forms.CheckBox
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents tabNotes As System.Windows.Forms.TabPage
-    Friend WithEvents ctlNotes As Zeus_UI_Comp.Properties.M1553.Notes
+    Friend WithEvents ctlNotes As Zeus_UI_Comp.Properties.Notes
     Friend WithEvents imlIcon As System.Windows.Forms.ImageList
 End Class
 End Namespace

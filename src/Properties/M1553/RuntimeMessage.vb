@@ -43,11 +43,11 @@ Public Class RuntimeMessage
         End Set
     End Property
 
-    Public Property DataItem() As DataItem
+    Public Property DataItem() As Zeus_Hardware.M1553.DataItem
         Get
             Return _DataItem
         End Get
-        Set(ByVal Value As DataItem)
+        Set(ByVal Value As Zeus_Hardware.M1553.DataItem)
             _DataItem = Value
             ' Setting Nothing keeps the current message and word number and only hides the item
             ' panel on the next refresh.
@@ -58,11 +58,11 @@ Public Class RuntimeMessage
         End Set
     End Property
 
-    Public Property DisplayFormat() As Display.DISPLAY_FORMAT
+    Public Property DisplayFormat() As Zeus_UI_Comp.Display.DISPLAY_FORMAT
         Get
             Return _DisplayFormat
         End Get
-        Set(ByVal Value As Display.DISPLAY_FORMAT)
+        Set(ByVal Value As Zeus_UI_Comp.Display.DISPLAY_FORMAT)
             _DisplayFormat = Value
         End Set
     End Property
@@ -107,11 +107,11 @@ Public Class RuntimeMessage
                 Label11.Text = "Rx Status Word:"
 
                 Select Case _DisplayFormat
-                    Case Display.DISPLAY_FORMAT.DEC
+                    Case Zeus_UI_Comp.Display.DISPLAY_FORMAT.DEC
                         lblRxCmdWord.Text = CType(rxMsg.CommandWord.Raw, String)
-                    Case Display.DISPLAY_FORMAT.HEX
+                    Case Zeus_UI_Comp.Display.DISPLAY_FORMAT.HEX
                         lblRxCmdWord.Text = ToHex(rxMsg.CommandWord.Raw, 4, True)
-                    Case Display.DISPLAY_FORMAT.BIN
+                    Case Zeus_UI_Comp.Display.DISPLAY_FORMAT.BIN
                         lblRxCmdWord.Text = ToBinary(rxMsg.CommandWord.Raw, 16, True)
                 End Select
 
@@ -119,11 +119,11 @@ Public Class RuntimeMessage
                     lblRxStatusWord.Text = "MISSING"
                 Else
                     Select Case _DisplayFormat
-                        Case Display.DISPLAY_FORMAT.DEC
+                        Case Zeus_UI_Comp.Display.DISPLAY_FORMAT.DEC
                             lblRxStatusWord.Text = CType(rxMsg.StatusWord.Raw, String)
-                        Case Display.DISPLAY_FORMAT.HEX
+                        Case Zeus_UI_Comp.Display.DISPLAY_FORMAT.HEX
                             lblRxStatusWord.Text = ToHex(rxMsg.StatusWord.Raw, 4, True)
-                        Case Display.DISPLAY_FORMAT.BIN
+                        Case Zeus_UI_Comp.Display.DISPLAY_FORMAT.BIN
                             lblRxStatusWord.Text = ToBinary(rxMsg.StatusWord.Raw, 16, True)
                     End Select
                 End If
@@ -143,21 +143,21 @@ Public Class RuntimeMessage
                     lblRxCmdWord.Text = ""
                 Else
                     Select Case _DisplayFormat
-                        Case Display.DISPLAY_FORMAT.DEC
+                        Case Zeus_UI_Comp.Display.DISPLAY_FORMAT.DEC
                             lblRxCmdWord.Text = CType(msg.RxCommandWord.Raw, String)
-                        Case Display.DISPLAY_FORMAT.HEX
+                        Case Zeus_UI_Comp.Display.DISPLAY_FORMAT.HEX
                             lblRxCmdWord.Text = ToHex(msg.RxCommandWord.Raw, 4, True)
-                        Case Display.DISPLAY_FORMAT.BIN
+                        Case Zeus_UI_Comp.Display.DISPLAY_FORMAT.BIN
                             lblRxCmdWord.Text = ToBinary(msg.RxCommandWord.Raw, 16, True)
                     End Select
                 End If
 
                 Select Case _DisplayFormat
-                    Case Display.DISPLAY_FORMAT.DEC
+                    Case Zeus_UI_Comp.Display.DISPLAY_FORMAT.DEC
                         lblTxCmdWord.Text = CType(msg.TxCommandWord.Raw, String)
-                    Case Display.DISPLAY_FORMAT.HEX
+                    Case Zeus_UI_Comp.Display.DISPLAY_FORMAT.HEX
                         lblTxCmdWord.Text = ToHex(msg.TxCommandWord.Raw, 4, True)
-                    Case Display.DISPLAY_FORMAT.BIN
+                    Case Zeus_UI_Comp.Display.DISPLAY_FORMAT.BIN
                         lblTxCmdWord.Text = ToBinary(msg.TxCommandWord.Raw, 16, True)
                 End Select
 
@@ -169,22 +169,22 @@ Public Class RuntimeMessage
                     Case STATUS_RESPONSE.VALID
                         If Not msg.RxStatusWord Is Nothing Then
                             Select Case _DisplayFormat
-                                Case Display.DISPLAY_FORMAT.DEC
+                                Case Zeus_UI_Comp.Display.DISPLAY_FORMAT.DEC
                                     lblRxStatusWord.Text = CType(msg.RxStatusWord.Raw, String)
-                                Case Display.DISPLAY_FORMAT.HEX
+                                Case Zeus_UI_Comp.Display.DISPLAY_FORMAT.HEX
                                     lblRxStatusWord.Text = ToHex(msg.RxStatusWord.Raw, 4, True)
-                                Case Display.DISPLAY_FORMAT.BIN
+                                Case Zeus_UI_Comp.Display.DISPLAY_FORMAT.BIN
                                     lblRxStatusWord.Text = ToBinary(msg.RxStatusWord.Raw, 16, True)
                             End Select
                         End If
                 End Select
 
                 Select Case _DisplayFormat
-                    Case Display.DISPLAY_FORMAT.DEC
+                    Case Zeus_UI_Comp.Display.DISPLAY_FORMAT.DEC
                         lblTxStatusWord.Text = CType(msg.TxStatusWord.Raw, String)
-                    Case Display.DISPLAY_FORMAT.HEX
+                    Case Zeus_UI_Comp.Display.DISPLAY_FORMAT.HEX
                         lblTxStatusWord.Text = ToHex(msg.TxStatusWord.Raw, 4, True)
-                    Case Display.DISPLAY_FORMAT.BIN
+                    Case Zeus_UI_Comp.Display.DISPLAY_FORMAT.BIN
                         lblTxStatusWord.Text = ToBinary(msg.TxStatusWord.Raw, 16, True)
                 End Select
 
@@ -202,11 +202,11 @@ Public Class RuntimeMessage
                     lblRxCmdWord.Text = ""
                 Else
                     Select Case _DisplayFormat
-                        Case Display.DISPLAY_FORMAT.DEC
+                        Case Zeus_UI_Comp.Display.DISPLAY_FORMAT.DEC
                             lblRxCmdWord.Text = CType(msg.CommandWord.Raw, String)
-                        Case Display.DISPLAY_FORMAT.HEX
+                        Case Zeus_UI_Comp.Display.DISPLAY_FORMAT.HEX
                             lblRxCmdWord.Text = ToHex(msg.CommandWord.Raw, 4, True)
-                        Case Display.DISPLAY_FORMAT.BIN
+                        Case Zeus_UI_Comp.Display.DISPLAY_FORMAT.BIN
                             lblRxCmdWord.Text = ToBinary(msg.CommandWord.Raw, 16, True)
                     End Select
                 End If
@@ -215,11 +215,11 @@ Public Class RuntimeMessage
                     lblRxStatusWord.Text = ""
                 Else
                     Select Case _DisplayFormat
-                        Case Display.DISPLAY_FORMAT.DEC
+                        Case Zeus_UI_Comp.Display.DISPLAY_FORMAT.DEC
                             lblRxStatusWord.Text = CType(msg.StatusWord.Raw, String)
-                        Case Display.DISPLAY_FORMAT.HEX
+                        Case Zeus_UI_Comp.Display.DISPLAY_FORMAT.HEX
                             lblRxStatusWord.Text = ToHex(msg.StatusWord.Raw, 4, True)
-                        Case Display.DISPLAY_FORMAT.BIN
+                        Case Zeus_UI_Comp.Display.DISPLAY_FORMAT.BIN
                             lblRxStatusWord.Text = ToBinary(msg.StatusWord.Raw, 16, True)
                     End Select
                 End If
@@ -245,11 +245,11 @@ Public Class RuntimeMessage
                 lblWordParity.Text = ""
             Else
                 Select Case _DisplayFormat
-                    Case Display.DISPLAY_FORMAT.DEC
+                    Case Zeus_UI_Comp.Display.DISPLAY_FORMAT.DEC
                         lblWordRaw.Text = CType(word.Raw, String)
-                    Case Display.DISPLAY_FORMAT.HEX
+                    Case Zeus_UI_Comp.Display.DISPLAY_FORMAT.HEX
                         lblWordRaw.Text = ToHex(word.Raw, 4, True)
-                    Case Display.DISPLAY_FORMAT.BIN
+                    Case Zeus_UI_Comp.Display.DISPLAY_FORMAT.BIN
                         lblWordRaw.Text = ToBinary(word.Raw, 16, True)
                 End Select
 
@@ -314,13 +314,13 @@ Public Class RuntimeMessage
     End Sub
 
     'Private Variables
-    Private _DataItem As DataItem
+    Private _DataItem As Zeus_Hardware.M1553.DataItem
     Private _WordNumber As Integer = -1
     Private _Message As BaseMessage
     ''' <summary>
     ''' HEX is the format used until DisplayFormat is set.
     ''' </summary>
-    Private _DisplayFormat As Display.DISPLAY_FORMAT = Display.DISPLAY_FORMAT.HEX
+    Private _DisplayFormat As Zeus_UI_Comp.Display.DISPLAY_FORMAT = Zeus_UI_Comp.Display.DISPLAY_FORMAT.HEX
 
 End Class
 End Namespace

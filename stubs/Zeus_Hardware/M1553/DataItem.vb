@@ -1,0 +1,151 @@
+Imports System.Xml
+
+Namespace M1553
+
+    ''' <summary>A value carried in some bits of a data word of a message, or of two words (word
+    ''' n low, word n+1 high) for a double word, with its conversion and triggers.</summary>
+    Public Class DataItem
+        Inherits PackageItem
+
+        Public ReadOnly Message As BaseMessage
+        Public WordNumber As Integer
+        Public DoubleWord As Boolean
+        Public Visible As Boolean = True
+        Public MSBPos As Integer = 16
+        Public SignPos As Integer
+        Public Length As Integer = 15
+        Public ConversionType As CONVERSION_TYPE
+        Public Units As String = ""
+        Public MSBWeight As Double = 2048
+        Public Precision As Integer = 2
+        Public PositivePrefix As String = ""
+        Public NegativePrefix As String = ""
+        Public EnumText As String = ""
+        Public TriggersEnabled As Boolean
+        Public ReadOnly Triggers As New List(Of Data.Trigger)
+
+        Friend Sub New(ByVal Message As BaseMessage)
+            Me.Message = Message
+        End Sub
+
+        ''' <summary>Its place among the message's data items, from 0.</summary>
+        Public ReadOnly Property Number() As Integer
+            Get
+                Return Message.DataItems.IndexOf(Me)
+            End Get
+        End Property
+
+        ''' <summary>The key Message.DataItems takes: its number.</summary>
+        Public ReadOnly Property ID() As Integer
+            Get
+                Return Number
+            End Get
+        End Property
+
+        Public ReadOnly Property Value() As DataValue
+            Get
+                Return New DataValue(Me)
+            End Get
+        End Property
+
+        ''' <summary>Sets Data.Convert to this item's field and conversion.</summary>
+        Friend Sub SetConvert()
+            Data.Convert.MSB_Pos = MSBPos : Data.Convert.Length = Length : Data.Convert.Sign_Pos = SignPos
+            Data.Convert.MSB_Weight = MSBWeight : Data.Convert.Precision = Precision
+            Data.Convert.Positive = PositivePrefix : Data.Convert.Negative = NegativePrefix
+            Data.Convert.Enum_Text = EnumText
+        End Sub
+
+        Friend Overrides Sub WriteXml(ByVal X As XmlElement)
+            MyBase.WriteXml(X)
+            X.SetAttribute("WordNumber", WordNumber)
+            X.SetAttribute("DoubleWord", DoubleWord)
+            X.SetAttribute("Visible", Visible)
+            X.SetAttribute("MSBPos", MSBPos)
+            X.SetAttribute("SignPos", SignPos)
+            X.SetAttribute("Length", Length)
+            X.SetAttribute("ConversionType", CInt(ConversionType))
+            X.SetAttribute("Units", Units)
+            X.SetAttribute("MSBWeight", XmlConvert.ToString(MSBWeight))
+            X.SetAttribute("Precision", Precision)
+            X.SetAttribute("PositivePrefix", PositivePrefix)
+            X.SetAttribute("NegativePrefix", NegativePrefix)
+            X.SetAttribute("EnumText", EnumText)
+            X.SetAttribute("TriggersEnabled", TriggersEnabled)
+            For Each T As Data.Trigger In Triggers
+                Dim E As XmlElement = X.OwnerDocument.CreateElement("Trigger")
+                X.AppendChild(E)
+                E.SetAttribute("Comparitor", CInt(T.Comparitor))
+                E.SetAttribute("Value", XmlConvert.ToString(T.ComparitorValue))
+                E.SetAttribute("Text", T.Text)
+            Next
+        End Sub
+
+        Friend Overrides Sub ReadXml(ByVal X As XmlElement)
+            MyBase.ReadXml(X)
+            WordNumber = CInt(X.GetAttribute("WordNumber"))
+            DoubleWord = CBool(X.GetAttribute("DoubleWord"))
+            Visible = CBool(X.GetAttribute("Visible"))
+            MSBPos = CInt(X.GetAttribute("MSBPos"))
+            SignPos = CInt(X.GetAttribute("SignPos"))
+            Length = CInt(X.GetAttribute("Length"))
+            ConversionType = CInt(X.GetAttribute("ConversionType"))
+            Units = X.GetAttribute("Units")
+            MSBWeight = XmlConvert.ToDouble(X.GetAttribute("MSBWeight"))
+            Precision = CInt(X.GetAttribute("Precision"))
+            PositivePrefix = X.GetAttribute("PositivePrefix")
+            NegativePrefix = X.GetAttribute("NegativePrefix")
+            EnumText = X.GetAttribute("EnumText")
+            TriggersEnabled = CBool(X.GetAttribute("TriggersEnabled"))
+            Triggers.Clear()
+            For Each E As XmlElement In X.SelectNodes("Trigger")
+                Triggers.Add(New Data.Trigger(Me, CInt(E.GetAttribute("Comparitor")), XmlConvert.ToDouble(E.GetAttribute("Value")), E.GetAttribute("Text")))
+            Next
+        End Sub
+
+    End Class
+
+    ''' <summary>A data item's value in the last transfer of its message.</summary>
+    Public Class DataValue
+
+        Private ReadOnly _Item As DataItem
+
+        Friend Sub New(ByVal Item As DataItem)
+            _Item = Item
+        End Sub
+
+        ''' <summary>The decoded text; blank when the last transfer did not carry its word(s).</summary>
+        Public ReadOnly Property DisplayValue() As String
+            Get
+                Dim Words As DataWordCollection = _Item.Message.DataWords
+                Dim Low As DataWord = Words(_Item.WordNumber)
+                Dim High As DataWord = If(_Item.DoubleWord, Words(_Item.WordNumber + 1), Nothing)
+                If Low Is Nothing OrElse (_Item.DoubleWord AndAlso High Is Nothing) Then Return ""
+                Dim Text As String = ""
+                _Item.SetConvert()
+                Data.Convert.Decode(_Item.ConversionType, Text, If(High Is Nothing, 0L, CLng(High.Raw) << 16) Or Low.Raw)
+                Return Text
+            End Get
+        End Property
+
+    End Class
+
+    Public Class DataItemCollection
+        Inherits ItemCollection(Of DataItem)
+
+        Private ReadOnly _Message As BaseMessage
+
+        Friend Sub New(ByVal Message As BaseMessage)
+            _Message = Message
+        End Sub
+
+        ''' <summary>Adds a new data item at the end of the message's items.</summary>
+        Public Function Add() As DataItem
+            Dim D As New DataItem(_Message)
+            List.Add(D)
+            Return D
+        End Function
+
+    End Class
+
+End Namespace
