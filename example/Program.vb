@@ -22,6 +22,13 @@ Module Program
             Case "a429-dataitem" : ShowA429(New Properties.A429.DataItem(A429Mode(Args, 5), If(Args(5) = "new", A429Channel(Args).Labels(Library.OctalToDecimal(Args(4))).DataItems.Add(), A429Channel(Args).Labels(Library.OctalToDecimal(Args(4))).DataItems(CInt(Args(5))))))
             Case "a429-txset" : ShowA429(New Properties.A429.TxSet(A429Mode(Args, 3), If(Args(3) = "new", A429Tx(Args).Sets.Add("", 0), A429Tx(Args).Sets(CInt(Args(3)) - 1))))
             Case "a429-sequence" : ShowA429(New Properties.A429.SequenceItem(A429Mode(Args, 5), If(Args(5) = "new", A429Tx(Args).Sets(CInt(Args(3)) - 1).MinorCycles(CInt(Args(4)) - 1).SequenceItems.Add(), A429Tx(Args).Sets(CInt(Args(3)) - 1).MinorCycles(CInt(Args(4)) - 1).SequenceItems(CInt(Args(5)) - 1))))
+            Case "m1553-channel" : ShowA429(New Properties.M1553.Channel(A429Mode(Args, 2), M1553Channel(Args)))
+            Case "m1553-rt" : ShowA429(New Properties.M1553.RT(A429Mode(Args, 3), M1553Channel(Args).RTs(CInt(Args(3)))))
+            Case "m1553-rtset" : ShowA429(New Properties.M1553.RTSet(A429Mode(Args, 4), If(Args(4) = "new", M1553Channel(Args).RTs(CInt(Args(3))).Sets.Add(""), M1553Channel(Args).RTs(CInt(Args(3))).Sets(CInt(Args(4)) - 1))))
+            Case "m1553-message" : ShowA429(New Properties.M1553.RTMessageData(A429Mode(Args, 5), M1553Channel(Args).RTs(CInt(Args(3))).Sets(CInt(Args(4)) - 1).Messages(CInt(Args(5)))))
+            Case "m1553-dataitem" : ShowA429(New Properties.M1553.DataItem(A429Mode(Args, 6), If(Args(6) = "new", M1553Message(Args).DataItems.Add(), M1553Message(Args).DataItems(CInt(Args(6)))), If(Args.Length > 7 AndAlso Args(7) = "run", Properties.M1553.DataItem.TAB_PAGES.STATISTICS, 0)))
+            Case "m1553-bcset" : ShowA429(New Properties.M1553.BCSet(A429Mode(Args, 3), If(Args(3) = "new", M1553Channel(Args).BusController.Sets.Add("", 0), M1553Channel(Args).BusController.Sets(CInt(Args(3)) - 1))))
+            Case "m1553-sequence" : ShowA429(New Properties.M1553.BCSequenceItem(A429Mode(Args, 5), If(Args(5) = "new", M1553Channel(Args).BusController.Sets(CInt(Args(3)) - 1).MinorCycles(CInt(Args(4)) - 1).SequenceItems.Add(), M1553Channel(Args).BusController.Sets(CInt(Args(3)) - 1).MinorCycles(CInt(Args(4)) - 1).SequenceItems(CInt(Args(5)) - 1))))
             Case Else : Console.Error.WriteLine("Unknown command: " & Cmd) : Environment.ExitCode = 2
         End Select
     End Sub
@@ -56,6 +63,37 @@ Module Program
     ''' <summary>The Tx channel of a429-txset and a429-sequence: package channel ...</summary>
     Private Function A429Tx(ByVal Args() As String) As Zeus_Hardware.A429.TxChannel
         Return A429Channel(New String() {Args(0), Args(1), "tx", Args(2)})
+    End Function
+
+    ' MIL-STD-1553 commands: m1553-<dialog> <package> <channel> ... opens the package (a missing one
+    ' is made with one channel that may control the bus and emulate RTs, its active bus-controller
+    ' "Set 1" of one minor cycle, and an active RT emulator "Set 1" for every RT) and shows the
+    ' dialog for the item named by its numbers; OK saves the package.
+    Private Function M1553Channel(ByVal Args() As String) As Zeus_Hardware.M1553.Channel
+        If Not IO.File.Exists(Args(1)) Then
+            Hardware.Package.[New]("Example")
+            With Hardware.M1553_Channels.Add("", False)
+                .AllowBusControl = True : .AllowRTEmulation = True
+                .BusController.Sets.Add("Set 1", 1)
+                .BusController.MakeActiveSet(1)
+                For Each R As Zeus_Hardware.M1553.RT In .RTs
+                    R.Sets.Add("Set 1")
+                    R.MakeActiveSet(1)
+                Next
+            End With
+            Hardware.Package.Save(Args(1))
+        ElseIf Hardware.Package.FileName <> Args(1) AndAlso Hardware.Package.Open(Args(1), False) <> 0 Then
+            Throw New IO.InvalidDataException("Not a package: " & Args(1))
+        End If
+        Return Hardware.M1553_Channels(CInt(Args(2)) - 1)
+    End Function
+
+    ''' <summary>The message of m1553-dataitem: package channel rt rx|tx|mode sub-address (or code).</summary>
+    Private Function M1553Message(ByVal Args() As String) As Zeus_Hardware.M1553.BaseMessage
+        Dim R As Zeus_Hardware.M1553.RT = M1553Channel(Args).RTs(CInt(Args(3)))
+        If Args(4) = "rx" Then Return R.RxMessages(CInt(Args(5)))
+        If Args(4) = "tx" Then Return R.TxMessages(CInt(Args(5)))
+        Return R.ModeMessages(CInt(Args(5)))
     End Function
 
     ''' <summary>NEW when the item argument is "new"; "run" after it runs the simulated device and

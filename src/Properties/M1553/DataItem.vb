@@ -249,6 +249,7 @@ Public Class DataItem
             lblLeftText.Left = 59
             lblRightText.Left = 236
         End If
+        cboWordIndex_SelectedIndexChanged(sender, e)
         ' SIGN is written both before and after MSB. The second write makes the final sign
         ' position the intended one whatever setting MSB did to it. Keep the repeat.
         With DataItemEntry

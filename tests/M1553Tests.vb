@@ -1,0 +1,307 @@
+Imports Zeus_Hardware.M1553
+Imports Zeus_Hardware.Data
+Imports M = Zeus_UI_Comp.Properties.M1553
+Imports EDIT = Zeus_UI_Comp.Properties.Base.EDIT_MODE
+
+Public Class M1553Tests
+
+    Private ReadOnly File As String = IO.Path.Combine(IO.Path.GetTempPath(), "M1553Tests.zpa")
+
+    ''' <summary>A package with one channel; RT 5 has emulator set 1, active.</summary>
+    Private Function NewChannel(ByVal H As HW) As Zeus_Hardware.M1553.Channel
+        H.Package.[New]("Test")
+        Dim C As Zeus_Hardware.M1553.Channel = H.M1553_Channels.Add("", False)
+        C.RTs(5).Sets.Add("Set 1")
+        C.RTs(5).MakeActiveSet(1)
+        Return C
+    End Function
+
+    ''' <summary>Saves the package and opens it in a new HW: the reopened channel.</summary>
+    Private Function Reopen(ByVal H As HW) As Zeus_Hardware.M1553.Channel
+        H.Package.Save(File)
+        Dim Again As New HW()
+        Assert.Equal(0, Again.Package.Open(File, False))
+        Return Again.M1553_Channels(0)
+    End Function
+
+    Private Shared Sub Ok(ByVal F As Zeus_UI_Comp.Properties.Base)
+        F.btnOK.PerformClick()
+    End Sub
+
+    ''' <summary>Runs Action, answering Yes to each message box it opens; returns their texts.</summary>
+    Private Shared Function AnsweringYes(ByVal Action As Action) As List(Of String)
+        Dim Seen As New List(Of String)
+        Dim T As New Timer With {.Interval = 200}
+        AddHandler T.Tick, Sub()
+                               For Each F As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                   If F.Modal AndAlso Not TypeOf F Is Zeus_UI_Comp.Properties.Base Then
+                                       Seen.Add(F.Text & ": " & String.Join(" ", F.Controls.Cast(Of Control)().Select(Function(C) C.Text)))
+                                       F.DialogResult = DialogResult.Yes
+                                   End If
+                               Next
+                           End Sub
+        T.Start()
+        Try
+            Action()
+        Finally
+            T.Stop() : T.Dispose()
+        End Try
+        Return Seen
+    End Function
+
+    <Fact>
+    Public Sub ChannelSavesBusControlRTEmulationResponseTimeAndPolicy()
+        Dim H As New HW()
+        Using F As New M.Channel(EDIT.EDIT, NewChannel(H))
+            F.Show()
+            F.chkBusController.Checked = True : F.chkRTEmulator.Checked = True
+            F.txtRTResponseTime.Text = "10"
+            F.chkParityError.Checked = True : F.chkMissingStatusResponse.Checked = True
+            Ok(F)
+        End Using
+        Using F As New M.Channel(EDIT.EDIT, Reopen(H))
+            F.Show()
+            Assert.True(F.chkBusController.Checked And F.chkRTEmulator.Checked)
+            Assert.Equal("10", F.txtRTResponseTime.Text)
+            Assert.Equal({True, False, True, False, False}, {F.chkParityError.Checked, F.chkManchesterError.Checked, F.chkMissingStatusResponse.Checked, F.chkMsgErrorBitSet.Checked, F.chkStatusRespNotClear.Checked})
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RTSavesNameAndEmulation()
+        Dim H As New HW()
+        Using F As New M.RT(EDIT.EDIT, NewChannel(H).RTs(5))
+            F.Show()
+            F.txtName.Text = "FCC"
+            F.chkEmulated.Checked = True : F.optA.Checked = True : F.chkStatus8.Checked = True
+            Ok(F)
+        End Using
+        Using F As New M.RT(EDIT.EDIT, Reopen(H).RTs(5))
+            F.Show()
+            Assert.Equal({"FCC", "05"}, {F.txtName.Text, F.lblNumber.Text})
+            Assert.True(F.chkEmulated.Checked And F.optA.Checked And F.chkStatus8.Checked)
+            Assert.False(F.chkStatus9.Checked)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RTSetIsMadeActiveAndCannotBeUnticked()
+        Dim H As New HW()
+        Dim R As Zeus_Hardware.M1553.RT = NewChannel(H).RTs(5)
+        Using F As New M.RTSet(EDIT.EDIT, R.Sets.Add("Second"))
+            F.Show()
+            Assert.False(F.chkActive.Checked)
+            F.chkActive.Checked = True
+            Ok(F)
+        End Using
+        Dim Again As Zeus_Hardware.M1553.RT = Reopen(H).RTs(5)
+        Assert.Equal("Second", Again.ActiveSet.Name)
+        Using F As New M.RTSet(EDIT.EDIT, Again.ActiveSet)
+            F.Show()
+            Dim Seen = Answering(Sub() F.chkActive.Checked = False)
+            Assert.True(F.chkActive.Checked)
+            Assert.Equal("Cannot change Active Set: OK", Seen.Single())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RTMessageDataReencodesATypedValueAndRedecodesTheOthers()
+        Dim H As New HW()
+        Dim R As Zeus_Hardware.M1553.RT = NewChannel(H).RTs(5)
+        With R.TxMessages(3).DataItems.Add()
+            .Name = "High" : .ConversionType = Zeus_Hardware.CONVERSION_TYPE.UNSIGNED_BINARY : .MSBPos = 16 : .Length = 8 : .MSBWeight = 128 : .Precision = 0
+        End With
+        With R.TxMessages(3).DataItems.Add()
+            .Name = "Word" : .ConversionType = Zeus_Hardware.CONVERSION_TYPE.HEX : .MSBPos = 16 : .Length = 16
+        End With
+        Using F As New M.RTMessageData(EDIT.EDIT, R.Sets(0).Messages(3))
+            F.Show() : Application.DoEvents()
+            Assert.True(F.optDataItems.Checked)
+            Dim Rows() As DataRow = DirectCast(F.grdTransmitValues.DataSource, DataView).Table.Select()
+            Assert.Equal({"0", "0000"}, {Rows(0)("Value"), Rows(1)("Value")})
+            F.grdTransmitValues.CurrentCell = New DataGridCell(0, 3)
+            Rows(0)("Value") = "171"
+            Raise(F.grdTransmitValues, "OnValidating", New ComponentModel.CancelEventArgs())
+            Rows = DirectCast(F.grdTransmitValues.DataSource, DataView).Table.Select()
+            Assert.Equal({"171", "AB00"}, {Rows(0)("Value"), Rows(1)("Value")})
+            Ok(F)
+        End Using
+        Dim Again As RTEmulator.DataWord = Reopen(H).RTs(5).Sets(0).Messages(3).DataWords(0)
+        Assert.Equal(&HAB00US, Again.Raw)
+        Assert.Equal(2, Again.Message.RT.TxMessages(3).DataItems.Count)
+    End Sub
+
+    <Fact>
+    Public Sub DataItemNewSignedAndDoubleWordItemsShowTheirRangeAndWarnOfOverlap()
+        Dim H As New HW()
+        Dim Msg As BaseMessage = NewChannel(H).RTs(5).RxMessages(3)
+        Using F As New M.DataItem(EDIT.NEW, Msg.DataItems.Add())
+            F.Show()
+            F.cboWordIndex.SelectedIndex = 2
+            F.cboConversionType.SelectedIndex = 0
+            F.txtLength.Text = "12" : Raise(F.txtLength, "OnValidating", New ComponentModel.CancelEventArgs())
+            F.txtWeight.Text = "1024"
+            Assert.Equal({"-2048.00", "2047.50", "0.5"}, {F.lblMinimum.Text, F.lblMaximum.Text, F.lblLSBWeight.Text})
+            Ok(F)
+        End Using
+        Using F As New M.DataItem(EDIT.NEW, Msg.DataItems.Add(), WordIndex:=3)
+            F.Show()
+            F.cboConversionType.SelectedIndex = 7
+            F.chkDouble.Checked = True
+            F.txtMSBPos.Text = "32" : Raise(F.txtMSBPos, "OnValidating", New ComponentModel.CancelEventArgs())
+            F.txtLength.Text = "32" : Raise(F.txtLength, "OnValidating", New ComponentModel.CancelEventArgs())
+            Assert.Equal({"0", "4294967295"}, {F.lblMinimum.Text, F.ttpProperties.GetToolTip(F.lblMaximum)})
+            ' No overlap: Mono's close also validates the unused sign box, hence a box to answer.
+            Assert.DoesNotContain("Overlapped Data Item: Yes No", AnsweringYes(Sub() Raise(F.btnOK, "OnClick", EventArgs.Empty)))
+        End Using
+        Using F As New M.DataItem(EDIT.NEW, Msg.DataItems.Add(), WordIndex:=2)
+            F.Show()
+            F.cboConversionType.SelectedIndex = 2
+            F.txtMSBPos.Text = "10" : Raise(F.txtMSBPos, "OnValidating", New ComponentModel.CancelEventArgs())
+            ' Clicked, as the mouse does: only the field left is validated.
+            Assert.Equal("Overlapped Data Item: Yes No", AnsweringYes(Sub() Raise(F.btnOK, "OnClick", EventArgs.Empty))(0))
+        End Using
+        Dim Items As DataItemCollection = Reopen(H).RTs(5).RxMessages(3).DataItems
+        Assert.Equal({2, 15, 12, 16}, {Items(0).WordNumber, Items(0).MSBPos, Items(0).Length, Items(0).SignPos})
+        Assert.Equal(1024.0, Items(0).MSBWeight)
+        Assert.True(Items(1).DoubleWord)
+        Assert.Equal({3, 32, 32}, {Items(1).WordNumber, Items(1).MSBPos, Items(1).Length})
+        Assert.Equal(3, Items.Count)
+    End Sub
+
+    <Fact>
+    Public Sub BCSetNewWithThreeMinorCyclesAndResetRestoresSavedValues()
+        Dim H As New HW()
+        Dim C As Zeus_Hardware.M1553.Channel = NewChannel(H)
+        Dim S As BusController.Set = C.BusController.Sets.Add("", 0)
+        Using F As New M.BCSet(EDIT.NEW, S)
+            F.Show()
+            F.txtNoMinorCycles.Text = "3" : F.txtPeriod.Text = "20" : F.txtIntermessageGap.Text = "10"
+            F.chkActive.Checked = True
+            Assert.Equal("60ms", F.lblMajorCycleLength.Text)
+            Ok(F)
+        End Using
+        Dim T As BusController.TransmitItem = S.TransmitItems.Add(New BusController.TransmitItem(S, Nothing, C.RTs(5).RxMessages(3), Zeus_Hardware.PARITY.GOOD, 1))
+        T.DataWords(0).Raw = 7 : T.SaveValue() : T.DataWords(0).Raw = 9
+        Using F As New M.BCSet(EDIT.EDIT, S)
+            F.Show()
+            AnsweringYes(Sub() F.btnReset.PerformClick())
+        End Using
+        Assert.Equal(7US, T.DataWords(0).Raw)
+        Dim Again As BusController.Set = Reopen(H).BusController.ActiveSet
+        Assert.Equal({3, 20, 10}, {Again.MinorCycles.Count, Again.MinorCyclePeriod, Again.IntermessageGap})
+    End Sub
+
+    <Fact>
+    Public Sub BCSequenceItemSendsTypedWordsReceivesFromAnRTAndRefusesAnInvalidMessage()
+        Dim H As New HW()
+        Dim Cycle As BusController.MinorCycle = NewChannel(H).BusController.Sets.Add("Set 1", 1).MinorCycles(0)
+        Using F As New M.BCSequenceItem(EDIT.NEW, Cycle.SequenceItems.Add())
+            F.Show()
+            F.cboDestinationRT.SelectedIndex = 5 : F.cboDestinationMsg.SelectedIndex = 3 : F.cboWordCount.SelectedIndex = 1
+            Dim Raw As DataTable = DirectCast(F.grdTransmitValues.DataSource, DataView).Table
+            Raw.Rows(0)("Raw") = "1234" : Raw.Rows(1)("Raw") = "ABCD"
+            Ok(F)
+        End Using
+        Using F As New M.BCSequenceItem(EDIT.NEW, Cycle.SequenceItems.Add())
+            F.Show()
+            F.cboSourceRT.SelectedIndex = 6 : F.cboSourceMsg.SelectedIndex = 3 : F.cboDestinationRT.SelectedIndex = 0
+            Ok(F)
+        End Using
+        Using F As New M.BCSequenceItem(EDIT.NEW, Cycle.SequenceItems.Add())
+            F.Show()
+            F.cboSourceRT.SelectedIndex = 6 : F.cboSourceMsg.SelectedIndex = 3 : F.cboDestinationRT.SelectedIndex = 6
+            Assert.Equal("Cannot Save Sequence Item: OK", Answering(Sub() Ok(F)).Single())
+            Assert.Null(Cycle.SequenceItems(2).TransmitItem)
+        End Using
+        Dim Items As BusController.SequenceItemCollection = Reopen(H).BusController.Sets(0).MinorCycles(0).SequenceItems
+        Assert.Equal({&H1234US, &HABCDUS}, Items(0).TransmitItem.DataWords.Select(Function(W) W.Raw).ToArray())
+        Assert.Same(Items(0).TransmitItem.Set.Channel.RTs(5).RxMessages(3), Items(0).TransmitItem.Destination)
+        Assert.Same(Items(0).TransmitItem.Set.Channel.RTs(5).TxMessages(3), Items(1).TransmitItem.Source)
+        Using F As New M.BCSequenceItem(EDIT.EDIT, Items(0))
+            F.Show()
+            Assert.Equal({"05 ", "03 ", "2"}, {F.cboDestinationRT.Text, F.cboDestinationMsg.Text, F.cboWordCount.Text})
+        End Using
+    End Sub
+
+    ''' <summary>The BC set runs on the simulated device: RT 5 (emulated, Busy) answers its
+    ''' transmit command with its status and set data; RT 6 (not emulated) answers nothing.</summary>
+    <Fact>
+    Public Sub RuntimeMessageShowsLiveWordsOfTheRunningSet()
+        Dim H As New HW()
+        Dim C As Zeus_Hardware.M1553.Channel = NewChannel(H)
+        C.AllowBusControl = True : C.AllowRTEmulation = True
+        C.RTs(5).Emulated = True : C.RTs(5).EmulatedStatusWord.Busy = True
+        C.RTs(5).Sets(0).Messages(3).DataWords(1).Raw = &H55AA
+        Dim S As BusController.Set = C.BusController.Sets.Add("Set 1", 1)
+        C.BusController.MakeActiveSet(1)
+        For Each T In {New BusController.TransmitItem(S, C.RTs(5).TxMessages(3), Nothing, Zeus_Hardware.PARITY.GOOD, 2),
+                       New BusController.TransmitItem(S, Nothing, C.RTs(6).RxMessages(1), Zeus_Hardware.PARITY.GOOD, 32),
+                       New BusController.TransmitItem(S, Nothing, C.RTs(5).ModeMessages(MODE_CODES.SYNCHRONISE_WITH_DATA), Zeus_Hardware.PARITY.BAD, 1)}
+            S.MinorCycles(0).SequenceItems.Add().TransmitItem = S.TransmitItems.Add(T)
+        Next
+        Dim Item As DataItem = C.RTs(5).TxMessages(3).DataItems.Add()
+        Item.WordNumber = 1 : Item.ConversionType = Zeus_Hardware.CONVERSION_TYPE.HEX : Item.Length = 16
+        H.ActiveDevice.Open()
+        Try
+            Threading.Thread.Sleep(300)
+            Using F As New M.DataItem(EDIT.EDIT_RUNTIME, Item, M.DataItem.TAB_PAGES.STATISTICS)
+                F.Show()
+                F.btnRefresh.PerformClick()
+                With F.ctlRuntimeMessage
+                    Assert.Equal({"2C 62", "28 08", "55 AA", "55AA"}, {.lblTxCmdWord.Text, .lblTxStatusWord.Text, .lblWordRaw.Text, .lblValue.Text})
+                    Assert.Equal({"NA", "2", "GOOD"}, {.lblRxStatusWord.Text, .lblWordCount.Text, .lblParity.Text})
+                    Assert.True(CLng(.lblCount.Text) > 1)
+                End With
+            End Using
+            Dim Rx As RxMessage = C.RTs(6).RxMessages(1), Mode As ModeMessage = C.RTs(5).ModeMessages(17)
+            Assert.Equal(&H3020US, Rx.CommandWord.Raw)
+            Assert.Null(Rx.StatusWord)
+            Assert.Equal({&H2811US, &H2808US}, {Mode.CommandWord.Raw, Mode.StatusWord.Raw})
+            Assert.Equal(Zeus_Hardware.PARITY.BAD, Mode.Parity)
+        Finally
+            H.ActiveDevice.Close(False)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub TransmitItemsRefuseInvalidMessages()
+        Dim H As New HW()
+        Dim C As Zeus_Hardware.M1553.Channel = NewChannel(H)
+        Dim S As BusController.Set = C.BusController.Sets.Add("Set 1", 1)
+        Dim Make = Function(Src As BaseMessage, Dst As BaseMessage, N As Integer) S.TransmitItems.Add(New BusController.TransmitItem(S, Src, Dst, Zeus_Hardware.PARITY.GOOD, N))
+        Assert.Null(Make(Nothing, Nothing, 1))
+        Assert.Null(Make(C.RTs(5).TxMessages(1), C.RTs(5).RxMessages(2), 1))
+        Assert.Null(Make(C.RTs(31).TxMessages(1), Nothing, 1))
+        Assert.Null(Make(Nothing, C.RTs(5).RxMessages(2), 33))
+        Assert.Null(Make(C.RTs(5).ModeMessages(16), C.RTs(6).RxMessages(2), 1))
+        Dim RtToRt As BusController.TransmitItem = Make(C.RTs(5).TxMessages(1), C.RTs(6).RxMessages(2), 4)
+        Assert.NotNull(RtToRt)
+        Assert.Same(RtToRt, Make(C.RTs(5).TxMessages(1), C.RTs(6).RxMessages(2), 4))
+        Assert.NotNull(Make(Nothing, C.RTs(31).ModeMessages(1), 0))
+        Assert.Equal(2, S.TransmitItems.Count)
+    End Sub
+
+    ' 16-bit words and 32-bit double words: the limits encode, one past them is refused, and the
+    ' raw words decode back.
+    <Theory>
+    <InlineData(Zeus_Hardware.CONVERSION_TYPE.TWOS_COMPLEMENT, 15, 15, 16, 16384.0, "-32768", &H8000UI, "32767", &H7FFFUI, "32768")>
+    <InlineData(Zeus_Hardware.CONVERSION_TYPE.UNSIGNED_BINARY, 16, 16, 0, 32768.0, "0", 0UI, "65535", &HFFFFUI, "65536")>
+    <InlineData(Zeus_Hardware.CONVERSION_TYPE.TWOS_COMPLEMENT, 31, 31, 32, 1073741824.0, "-2147483648", &H80000000UI, "2147483647", &H7FFFFFFFUI, "2147483648")>
+    <InlineData(Zeus_Hardware.CONVERSION_TYPE.DECIMAL, 32, 32, 0, 0.0, "0", 0UI, "4294967295", &HFFFFFFFFUI, "4294967296")>
+    <InlineData(Zeus_Hardware.CONVERSION_TYPE.HEX, 32, 32, 0, 0.0, "00000000", 0UI, "FFFFFFFF", &HFFFFFFFFUI, "100000000")>
+    Public Sub WordAndDoubleWordLimits(ByVal Type As Zeus_Hardware.CONVERSION_TYPE, ByVal MSB As Integer, ByVal Length As Integer, ByVal Sign As Integer, ByVal Weight As Double, ByVal Lo As String, ByVal LoRaw As UInt32, ByVal Hi As String, ByVal HiRaw As UInt32, ByVal Beyond As String)
+        Convert.MSB_Pos = MSB : Convert.Length = Length : Convert.Sign_Pos = Sign : Convert.MSB_Weight = Weight
+        Convert.Precision = 0 : Convert.Positive = "" : Convert.Negative = ""
+        Dim Raw As UInt32, Text As String = Nothing
+        For Each Limit In {Tuple.Create(Lo, LoRaw), Tuple.Create(Hi, HiRaw)}
+            Raw = 0
+            Assert.Equal(0, Convert.Encode(Type, Limit.Item1, Raw))
+            Assert.Equal(Limit.Item2, Raw)
+            Convert.Decode(Type, Text, Raw)
+            Assert.Equal(Limit.Item1, Text)
+        Next
+        Assert.Equal(1, Convert.Encode(Type, Beyond, Raw))
+    End Sub
+
+End Class
