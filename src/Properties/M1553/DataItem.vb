@@ -318,7 +318,7 @@ Public Class DataItem
     End Sub
 
     Private Sub txtSign_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtSign.Validating
-        e.Cancel = NotWithinRange(sender, "Sign Position", DataItemEntry.MinSIGNPosition, DataItemEntry.MaxSIGNPosition, _SIGNPOS_DEFAULT)
+        e.Cancel = txtSign.Enabled AndAlso NotWithinRange(sender, "Sign Position", DataItemEntry.MinSIGNPosition, DataItemEntry.MaxSIGNPosition, _SIGNPOS_DEFAULT)
         If Not e.Cancel Then
             DataItemEntry.SIGN = CInt(Val(txtSign.Text))
             txtSign.Text = CStr(DataItemEntry.SIGN)
