@@ -92,7 +92,6 @@ Partial Class Base
         'btnOK
         '
         Me.btnOK.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.btnOK.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.btnOK.FlatStyle = System.Windows.Forms.FlatStyle.System
         Me.btnOK.Location = New System.Drawing.Point(96, 8)
         Me.btnOK.Name = "btnOK"

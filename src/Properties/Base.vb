@@ -367,9 +367,9 @@ Public Class Base
         'save and close
         _CancelSave = False
         Call OnSave(_CancelSave)
-        ' btnOK has DialogResult OK, so a modal dialog starts closing even without this Close.
-        ' Base_Closing then uses _CancelSave to keep the form open when OnSave refused the save.
-        If _CancelSave = False Then Me.Close()
+        ' The OK result is set only once OnSave has accepted the save, so a refused save keeps
+        ' the dialog open (Mono starts closing a modal form as soon as its DialogResult is set).
+        If _CancelSave = False Then Me.DialogResult = System.Windows.Forms.DialogResult.OK : Me.Close()
 
     End Sub
 
