@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports Zeus_UI_Comp.Properties
 
 Public Class ControlTests
@@ -69,9 +68,9 @@ Public Class ControlTests
             Dim Pressed As New List(Of String)
             AddHandler G.EnterPressed, Sub() Pressed.Add("Enter")
             AddHandler G.DeletePressed, Sub() Pressed.Add("Delete")
-            Dim Key = GetType(Ex_DataGrid).GetMethod("ProcessCmdKey", BindingFlags.Instance Or BindingFlags.NonPublic)
+            ' Each key goes in as the message loop hands a WM_KEYDOWN to the focused grid.
             For Each K In {Keys.Enter, Keys.Delete, Keys.A}
-                Key.Invoke(G, New Object() {Message.Create(G.Handle, &H100, New IntPtr(K), IntPtr.Zero), K})
+                G.PreProcessMessage(Message.Create(G.Handle, &H100, New IntPtr(K), IntPtr.Zero))
             Next
             Assert.Equal({"Enter", "Delete"}, Pressed)
         End Using
