@@ -50,6 +50,9 @@ Public Enum CONVERSION_TYPE
     FORMATTED = 5
     BIT_GRAPH = 5
     CONV_TYPE_CUSTOM = 5
+    ' the names the change-data-item action tests for a list of values
+    Enum_Bit = 5
+    Enum_UInt32 = 6
 End Enum
 
 ''' <summary>Parity of a transmitted word (ARINC 429 words carry odd parity when good).</summary>

@@ -4,7 +4,7 @@ Imports System.Xml
 Partial Public Class Package
 
     Public ReadOnly Functions As New DEVICE.FunctionCollection
-    Public ReadOnly PageGroups As New Display.PageGroupCollection
+    Public ReadOnly PageGroups As New Display.PageGroupCollection(Me)
 
     Private Sub ClearParts()
         Functions.Clear()
@@ -19,6 +19,7 @@ Partial Public Class Package
     Private Sub ReadParts(ByVal X As XmlElement)
         Functions.ReadXml(X, "Function", Function(E) Functions.Add(E.GetAttribute("Name"), CInt(E.GetAttribute("Index")), False))
         PageGroups.ReadXml(X, "PageGroup", Function(E) PageGroups.Add(E.GetAttribute("Name")))
+        PageGroups.Resolve()
     End Sub
 
 End Class

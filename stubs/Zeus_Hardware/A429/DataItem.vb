@@ -33,9 +33,16 @@ Namespace A429
         End Property
 
         ''' <summary>The item's value in the last word carried with that SDI (NONE: any SDI).</summary>
-        Public ReadOnly Property Value(ByVal SDI As SDI_VALUES) As DataValue
+        Public ReadOnly Property Value(ByVal SDI As SDI_VALUES) As DataSource
             Get
-                Return New DataValue(Me, If(SDI = SDI_VALUES.NONE, DirectCast(Label, BaseLabel), Label.SDILabels(SDI)))
+                Return New DataSource(If(SDI = SDI_VALUES.NONE, DirectCast(Label, BaseLabel), Label.SDILabels(SDI)), Me, SDI)
+            End Get
+        End Property
+
+        ''' <summary>The names of an enumerated or discrete item's values.</summary>
+        Public ReadOnly Property EnumTextArray() As String()
+            Get
+                Return EnumText.Split(";"c)
             End Get
         End Property
 
@@ -89,29 +96,6 @@ Namespace A429
                 Triggers.Add(New Data.Trigger(Me, CInt(E.GetAttribute("Comparitor")), XmlConvert.ToDouble(E.GetAttribute("Value")), E.GetAttribute("Text")))
             Next
         End Sub
-
-    End Class
-
-    ''' <summary>A data item's value in the last word of a label (or of one SDI of it).</summary>
-    Public Class DataValue
-
-        Private ReadOnly _Item As DataItem
-        Private ReadOnly _Label As BaseLabel
-
-        Friend Sub New(ByVal Item As DataItem, ByVal Label As BaseLabel)
-            _Item = Item
-            _Label = Label
-        End Sub
-
-        ''' <summary>The decoded text; blank until a word has been carried. Index is kept for the
-        ''' callers: there is one value a word.</summary>
-        Public Function DisplayValue(ByVal Index As Integer) As String
-            If _Label.MsgCount = 0 Then Return ""
-            Dim Text As String = ""
-            _Item.SetConvert()
-            Data.Convert.Decode(_Item.ConversionType, Text, _Label.Raw)
-            Return Text
-        End Function
 
     End Class
 

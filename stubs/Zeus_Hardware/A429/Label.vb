@@ -24,6 +24,7 @@ Namespace A429
     ''' carried and when.</summary>
     Public MustInherit Class BaseLabel
         Inherits PackageItem
+        Implements IMessage
 
         Public Logged As Boolean
         Private _Raw As UInt32
@@ -119,6 +120,25 @@ Namespace A429
         Public ReadOnly Property EncodingError() As Long
             Get
                 Return 0
+            End Get
+        End Property
+
+        ''' <summary>The whole word as a display source: this SDI's words, or any SDI's for the label.</summary>
+        Public ReadOnly Property Value() As Data.BaseDataSource
+            Get
+                Return New DataSource(Me, Nothing, If(TypeOf Me Is SDILabel, SDI, SDI_VALUES.NONE))
+            End Get
+        End Property
+
+        Private ReadOnly Property IMessage_Parity() As PARITY Implements IMessage.Parity
+            Get
+                Return Parity
+            End Get
+        End Property
+
+        Private ReadOnly Property IMessage_ReceivedAt() As Long Implements IMessage.ReceivedAt
+            Get
+                Return If(_Count = 0, 0, Math.Max(1L, CLng(_Time)))
             End Get
         End Property
 

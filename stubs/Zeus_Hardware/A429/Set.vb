@@ -6,6 +6,7 @@ Namespace A429
     ''' MinorCyclePeriod ms, and the transmit items (words) they send.</summary>
     Public Class [Set]
         Inherits PackageItem
+        Implements ISet
 
         Public ReadOnly Channel As TxChannel
         Public Number As Integer

@@ -6,6 +6,7 @@ Namespace A717
     ''' items) and, for each sub-frame, the sequence items that send them.</summary>
     Public Class [Set]
         Inherits PackageItem
+        Implements ISet
 
         Public ReadOnly Channel As TxChannel
         Public Number As Integer

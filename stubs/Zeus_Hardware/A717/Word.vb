@@ -61,6 +61,7 @@ Namespace A717
     ''' last value carried and when.</summary>
     Public Class Word
         Inherits PackageItem
+        Implements IMessage
 
         Public ReadOnly SubFrame As SubFrame
         ''' <summary>Its place in the sub-frame, from 0.</summary>
@@ -161,6 +162,26 @@ Namespace A717
             End Get
         End Property
 
+        ''' <summary>The whole word as a display source.</summary>
+        Public ReadOnly Property Value() As Data.BaseDataSource
+            Get
+                Return New DataSource(Me, Nothing)
+            End Get
+        End Property
+
+        ''' <summary>ARINC 717 words carry no parity bit.</summary>
+        Private ReadOnly Property IMessage_Parity() As PARITY Implements IMessage.Parity
+            Get
+                Return PARITY.GOOD
+            End Get
+        End Property
+
+        Private ReadOnly Property IMessage_ReceivedAt() As Long Implements IMessage.ReceivedAt
+            Get
+                Return If(_Count = 0, 0, Math.Max(1L, CLng(_Time)))
+            End Get
+        End Property
+
         ''' <summary>Records a word carried at device time Time (ms).</summary>
         Friend Sub Carry(ByVal Raw As Short, ByVal Time As Double, ByVal FOM As SYNC_FOM)
             If _Count > 0 Then _Interval = Time - _Time
@@ -217,9 +238,9 @@ Namespace A717
         End Property
 
         ''' <summary>The item's value in the last word carried.</summary>
-        Public ReadOnly Property Value() As DataValue
+        Public ReadOnly Property Value() As DataSource
             Get
-                Return New DataValue(Me)
+                Return New DataSource(Word, Me)
             End Get
         End Property
 
@@ -273,27 +294,6 @@ Namespace A717
                 Triggers.Add(New Data.Trigger(Me, CInt(E.GetAttribute("Comparitor")), XmlConvert.ToDouble(E.GetAttribute("Value")), E.GetAttribute("Text")))
             Next
         End Sub
-
-    End Class
-
-    ''' <summary>A data item's value in the last word carried.</summary>
-    Public Class DataValue
-
-        Private ReadOnly _Item As DataItem
-
-        Friend Sub New(ByVal Item As DataItem)
-            _Item = Item
-        End Sub
-
-        ''' <summary>The decoded text; blank until a word has been carried. Index is kept for the
-        ''' callers: there is one value a word.</summary>
-        Public Function DisplayValue(ByVal Index As Integer) As String
-            If _Item.Word.MsgCount = 0 Then Return ""
-            Dim Text As String = ""
-            _Item.SetConvert()
-            Data.Convert.Decode(_Item.ConversionType, Text, _Item.Word.Raw)
-            Return Text
-        End Function
 
     End Class
 

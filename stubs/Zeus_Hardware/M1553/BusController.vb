@@ -31,6 +31,7 @@ Namespace M1553
         ''' messages.</summary>
         Public Class [Set]
             Inherits PackageItem
+            Implements ISet
 
             Public ReadOnly BusController As BusController
             Public Number As Integer

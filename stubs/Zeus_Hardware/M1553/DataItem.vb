@@ -42,9 +42,9 @@ Namespace M1553
             End Get
         End Property
 
-        Public ReadOnly Property Value() As DataValue
+        Public ReadOnly Property Value() As DataSource
             Get
-                Return New DataValue(Me)
+                Return New DataSource(Message, Me, WordNumber)
             End Get
         End Property
 
@@ -102,31 +102,6 @@ Namespace M1553
                 Triggers.Add(New Data.Trigger(Me, CInt(E.GetAttribute("Comparitor")), XmlConvert.ToDouble(E.GetAttribute("Value")), E.GetAttribute("Text")))
             Next
         End Sub
-
-    End Class
-
-    ''' <summary>A data item's value in the last transfer of its message.</summary>
-    Public Class DataValue
-
-        Private ReadOnly _Item As DataItem
-
-        Friend Sub New(ByVal Item As DataItem)
-            _Item = Item
-        End Sub
-
-        ''' <summary>The decoded text; blank when the last transfer did not carry its word(s).</summary>
-        Public ReadOnly Property DisplayValue() As String
-            Get
-                Dim Words As DataWordCollection = _Item.Message.DataWords
-                Dim Low As DataWord = Words(_Item.WordNumber)
-                Dim High As DataWord = If(_Item.DoubleWord, Words(_Item.WordNumber + 1), Nothing)
-                If Low Is Nothing OrElse (_Item.DoubleWord AndAlso High Is Nothing) Then Return ""
-                Dim Text As String = ""
-                _Item.SetConvert()
-                Data.Convert.Decode(_Item.ConversionType, Text, If(High Is Nothing, 0L, CLng(High.Raw) << 16) Or Low.Raw)
-                Return Text
-            End Get
-        End Property
 
     End Class
 

@@ -19,6 +19,12 @@ Namespace M1553
         Public ReadOnly ModeMessages As New MessageCollection(Of ModeMessage)
         ''' <summary>The RT emulator sets: the data the RT sends when emulated.</summary>
         Public ReadOnly Sets As New RTEmulator.SetCollection(Me)
+
+        Public ReadOnly Property EmulationSets() As RTEmulator.SetCollection
+            Get
+                Return Sets
+            End Get
+        End Property
         Private _ActiveSet As Integer
 
         Friend Sub New(ByVal Channel As Channel, ByVal Number As Integer)
@@ -176,6 +182,13 @@ Namespace M1553
             End Get
         End Property
 
+        Friend Message As BaseMessage
+
+        ''' <summary>Data word Index as a display source.</summary>
+        Public Function WordValue(ByVal Index As Integer) As Data.BaseDataSource
+            Return New DataSource(Message, Nothing, Index)
+        End Function
+
         Public Function WordName(ByVal Index As Integer) As String
             Return If(Index >= 0 AndAlso Index < WordNames.Length, WordNames(Index), "")
         End Function
@@ -185,6 +198,7 @@ Namespace M1553
     ''' its last transfer on the bus.</summary>
     Public MustInherit Class BaseMessage
         Inherits PackageItem
+        Implements IMessage
 
         Public ReadOnly RT As RT
         Friend ReadOnly Key As Integer
@@ -197,6 +211,7 @@ Namespace M1553
             Me.RT = RT
             Me.Key = Key
             DataWords = New DataWordCollection(WordNames)
+            DataWords.Message = Me
             DataItems = New DataItemCollection(Me)
         End Sub
 
@@ -260,6 +275,25 @@ Namespace M1553
         Protected Overridable ReadOnly Property Words() As List(Of DataWord)
             Get
                 Return DataWords.Words
+            End Get
+        End Property
+
+        ''' <summary>The command word, status word or bus (by format) as a display source.</summary>
+        Public ReadOnly Property Value() As Data.BaseDataSource
+            Get
+                Return New DataSource(Me, Nothing, -1)
+            End Get
+        End Property
+
+        Private ReadOnly Property IMessage_Parity() As PARITY Implements IMessage.Parity
+            Get
+                Return Parity
+            End Get
+        End Property
+
+        Private ReadOnly Property IMessage_ReceivedAt() As Long Implements IMessage.ReceivedAt
+            Get
+                Return If(_Count = 0, 0, Math.Max(1L, CLng(_Time)))
             End Get
         End Property
 

@@ -18,6 +18,7 @@ Namespace M1553
         ''' BIT word), messages 1 to 30 the words of Tx sub-addresses 1 to 30.</summary>
         Public Class [Set]
             Inherits PackageItem
+            Implements ISet
 
             Public ReadOnly RT As RT
             Public Number As Integer
