@@ -36,6 +36,10 @@ Module Program
             Case "m1553-dataitem" : ShowA429(New Properties.M1553.DataItem(A429Mode(Args, 6), If(Args(6) = "new", M1553Message(Args).DataItems.Add(), M1553Message(Args).DataItems(CInt(Args(6)))), If(Args.Length > 7 AndAlso Args(7) = "run", Properties.M1553.DataItem.TAB_PAGES.STATISTICS, 0)))
             Case "m1553-bcset" : ShowA429(New Properties.M1553.BCSet(A429Mode(Args, 3), If(Args(3) = "new", M1553Channel(Args).BusController.Sets.Add("", 0), M1553Channel(Args).BusController.Sets(CInt(Args(3)) - 1))))
             Case "m1553-sequence" : ShowA429(New Properties.M1553.BCSequenceItem(A429Mode(Args, 5), If(Args(5) = "new", M1553Channel(Args).BusController.Sets(CInt(Args(3)) - 1).MinorCycles(CInt(Args(4)) - 1).SequenceItems.Add(), M1553Channel(Args).BusController.Sets(CInt(Args(3)) - 1).MinorCycles(CInt(Args(4)) - 1).SequenceItems(CInt(Args(5)) - 1))))
+            Case "page-group" : ShowA429(New Properties.Display.PageGroup(A429Mode(Args, 2), PageGroup(Args)))
+            Case "page" : ShowA429(New Properties.Display.Page(A429Mode(Args, 3), If(Args(3) = "new", PageGroup(Args).Pages.Add("", ""), PageGroup(Args).Pages(CInt(Args(3)) - 1)), , Reg))
+            Case "page-item" : ShowA429(New Properties.Display.PageItem(A429Mode(Args, 4), If(Args(4) = "new", Page(Args).PageItems.Add([Enum].Parse(GetType(Zeus_Hardware.Display.CONTROL_TYPE), Args(5), True), ""), Page(Args).PageItems(CInt(Args(4)) - 1))))
+            Case "action" : If New Properties.Display.Action(If(Args(5) = "new", Properties.EDIT_MODE.NEW, Properties.EDIT_MODE.EDIT), Page(Args).PageItems(CInt(Args(4)) - 1), If(Args(5) = "new", Nothing, CType(Page(Args).PageItems(CInt(Args(4)) - 1), Zeus_Hardware.Display.PageItem.Button).Actions(CInt(Args(5)) - 1))).ShowDialog() = DialogResult.OK Then Hardware.Package.Save()
             Case Else : Console.Error.WriteLine("Unknown command: " & Cmd) : Environment.ExitCode = 2
         End Select
     End Sub
@@ -175,6 +179,34 @@ Module Program
     ''' <summary>The word of a717-item: package rx|tx channel sub-frame word ...</summary>
     Private Function A717Word(ByVal Args() As String) As Zeus_Hardware.A717.Word
         Return A717Channel(Args).SubFrames(CInt(Args(4)) - 1).Words(CInt(Args(5)) - 1)
+    End Function
+
+    ' Display commands: page-group|page|page-item|action <package> <group> [<page> [<item> [<action>]]],
+    ' numbers from 1 or new (a new page item names its type), open the package (a missing one is
+    ' made as for a429-*, each channel's label 203 "ALT" with SDIs and the data item "Alt", label 270
+    ' with the discrete "Gear Down", and "Group 1" of two pages) and show the dialog; OK saves it.
+    Private Function PageGroup(ByVal Args() As String) As Zeus_Hardware.Display.PageGroup
+        Dim Made As Boolean = Not IO.File.Exists(Args(1))
+        A429Channel(New String() {Args(0), Args(1), "rx", "1"})
+        If Made Then
+            For Each C As Zeus_Hardware.A429.BaseChannel In Hardware.A429_RxChannels.Cast(Of Zeus_Hardware.A429.BaseChannel).Concat(Hardware.A429_TxChannels)
+                C.Labels(&O203).Name = "ALT" : C.Labels(&O203).SDISpecified = True
+                C.Labels(&O203).DataItems.Add().Name = "Alt"
+                With C.Labels(&O270).DataItems.Add()
+                    .Name = "Gear Down" : .ConversionType = CONVERSION_TYPE.DISCRETE : .MSBPos = 11 : .Length = 1 : .EnumText = "Up;Down"
+                End With
+            Next
+            With Hardware.Package.PageGroups.Add("Group 1")
+                .Pages.Add("Page 1", "") : .Pages.Add("Page 2", "")
+            End With
+            Hardware.Package.Save()
+        End If
+        If Args(2) = "new" Then Return Hardware.Package.PageGroups.Add("")
+        Return Hardware.Package.PageGroups(CInt(Args(2)) - 1)
+    End Function
+
+    Private Function Page(ByVal Args() As String) As Zeus_Hardware.Display.Page
+        Return PageGroup(Args).Pages(CInt(Args(3)) - 1)
     End Function
 
     Private Sub ShowA429(ByVal Dialog As Properties.Base)

@@ -4,7 +4,13 @@ Imports System.Xml
 Partial Public Class Package
 
     Public ReadOnly Functions As New DEVICE.FunctionCollection
-    Public ReadOnly PageGroups As New Display.PageGroupCollection(Me)
+    Private ReadOnly _PageGroups As New Display.PageGroupCollection(Me)
+
+    Public ReadOnly Property PageGroups() As Display.PageGroupCollection
+        Get
+            Return _PageGroups
+        End Get
+    End Property
 
     Private Sub ClearParts()
         Functions.Clear()

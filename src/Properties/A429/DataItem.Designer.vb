@@ -531,7 +531,7 @@ Partial Class DataItem
         Me.ctlRuntimeLabel.AutoScroll = True
         Me.ctlRuntimeLabel.BackColor = System.Drawing.SystemColors.ControlDark
         Me.ctlRuntimeLabel.DataItem = Nothing
-        Me.ctlRuntimeLabel.DisplayFormat = Display.DISPLAY_FORMAT.HEX
+        Me.ctlRuntimeLabel.DisplayFormat = Zeus_UI_Comp.Display.DISPLAY_FORMAT.HEX
         Me.ctlRuntimeLabel.DockPadding.All = 1
         Me.ctlRuntimeLabel.Label = Nothing
         Me.ctlRuntimeLabel.Location = New System.Drawing.Point(16, 48)

@@ -66,7 +66,7 @@ Public Class Button
     End Sub
 
     Private Sub btnAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAdd.Click
-        Dim F As New Action(EDIT_MODE.Add, Me._PageItem, Nothing)
+        Dim F As New Action(EDIT_MODE.NEW, Me._PageItem, Nothing)
         ' The item count is read before the dialog opens. That is the index an action appended at
         ' the end will take after the reload.
         Dim Index As Integer = Me.lstActions.Items.Count
@@ -79,7 +79,7 @@ Public Class Button
     Private Sub btnEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEdit.Click
         If Me.lstActions.SelectedItem Is Nothing Then Exit Sub
 
-        Dim F As New Action(EDIT_MODE.Modify, Me._PageItem, Me.lstActions.SelectedItem)
+        Dim F As New Action(EDIT_MODE.EDIT, Me._PageItem, Me.lstActions.SelectedItem)
         ' Keeps the edited action selected after the list is rebuilt.
         Dim Index As Integer = Me.lstActions.SelectedIndex
 

@@ -22,9 +22,9 @@ Public Class DataSource
 
 
         ' Populate the channel dropdown with channel objects for each type
-        Dim C429Rx As A429.RxChannel, C429Tx As A429.TxChannel
-        Dim C717Rx As A717.RxChannel, C717Tx As A717.TxChannel
-        Dim C1553 As M1553.Channel
+        Dim C429Rx As Zeus_Hardware.A429.RxChannel, C429Tx As Zeus_Hardware.A429.TxChannel
+        Dim C717Rx As Zeus_Hardware.A717.RxChannel, C717Tx As Zeus_Hardware.A717.TxChannel
+        Dim C1553 As Zeus_Hardware.M1553.Channel
         ' The channel list order is 429 Rx, 429 Tx, 717 Rx, 717 Tx, then 1553. The handlers tell
         ' channels apart by type, not by position.
         For Each C429Rx In _HW.A429_RxChannels
@@ -70,26 +70,26 @@ Public Class DataSource
         ' The first matching TypeOf wins. If no channel is selected or no text matches, ds and df
         ' keep what was passed in. The button handlers treat a Nothing ds as nothing to save.
         Select Case True
-            Case TypeOf cboChannel.SelectedItem Is A429.BaseChannel
+            Case TypeOf cboChannel.SelectedItem Is Zeus_Hardware.A429.BaseChannel
                 If TypeOf cboA429DataItem.SelectedItem Is String Then
                     ' SDI index 4 is the Any entry. In that case the label itself is used rather
                     ' than one of its four SDI labels.
                     If cboA429SDI.Visible AndAlso cboA429SDI.SelectedIndex <> 4 Then
                         Select Case cboA429DataItem.Text
                             Case "Raw Word"
-                                ds = CType(cboA429Label.SelectedItem, A429.Label).SDILabels(cboA429SDI.SelectedIndex).Value
+                                ds = CType(cboA429Label.SelectedItem, Zeus_Hardware.A429.Label).SDILabels(cboA429SDI.SelectedIndex).Value
                                 df = 0
                             Case "SSM"
-                                ds = CType(cboA429Label.SelectedItem, A429.Label).SDILabels(cboA429SDI.SelectedIndex).Value
+                                ds = CType(cboA429Label.SelectedItem, Zeus_Hardware.A429.Label).SDILabels(cboA429SDI.SelectedIndex).Value
                                 df = 1
                         End Select
                     Else
                         Select Case cboA429DataItem.Text
                             Case "Raw Word"
-                                ds = CType(cboA429Label.SelectedItem, A429.Label).Value
+                                ds = CType(cboA429Label.SelectedItem, Zeus_Hardware.A429.Label).Value
                                 df = 0
                             Case "SSM"
-                                ds = CType(cboA429Label.SelectedItem, A429.Label).Value
+                                ds = CType(cboA429Label.SelectedItem, Zeus_Hardware.A429.Label).Value
                                 df = 1
                         End Select
                     End If
@@ -97,29 +97,29 @@ Public Class DataSource
                     If cboA429SDI.Visible Then
                         ' With the SDI box shown, its index goes straight through, including 4 for
                         ' Any. With it hidden, the label has no SDI, so Any is used.
-                        ds = CType(cboA429DataItem.SelectedItem, A429.DataItem).Value(CByte(cboA429SDI.SelectedIndex))
+                        ds = CType(cboA429DataItem.SelectedItem, Zeus_Hardware.A429.DataItem).Value(CByte(cboA429SDI.SelectedIndex))
                     Else
-                        ds = CType(cboA429DataItem.SelectedItem, A429.DataItem).Value(A429.SDI_VALUES.Any)
+                        ds = CType(cboA429DataItem.SelectedItem, Zeus_Hardware.A429.DataItem).Value(Zeus_Hardware.A429.SDI_VALUES.NONE)
                     End If
                     df = 0
                 End If
 
-            Case TypeOf cboChannel.SelectedItem Is A717.BaseChannel
+            Case TypeOf cboChannel.SelectedItem Is Zeus_Hardware.A717.BaseChannel
                 If TypeOf cboA717DataItem.SelectedItem Is String Then
                     Select Case cboA717DataItem.Text
                         Case "Raw Word"
-                            ds = CType(cboA717Word.SelectedItem, A717.Word).Value
+                            ds = CType(cboA717Word.SelectedItem, Zeus_Hardware.A717.Word).Value
                             df = 0
                         Case "FOM"
-                            ds = CType(cboA717Word.SelectedItem, A717.Word).Value
+                            ds = CType(cboA717Word.SelectedItem, Zeus_Hardware.A717.Word).Value
                             df = 1
                     End Select
                 Else
-                    ds = CType(cboA717DataItem.SelectedItem, A717.DataItem).Value
+                    ds = CType(cboA717DataItem.SelectedItem, Zeus_Hardware.A717.DataItem).Value
                     df = 0
                 End If
 
-            Case TypeOf cboChannel.SelectedItem Is M1553.Channel
+            Case TypeOf cboChannel.SelectedItem Is Zeus_Hardware.M1553.Channel
                 If cboM1553DataItem.Visible Then
                     If TypeOf cboM1553DataItem.SelectedItem Is String Then
                         Select Case cboM1553DataItem.Text
@@ -127,14 +127,14 @@ Public Class DataSource
                                 ' Data words come after the three fixed entries Command Word,
                                 ' Status Word and Bus. So index 3 is data word 0, and index 5 is
                                 ' data word 2.
-                                ds = CType(cboM1553Message.SelectedItem, M1553.BaseMessage).DataWords.WordValue(cboM1553Word.SelectedIndex - 3)
+                                ds = CType(cboM1553Message.SelectedItem, Zeus_Hardware.M1553.BaseMessage).DataWords.WordValue(cboM1553Word.SelectedIndex - 3)
                                 df = 0
                         End Select
                     Else
                         If cboM1553DataItem.SelectedItem Is Nothing Then
                             ds = Nothing
                         Else
-                            ds = CType(cboM1553DataItem.SelectedItem, M1553.DataItem).Value
+                            ds = CType(cboM1553DataItem.SelectedItem, Zeus_Hardware.M1553.DataItem).Value
                         End If
                         df = 0
                     End If
@@ -143,13 +143,13 @@ Public Class DataSource
                     ' entries share the message's Value and differ only in df: 0, 1 or 2.
                     Select Case cboM1553Word.Text
                         Case "Command Word"
-                            ds = CType(cboM1553Message.SelectedItem, M1553.BaseMessage).Value
+                            ds = CType(cboM1553Message.SelectedItem, Zeus_Hardware.M1553.BaseMessage).Value
                             df = 0
                         Case "Status Word"
-                            ds = CType(cboM1553Message.SelectedItem, M1553.BaseMessage).Value
+                            ds = CType(cboM1553Message.SelectedItem, Zeus_Hardware.M1553.BaseMessage).Value
                             df = 1
                         Case "Bus"
-                            ds = CType(cboM1553Message.SelectedItem, M1553.BaseMessage).Value
+                            ds = CType(cboM1553Message.SelectedItem, Zeus_Hardware.M1553.BaseMessage).Value
                             df = 2
                     End Select
                 End If
@@ -159,17 +159,17 @@ Public Class DataSource
 
 #Region " Combo Box Events "
     Private Sub cboChannel_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboChannel.SelectedIndexChanged
-        Dim C429 As A429.BaseChannel
-        Dim Label As A429.Label
-        Dim C717 As A717.BaseChannel
-        Dim SF717 As A717.SubFrame, Word As A717.Word
-        Dim C1553 As M1553.Channel, RT As M1553.RT
+        Dim C429 As Zeus_Hardware.A429.BaseChannel
+        Dim Label As Zeus_Hardware.A429.Label
+        Dim C717 As Zeus_Hardware.A717.BaseChannel
+        Dim SF717 As Zeus_Hardware.A717.SubFrame, Word As Zeus_Hardware.A717.Word
+        Dim C1553 As Zeus_Hardware.M1553.Channel, RT As Zeus_Hardware.M1553.RT
         Dim Idx As Integer
 
         Select Case True
-            Case TypeOf cboChannel.SelectedItem Is A429.BaseChannel
+            Case TypeOf cboChannel.SelectedItem Is Zeus_Hardware.A429.BaseChannel
                 ' This is a 429 source, now set the data items
-                C429 = CType(cboChannel.SelectedItem, A429.BaseChannel)
+                C429 = CType(cboChannel.SelectedItem, Zeus_Hardware.A429.BaseChannel)
                 Me.pnlA429.Visible = True
                 Me.pnlA717.Visible = False
                 Me.pnlM1553.Visible = False
@@ -188,9 +188,9 @@ Public Class DataSource
                     cboA429Label.SelectedIndex = 0
                 End If
 
-            Case TypeOf cboChannel.SelectedItem Is A717.BaseChannel
+            Case TypeOf cboChannel.SelectedItem Is Zeus_Hardware.A717.BaseChannel
                 ' This is a 717 source, now set the data items
-                C717 = CType(cboChannel.SelectedItem, A717.BaseChannel)
+                C717 = CType(cboChannel.SelectedItem, Zeus_Hardware.A717.BaseChannel)
                 Me.pnlA429.Visible = False
                 Me.pnlA717.Visible = True
                 Me.pnlM1553.Visible = False
@@ -211,9 +211,9 @@ Public Class DataSource
                     cboA717Word.SelectedIndex = 0
                 End If
 
-            Case TypeOf cboChannel.SelectedItem Is M1553.Channel
+            Case TypeOf cboChannel.SelectedItem Is Zeus_Hardware.M1553.Channel
                 ' This is a 1553 source, now set the data items
-                C1553 = CType(cboChannel.SelectedItem, M1553.Channel)
+                C1553 = CType(cboChannel.SelectedItem, Zeus_Hardware.M1553.Channel)
                 Me.pnlA429.Visible = False
                 Me.pnlA717.Visible = False
                 Me.pnlM1553.Visible = True
@@ -250,9 +250,9 @@ Public Class DataSource
         Select Case BoundsoSource.DataSource.DataSourceType
             Case Zeus_Hardware.Data.DATASOURCE_TYPE.A429
                 ' Assign the complex item settings
-                cboChannel.SelectedItem = CType(BoundsoSource.DataSource.Message, A429.BaseLabel).Channel
-                If TypeOf BoundsoSource.DataSource.Message Is A429.SDILabel Then
-                    cboA429Label.SelectedItem = CType(BoundsoSource.DataSource.Message, A429.SDILabel).Label
+                cboChannel.SelectedItem = CType(BoundsoSource.DataSource.Message, Zeus_Hardware.A429.BaseLabel).Channel
+                If TypeOf BoundsoSource.DataSource.Message Is Zeus_Hardware.A429.SDILabel Then
+                    cboA429Label.SelectedItem = CType(BoundsoSource.DataSource.Message, Zeus_Hardware.A429.SDILabel).Label
                 Else
                     cboA429Label.SelectedItem = BoundsoSource.DataSource.Message
                 End If
@@ -262,90 +262,90 @@ Public Class DataSource
                 ' Selecting the label resets the SDI box to Any, so the stored SDI has to be
                 ' applied after it.
                 If cboA429Label.SelectedItem.SDISpecified Then
-                    Dim Src429 As A429.DataSource = CType(BoundsoSource.DataSource, A429.DataSource)
+                    Dim Src429 As Zeus_Hardware.A429.DataSource = CType(BoundsoSource.DataSource, Zeus_Hardware.A429.DataSource)
                     ' Set the SDI value
                     cboA429SDI.SelectedIndex = Src429.SDI
                 End If
 
             Case Zeus_Hardware.Data.DATASOURCE_TYPE.SDI_A429
                 ' Assign the complex item settings
-                cboChannel.SelectedItem = CType(BoundsoSource.DataSource.Message, A429.BaseLabel).Channel
-                If TypeOf BoundsoSource.DataSource.Message Is A429.SDILabel Then
-                    cboA429Label.SelectedItem = CType(BoundsoSource.DataSource.Message, A429.SDILabel).Label
+                cboChannel.SelectedItem = CType(BoundsoSource.DataSource.Message, Zeus_Hardware.A429.BaseLabel).Channel
+                If TypeOf BoundsoSource.DataSource.Message Is Zeus_Hardware.A429.SDILabel Then
+                    cboA429Label.SelectedItem = CType(BoundsoSource.DataSource.Message, Zeus_Hardware.A429.SDILabel).Label
                 Else
                     cboA429Label.SelectedItem = BoundsoSource.DataSource.Message
                 End If
                 ' Assign the Dataitem and if needed the SDI values
                 cboA429DataItem.SelectedIndex = BoundsoSource.DataSourceFormat
                 If cboA429Label.SelectedItem.SDISpecified Then
-                    Dim Src429 As A429.DataSource = CType(BoundsoSource.DataSource, A429.DataSource)
+                    Dim Src429 As Zeus_Hardware.A429.DataSource = CType(BoundsoSource.DataSource, Zeus_Hardware.A429.DataSource)
                     ' Set the SDI value
                     cboA429SDI.SelectedIndex = Src429.SDI
                 End If
 
             Case Zeus_Hardware.Data.DATASOURCE_TYPE.Word717
                 ' Assign the complex item settings
-                cboChannel.SelectedItem = CType(BoundsoSource.DataSource.Message, A717.Word).Channel
+                cboChannel.SelectedItem = CType(BoundsoSource.DataSource.Message, Zeus_Hardware.A717.Word).Channel
                 cboA717Word.SelectedItem = BoundsoSource.DataSource.Message
                 ' Assign the Dataitem and if needed the SDI values
                 cboA717DataItem.SelectedItem = BoundsoSource.DataSource.DataItem
 
             Case Zeus_Hardware.Data.DATASOURCE_TYPE.SDI_Word717
                 ' Assign the complex item settings
-                cboChannel.SelectedItem = CType(BoundsoSource.DataSource.Message, A717.Word).Channel
+                cboChannel.SelectedItem = CType(BoundsoSource.DataSource.Message, Zeus_Hardware.A717.Word).Channel
                 cboA717Word.SelectedItem = BoundsoSource.DataSource.Message
                 ' Assign the Dataitem and if needed the SDI values
                 cboA717DataItem.SelectedIndex = BoundsoSource.DataSourceFormat
 
             Case Zeus_Hardware.Data.DATASOURCE_TYPE.M1553_Word
                 ' Assign the complex item settings
-                cboChannel.SelectedItem = CType(BoundsoSource.DataSource.Message, M1553.BaseMessage).RT.Channel
-                cboM1553RT.SelectedItem = CType(BoundsoSource.DataSource.Message, M1553.BaseMessage).RT
+                cboChannel.SelectedItem = CType(BoundsoSource.DataSource.Message, Zeus_Hardware.M1553.BaseMessage).RT.Channel
+                cboM1553RT.SelectedItem = CType(BoundsoSource.DataSource.Message, Zeus_Hardware.M1553.BaseMessage).RT
                 ' Setting a radio button reloads the message list. It must come before the message
                 ' is selected, or the selection would be lost.
                 Select Case True
-                    Case TypeOf BoundsoSource.DataSource.Message Is M1553.RxMessage
+                    Case TypeOf BoundsoSource.DataSource.Message Is Zeus_Hardware.M1553.RxMessage
                         optM1553Rx.Checked = True
-                    Case TypeOf BoundsoSource.DataSource.Message Is M1553.TxMessage
+                    Case TypeOf BoundsoSource.DataSource.Message Is Zeus_Hardware.M1553.TxMessage
                         optM1553Tx.Checked = True
-                    Case TypeOf BoundsoSource.DataSource.Message Is M1553.ModeMessage
+                    Case TypeOf BoundsoSource.DataSource.Message Is Zeus_Hardware.M1553.ModeMessage
                         optM1553ModeCode.Checked = True
                 End Select
                 cboM1553Message.SelectedItem = BoundsoSource.DataSource.Message
                 ' This reverses the offset used when reading: data word 0 maps back to list index
                 ' 3.
-                cboM1553Word.SelectedIndex = CType(BoundsoSource.DataSource.DataItem, M1553.DataItem).WordNumber + 3
+                cboM1553Word.SelectedIndex = CType(BoundsoSource.DataSource.DataItem, Zeus_Hardware.M1553.DataItem).WordNumber + 3
                 cboM1553DataItem.SelectedItem = BoundsoSource.DataSource.DataItem
 
             Case Zeus_Hardware.Data.DATASOURCE_TYPE.SDI_M1553_Word
                 ' Assign the complex item settings
-                cboChannel.SelectedItem = CType(BoundsoSource.DataSource.Message, M1553.BaseMessage).RT.Channel
-                cboM1553RT.SelectedItem = CType(BoundsoSource.DataSource.Message, M1553.BaseMessage).RT
+                cboChannel.SelectedItem = CType(BoundsoSource.DataSource.Message, Zeus_Hardware.M1553.BaseMessage).RT.Channel
+                cboM1553RT.SelectedItem = CType(BoundsoSource.DataSource.Message, Zeus_Hardware.M1553.BaseMessage).RT
                 Select Case True
-                    Case TypeOf BoundsoSource.DataSource.Message Is M1553.RxMessage
+                    Case TypeOf BoundsoSource.DataSource.Message Is Zeus_Hardware.M1553.RxMessage
                         optM1553Rx.Checked = True
-                    Case TypeOf BoundsoSource.DataSource.Message Is M1553.TxMessage
+                    Case TypeOf BoundsoSource.DataSource.Message Is Zeus_Hardware.M1553.TxMessage
                         optM1553Tx.Checked = True
-                    Case TypeOf BoundsoSource.DataSource.Message Is M1553.ModeMessage
+                    Case TypeOf BoundsoSource.DataSource.Message Is Zeus_Hardware.M1553.ModeMessage
                         optM1553ModeCode.Checked = True
                 End Select
                 cboM1553Message.SelectedItem = BoundsoSource.DataSource.Message
-                cboM1553Word.SelectedIndex = CType(BoundsoSource.DataSource, M1553.DataSource).WordNumber + 3
+                cboM1553Word.SelectedIndex = CType(BoundsoSource.DataSource, Zeus_Hardware.M1553.DataSource).WordNumber + 3
                 ' The format is used as an index here. GetDataSource writes 0 for Raw Word, which
                 ' is entry 0.
                 cboM1553DataItem.SelectedIndex = BoundsoSource.DataSourceFormat
 
             Case Zeus_Hardware.Data.DATASOURCE_TYPE.M1553_Message
                 ' Assign the complex item settings
-                cboChannel.SelectedItem = CType(BoundsoSource.DataSource.Message, M1553.BaseMessage).RT.Channel
-                cboM1553RT.SelectedItem = CType(BoundsoSource.DataSource.Message, M1553.BaseMessage).RT
+                cboChannel.SelectedItem = CType(BoundsoSource.DataSource.Message, Zeus_Hardware.M1553.BaseMessage).RT.Channel
+                cboM1553RT.SelectedItem = CType(BoundsoSource.DataSource.Message, Zeus_Hardware.M1553.BaseMessage).RT
 
                 Select Case True
-                    Case TypeOf BoundsoSource.DataSource.Message Is M1553.RxMessage
+                    Case TypeOf BoundsoSource.DataSource.Message Is Zeus_Hardware.M1553.RxMessage
                         optM1553Rx.Checked = True
-                    Case TypeOf BoundsoSource.DataSource.Message Is M1553.TxMessage
+                    Case TypeOf BoundsoSource.DataSource.Message Is Zeus_Hardware.M1553.TxMessage
                         optM1553Tx.Checked = True
-                    Case TypeOf BoundsoSource.DataSource.Message Is M1553.ModeMessage
+                    Case TypeOf BoundsoSource.DataSource.Message Is Zeus_Hardware.M1553.ModeMessage
                         optM1553ModeCode.Checked = True
                 End Select
 
@@ -403,8 +403,8 @@ Error_Handler:
 
 #Region " Refresh lower selection boxes "
     Private Sub cboA429Label_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboA429Label.SelectedIndexChanged
-        Dim Label As A429.Label = CType(Me.cboA429Label.SelectedItem, A429.Label)
-        Dim DataItem As A429.DataItem
+        Dim Label As Zeus_Hardware.A429.Label = CType(Me.cboA429Label.SelectedItem, Zeus_Hardware.A429.Label)
+        Dim DataItem As Zeus_Hardware.A429.DataItem
 
         ' Reload Data Item Dropdown
         cboA429DataItem.Items.Clear()
@@ -458,7 +458,7 @@ Error_Handler:
     End Sub
 
     Private Sub cboA717Word_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboA717Word.SelectedIndexChanged
-        Dim DataItem As A717.DataItem
+        Dim DataItem As Zeus_Hardware.A717.DataItem
 
         ' Reload Data Item Dropdown
         cboA717DataItem.Items.Clear()
@@ -486,9 +486,9 @@ Error_Handler:
         ReloadMessages()
     End Sub
     Private Sub ReloadMessages()
-        Dim RT As M1553.RT, RxMessage As M1553.RxMessage, TxMessage As M1553.TxMessage, ModeMessage As M1553.ModeMessage
+        Dim RT As Zeus_Hardware.M1553.RT, RxMessage As Zeus_Hardware.M1553.RxMessage, TxMessage As Zeus_Hardware.M1553.TxMessage, ModeMessage As Zeus_Hardware.M1553.ModeMessage
 
-        RT = CType(cboM1553RT.SelectedItem, M1553.RT)
+        RT = CType(cboM1553RT.SelectedItem, Zeus_Hardware.M1553.RT)
         If RT Is Nothing Then Exit Sub
 
         cboM1553Message.Items.Clear()
@@ -520,10 +520,10 @@ Error_Handler:
     End Sub
 
     Private Sub cboM1553Message_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboM1553Message.SelectedIndexChanged
-        Dim Msg As M1553.BaseMessage
+        Dim Msg As Zeus_Hardware.M1553.BaseMessage
         Dim i As Byte
 
-        Msg = CType(cboM1553Message.SelectedItem, M1553.BaseMessage)
+        Msg = CType(cboM1553Message.SelectedItem, Zeus_Hardware.M1553.BaseMessage)
 
         cboM1553Word.Items.Clear()
         ' These three fixed entries occupy indices 0 to 2, so data words start at 3.
@@ -542,9 +542,9 @@ Error_Handler:
     End Sub
 
     Private Sub cboM1553Word_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboM1553Word.SelectedIndexChanged
-        Dim Msg As M1553.BaseMessage, DataItem As M1553.DataItem
+        Dim Msg As Zeus_Hardware.M1553.BaseMessage, DataItem As Zeus_Hardware.M1553.DataItem
 
-        Msg = CType(cboM1553Message.SelectedItem, M1553.BaseMessage)
+        Msg = CType(cboM1553Message.SelectedItem, Zeus_Hardware.M1553.BaseMessage)
 
         ' If a data word has been selected then populate the dataitem dropdown
         cboM1553DataItem.Items.Clear()

@@ -19,7 +19,7 @@ Namespace Properties.Display
 
         Friend WithEvents grpPanelProperties As System.Windows.Forms.GroupBox
         Friend WithEvents chkEnableFormatting As System.Windows.Forms.CheckBox
-        Friend WithEvents grdFormats As Zeus_UI_Comp.Properties.Display.Ex_DataGrid
+        Friend WithEvents grdFormats As Zeus_UI_Comp.Ex_DataGrid
         Friend WithEvents btnDropDown As System.Windows.Forms.Button
         Friend WithEvents lstDropDown As System.Windows.Forms.ListBox
 
@@ -30,7 +30,7 @@ Namespace Properties.Display
         Private Sub InitializeComponent()
             Dim resources As System.Resources.ResourceManager = New System.Resources.ResourceManager(GetType(Formatting))
             Me.grpPanelProperties = New System.Windows.Forms.GroupBox
-            Me.grdFormats = New Zeus_UI_Comp.Properties.Display.Ex_DataGrid
+            Me.grdFormats = New Zeus_UI_Comp.Ex_DataGrid
             Me.chkEnableFormatting = New System.Windows.Forms.CheckBox
             Me.btnDropDown = New System.Windows.Forms.Button
             Me.lstDropDown = New System.Windows.Forms.ListBox

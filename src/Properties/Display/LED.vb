@@ -3,9 +3,9 @@ Imports Zeus_Hardware.Display
 #Region "LED Properties Class"
 Namespace Properties.Display
 Public Class LED
-    Private _PageItem As PageItem.LED
+    Private _PageItem As Zeus_Hardware.Display.PageItem.LED
 
-    Public Sub New(ByVal PageItem As PageItem.LED)
+    Public Sub New(ByVal PageItem As Zeus_Hardware.Display.PageItem.LED)
         ' This call is required by the Windows Form Designer.
         InitializeComponent()
 

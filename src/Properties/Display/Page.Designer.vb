@@ -30,7 +30,7 @@ Partial Class Page
     Friend WithEvents picBackColour As System.Windows.Forms.PictureBox
     Friend WithEvents grpPageSettings As System.Windows.Forms.GroupBox
     Friend WithEvents tabNotes As System.Windows.Forms.TabPage
-    Friend WithEvents ctlNotes As Zeus_UI_Comp.Properties.Display.Notes
+    Friend WithEvents ctlNotes As Zeus_UI_Comp.Properties.Notes
     Friend WithEvents imlIcon As System.Windows.Forms.ImageList
     Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
     Friend WithEvents Label3 As System.Windows.Forms.Label
@@ -71,7 +71,7 @@ Partial Class Page
         Me.Label4 = New System.Windows.Forms.Label
         Me.txtCaptionFont = New System.Windows.Forms.TextBox
         Me.tabNotes = New System.Windows.Forms.TabPage
-        Me.ctlNotes = New Zeus_UI_Comp.Properties.Display.Notes
+        Me.ctlNotes = New Zeus_UI_Comp.Properties.Notes
         Me.imlIcon = New System.Windows.Forms.ImageList(Me.components)
         Me.tabProperty.SuspendLayout()
         Me.tabGeneral.SuspendLayout()

@@ -89,7 +89,7 @@ Public Class Page
 
         ' The target box is chosen by the button's Name string, so renaming btnFont sends its
         ' edits to the caption font box.
-        If CType(sender, Button).Name = "btnFont" Then
+        If sender.Name = "btnFont" Then
             Text = txtFont
         Else
             Text = txtCaptionFont
@@ -145,14 +145,14 @@ Public Class Page
 
         lblNumber.Text = _Page.Number
 
-        ' These registry defaults are applied before SetProperties runs.
+        SetProperties()
+
+        ' These registry defaults are applied after SetProperties runs.
         If _Reg IsNot Nothing Then
             picBackColour.BackColor = _Reg.PageBackgroundColour
             picForeColour.BackColor = _Reg.PageForegroundColour
             txtFont.Text = converter.ConvertToString(_Reg.PageFont)
         End If
-
-        SetProperties()
 
     End Sub
 

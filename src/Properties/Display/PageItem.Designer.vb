@@ -37,7 +37,7 @@ Partial Class PageItem
     Friend WithEvents mnuTransparent As System.Windows.Forms.MenuItem
     Friend WithEvents picTransparent As System.Windows.Forms.PictureBox
     Friend WithEvents tabNotes As System.Windows.Forms.TabPage
-    Friend WithEvents ctlNotes As Zeus_UI_Comp.Notes
+    Friend WithEvents ctlNotes As Zeus_UI_Comp.Properties.Notes
     Friend WithEvents Label8 As System.Windows.Forms.Label
     Friend WithEvents Label5 As System.Windows.Forms.Label
     Friend WithEvents txtBorderWidth As System.Windows.Forms.TextBox
@@ -88,7 +88,7 @@ Partial Class PageItem
         Me.Label2 = New System.Windows.Forms.Label
         Me.lblType = New System.Windows.Forms.Label
         Me.tabNotes = New System.Windows.Forms.TabPage
-        Me.ctlNotes = New Zeus_UI_Comp.Notes
+        Me.ctlNotes = New Zeus_UI_Comp.Properties.Notes
         Me.imlIcon = New System.Windows.Forms.ImageList(Me.components)
         Me.tabProperty.SuspendLayout()
         Me.tabGeneral.SuspendLayout()

@@ -36,6 +36,10 @@ Namespace Display
             Pages = New PageCollection(Me)
         End Sub
 
+        Public Overrides Function ToString() As String
+            Return If(Name = "", "Page Group " & Number, Name)
+        End Function
+
         Friend Overrides Sub WriteXml(ByVal X As XmlElement)
             MyBase.WriteXml(X)
             Pages.WriteXml(X, "Page")
@@ -98,6 +102,10 @@ Namespace Display
             Me.PageGroup = PageGroup
             PageItems = New PageItemCollection(Me)
         End Sub
+
+        Public Overrides Function ToString() As String
+            Return If(Name = "", "Page " & Number, Name)
+        End Function
 
         Friend Overrides Sub WriteXml(ByVal X As XmlElement)
             MyBase.WriteXml(X)

@@ -12,9 +12,9 @@ Imports Zeus_Hardware.Display.Action
 
 Namespace Properties.Display.Actions
 Partial Public Class ChangeSet
-	Implements Action.IAction
+	Implements IAction
 
-    Public Sub New(ByRef PageItem As Base, Optional ByRef Action As Zeus_Hardware.Display.Action.ChangeSet = Nothing)
+    Public Sub New(ByRef PageItem As Zeus_Hardware.Display.PageItem.Base, Optional ByRef Action As Zeus_Hardware.Display.Action.ChangeSet = Nothing)
         MyBase.New()
 
         'This call is required by the Windows Form Designer.
@@ -42,7 +42,7 @@ Partial Public Class ChangeSet
 #Region " Data Members "
 
 
-    Private _PageItem As Base
+    Private _PageItem As Zeus_Hardware.Display.PageItem.Base
     Private _Action As Zeus_Hardware.Display.Action.ChangeSet
     Private _HW As HW
 
@@ -51,7 +51,7 @@ Partial Public Class ChangeSet
 
 #Region " Properties "
 
-    Public ReadOnly Property Control() As Control Implements Action.IAction.Control
+    Public ReadOnly Property Control() As Control Implements IAction.Control
         Get
             Return Me
         End Get
@@ -60,7 +60,7 @@ Partial Public Class ChangeSet
     ''' <summary>
     ''' A missing set covers every dead end: no channels, no RTs or no sets for the chosen source.
     ''' </summary>
-    Public Function Save() As Boolean Implements Action.IAction.Save
+    Public Function Save() As Boolean Implements IAction.Save
         If cboSet.SelectedItem Is Nothing Then
             MsgBox("Incorrect parameters, cannot save action.", MsgBoxStyle.Exclamation, "Cannot Save Action")
             Return False
@@ -92,11 +92,11 @@ Partial Public Class ChangeSet
         ' and the other handlers rely on the same order.
         Select Case cboSource.SelectedIndex
             Case 0
-                For Each Channel As A429.TxChannel In _HW.A429_TxChannels
+                For Each Channel As Zeus_Hardware.A429.TxChannel In _HW.A429_TxChannels
                     cboChannel.Items.Add(Channel)
                 Next
             Case 1
-                For Each Channel As A717.TxChannel In _HW.A717_TxChannels
+                For Each Channel As Zeus_Hardware.A717.TxChannel In _HW.A717_TxChannels
                     cboChannel.Items.Add(Channel)
                 Next
             Case 2
@@ -130,11 +130,11 @@ Partial Public Class ChangeSet
 
         Select Case cboSource.SelectedIndex
             Case 0
-                For Each [Set] As A429.Set In cboChannel.SelectedItem.Sets
+                For Each [Set] As Zeus_Hardware.A429.Set In cboChannel.SelectedItem.Sets
                     cboSet.Items.Add([Set])
                 Next
             Case 1
-                For Each [Set] As A717.Set In cboChannel.SelectedItem.Sets
+                For Each [Set] As Zeus_Hardware.A717.Set In cboChannel.SelectedItem.Sets
                     cboSet.Items.Add([Set])
                 Next
             Case 2
@@ -215,14 +215,14 @@ Partial Public Class ChangeSet
         End If
 
         Select Case True
-            Case TypeOf _Action.Set Is A429.Set
-                Dim tmpSet As A429.Set = CType(_Action.Set, A429.Set)
+            Case TypeOf _Action.Set Is Zeus_Hardware.A429.Set
+                Dim tmpSet As Zeus_Hardware.A429.Set = CType(_Action.Set, Zeus_Hardware.A429.Set)
 
                 cboSource.SelectedIndex = 0
                 cboChannel.SelectedItem = tmpSet.Channel
                 cboSet.SelectedItem = tmpSet
-            Case TypeOf _Action.Set Is A717.Set
-                Dim tmpSet As A717.Set = CType(_Action.Set, A717.Set)
+            Case TypeOf _Action.Set Is Zeus_Hardware.A717.Set
+                Dim tmpSet As Zeus_Hardware.A717.Set = CType(_Action.Set, Zeus_Hardware.A717.Set)
 
                 cboSource.SelectedIndex = 1
                 cboChannel.SelectedItem = tmpSet.Channel
