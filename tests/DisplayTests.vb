@@ -56,6 +56,7 @@ Public Class DisplayTests
         Dim P As HD.Page = NewPackage(H).PageGroup.Pages.Add("", "")
         Using F As New PD.Page(EDIT.NEW, P, , NewSettings())
             F.Show()
+            Assert.Single(Answering(Sub() F.btnFont.PerformClick()))
             F.picForeColour.BackColor = Drawing.Color.Yellow : F.picBackColour.BackColor = Drawing.Color.Navy
             F.txtFont.Text = "Arial, 14pt" : F.picCaptionForeColour.BackColor = Drawing.Color.Red
             F.chkDisplayErrorFlags.Checked = True : F.chkCreatePageTitleLabel.Checked = True

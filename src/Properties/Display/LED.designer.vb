@@ -172,7 +172,7 @@ Partial Class LED
         Me.Label7.Name = "Label7"
         Me.Label7.Size = New System.Drawing.Size(80, 16)
         Me.Label7.TabIndex = 27
-        Me.Label7.Text = "Bezel Style:"
+        Me.Label7.Text = "LED Style:"
         Me.Label7.TextAlign = System.Drawing.ContentAlignment.TopRight
         '
         'picActiveColour

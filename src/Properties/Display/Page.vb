@@ -89,7 +89,7 @@ Public Class Page
 
         ' The target box is chosen by the button's Name string, so renaming btnFont sends its
         ' edits to the caption font box.
-        If sender.Name = "btnFont" Then
+        If CType(sender, Windows.Forms.Button).Name = "btnFont" Then
             Text = txtFont
         Else
             Text = txtCaptionFont

@@ -245,7 +245,6 @@ Public Class PageItem
             chkTabStop.Visible = False
             Label4.Visible = False
             txtTabIndex.Visible = False
-            Label5.Visible = False
         Else
             chkTabStop.Checked = _PageItem.TabStop
             txtTabIndex.Text = _PageItem.TabIndex

@@ -22,7 +22,7 @@ Public Class Shape
 
 	Private Sub txtLineThickness_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtLineThickness.Validating
 		' Cancelling holds focus in the box until NotWithinRange accepts the text.
-		e.Cancel = NotWithinRange(sender, "Border Width", 0D, 10D, 0D)
+		e.Cancel = NotWithinRange(sender, "Line Thickness", 0D, 10D, 0D)
 	End Sub
 
 	Private Sub txtLineThickness_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtLineThickness.KeyPress

@@ -276,6 +276,11 @@ Namespace A429
             End Get
         End Property
 
+        ''' <summary>The SDI bits and their name, as the SDI lists show them.</summary>
+        Public Overrides Function ToString() As String
+            Return System.Convert.ToString(CInt(_SDI), 2).PadLeft(2, "0"c) & If(Name = "", "", " " & Name)
+        End Function
+
     End Class
 
     ''' <summary>The 256 labels of a channel, indexed by label number.</summary>
