@@ -4,7 +4,13 @@ Imports System.Xml
 Partial Public Class Package
 
     Public ReadOnly Functions As New DEVICE.FunctionCollection
-    Public ReadOnly PageGroups As New Display.PageGroupCollection
+    Private ReadOnly _PageGroups As New Display.PageGroupCollection(Me)
+
+    Public ReadOnly Property PageGroups() As Display.PageGroupCollection
+        Get
+            Return _PageGroups
+        End Get
+    End Property
 
     Private Sub ClearParts()
         Functions.Clear()
@@ -19,6 +25,7 @@ Partial Public Class Package
     Private Sub ReadParts(ByVal X As XmlElement)
         Functions.ReadXml(X, "Function", Function(E) Functions.Add(E.GetAttribute("Name"), CInt(E.GetAttribute("Index")), False))
         PageGroups.ReadXml(X, "PageGroup", Function(E) PageGroups.Add(E.GetAttribute("Name")))
+        PageGroups.Resolve()
     End Sub
 
 End Class
