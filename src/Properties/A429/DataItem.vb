@@ -809,7 +809,8 @@ Public Class DataItem
 
         'display and set drop down box
         'The datagrid appears not to repaint so deleting a row may leave the box hanging around
-        If trect.Y > 20 And grdTriggers.CurrentCell.ColumnNumber = 0 Then
+        ' The first row starts 19 pixels down under Mono, whose column header is lower.
+        If trect.Y > 15 And grdTriggers.CurrentCell.ColumnNumber = 0 Then
             btnDropDown.Visible = True
             btnDropDown.BringToFront()
             ' The comparison list is rebuilt each time the button is shown.

@@ -333,9 +333,9 @@ Namespace Properties.A429
 			' adds one row per data item in order.
 			i = _Label.DataItems(grdTransmitValues.CurrentCell.RowNumber)
 
-			' The button appears only for ENUMERATED or USER_DEFINED items whose cell top is more
-			' than 20 pixels down the grid.
-			If inbounds.Y > 20 And (i.ConversionType = Zeus_Hardware.CONVERSION_TYPE.ENUMERATED Or i.ConversionType = Zeus_Hardware.CONVERSION_TYPE.USER_DEFINED) Then
+			' The button appears only for ENUMERATED or USER_DEFINED items whose cell top is below
+			' the column header (the first row starts 19 pixels down under Mono).
+			If inbounds.Y > 15 And (i.ConversionType = Zeus_Hardware.CONVERSION_TYPE.ENUMERATED Or i.ConversionType = Zeus_Hardware.CONVERSION_TYPE.USER_DEFINED) Then
 				btnDropDown.Visible = True
 				btnDropDown.BringToFront()
 				lstDropDown.Tag = i.EnumText
