@@ -95,6 +95,15 @@ Namespace Properties.A429
 
 		End Sub
 
+		Private Sub SequenceItem_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
+
+			' Mono's grid shows no rows that were added before it had a handle (while loading), so
+			' it is bound again once the form is up.
+			grdTransmitValues.DataSource = Nothing
+			grdTransmitValues.DataSource = dvTransmitValues
+
+		End Sub
+
 		Private Sub tabProperty_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles tabProperty.SelectedIndexChanged
 
 			Select Case Me.tabProperty.SelectedIndex
