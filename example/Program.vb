@@ -68,8 +68,9 @@ Module Program
         Return If(Args.Length > Item AndAlso Args(Item) = "new", Properties.Base.EDIT_MODE.NEW, Properties.Base.EDIT_MODE.EDIT)
     End Function
 
+    ''' <summary>Saves the package on OK, and on leaving an edit that Apply may have changed.</summary>
     Private Sub ShowA429(ByVal Dialog As Properties.Base)
-        If Dialog.ShowDialog() = DialogResult.OK Then Hardware.Package.Save()
+        If Dialog.ShowDialog() = DialogResult.OK OrElse Dialog.EditMode <> Properties.Base.EDIT_MODE.NEW Then Hardware.Package.Save()
     End Sub
 
 End Module

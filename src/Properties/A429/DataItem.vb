@@ -635,7 +635,7 @@ Public Class DataItem
         Dim currentRow As DataRow
 
         ' Ends any edit on the current grid row before the rows are read.
-        grdEnumList.EndEdit(grdEnumList.TableStyles(0).GridColumnStyles(0), grdEnumList.CurrentCell.RowNumber, False)
+        grdEnumList.EndEdit(grdEnumList.TableStyles(0).GridColumnStyles(1), grdEnumList.CurrentCell.RowNumber, False)
 
         If Not dsEnumList Is Nothing Then
 

@@ -501,6 +501,9 @@ Namespace Properties.A429
 				Decoder.Decode(i.ConversionType, Output, CType("&H" & txtRaw.Text, Long))
 				dsTransmitValues.Tables("TransmitValue").Rows.Add(New String() {i.Name, Zeus_Hardware.Helper.GetConversionText(i.ConversionType), Output})
 			Next i
+			' Mono's grid keeps the rows it had before the table was refilled, so it is bound again.
+			grdTransmitValues.DataSource = Nothing
+			grdTransmitValues.DataSource = dvTransmitValues
 
 			' Mono's grid refuses a current cell before its handle exists (while loading); it then
 			' starts at the first row.
@@ -530,7 +533,7 @@ Namespace Properties.A429
 
 				rv = dsTransmitValues.Tables("TransmitValue").Select()
 				' Any pending cell edit is committed before the row's Value is read.
-				grdTransmitValues.EndEdit(grdTransmitValues.TableStyles(0).GridColumnStyles(1), RowNumber, False)
+				grdTransmitValues.EndEdit(grdTransmitValues.TableStyles(0).GridColumnStyles(2), RowNumber, False)
 				Value = rv(RowNumber).Item("Value")
 
 				With Decoder
