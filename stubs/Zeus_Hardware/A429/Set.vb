@@ -27,6 +27,11 @@ Namespace A429
             End Get
         End Property
 
+        ''' <summary>The name, or "Set n" while it has none.</summary>
+        Public Overrides Function ToString() As String
+            Return If(Name = "", "Set " & Number, Name)
+        End Function
+
         ''' <summary>Puts every transmit item back to its saved value.</summary>
         Public Sub RevertToSaveValues()
             For Each T As TransmitItem In TransmitItems
