@@ -1,6 +1,7 @@
 ' Plain simulated stand-in for the analyser hardware: HW finds one simulated device. Opening and
 ' closing it change its Status, Active makes it HW's ActiveDevice, and its counters count what it
-' really carries: nothing while it is idle.
+' really carries: nothing while it is idle. While it is open it carries the ARINC 429 words of each
+' Tx channel's active set to the Rx channel of the same number (A429/Run.vb), counting each.
 
 Namespace DEVICE
 
