@@ -200,6 +200,8 @@ Namespace Properties.A429
 
 		Private Sub grdTransmitValues_EnterPressed() Handles grdTransmitValues.EnterPressed
 
+			' A label with no data items leaves the grid empty: there is nothing to check.
+			If dvTransmitValues.Count = 0 Then Return
 			ValidateTransmitValue(grdTransmitValues.CurrentCell.RowNumber)
 
 			' Enter on the last row wraps to the first row.
