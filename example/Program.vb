@@ -209,8 +209,9 @@ Module Program
         Return PageGroup(Args).Pages(CInt(Args(3)) - 1)
     End Function
 
+    ''' <summary>Saves the package on OK, and on leaving an edit that Apply may have changed.</summary>
     Private Sub ShowA429(ByVal Dialog As Properties.Base)
-        If Dialog.ShowDialog() = DialogResult.OK Then Hardware.Package.Save()
+        If Dialog.ShowDialog() = DialogResult.OK OrElse Dialog.EditMode <> Properties.Base.EDIT_MODE.NEW Then Hardware.Package.Save()
     End Sub
 
 End Module

@@ -95,6 +95,15 @@ Namespace Properties.A429
 
 		End Sub
 
+		Private Sub SequenceItem_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
+
+			' Mono's grid shows no rows that were added before it had a handle (while loading), so
+			' it is bound again once the form is up.
+			grdTransmitValues.DataSource = Nothing
+			grdTransmitValues.DataSource = dvTransmitValues
+
+		End Sub
+
 		Private Sub tabProperty_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles tabProperty.SelectedIndexChanged
 
 			Select Case Me.tabProperty.SelectedIndex
@@ -191,6 +200,8 @@ Namespace Properties.A429
 
 		Private Sub grdTransmitValues_EnterPressed() Handles grdTransmitValues.EnterPressed
 
+			' A label with no data items leaves the grid empty: there is nothing to check.
+			If dvTransmitValues.Count = 0 Then Return
 			ValidateTransmitValue(grdTransmitValues.CurrentCell.RowNumber)
 
 			' Enter on the last row wraps to the first row.
@@ -333,9 +344,9 @@ Namespace Properties.A429
 			' adds one row per data item in order.
 			i = _Label.DataItems(grdTransmitValues.CurrentCell.RowNumber)
 
-			' The button appears only for ENUMERATED or USER_DEFINED items whose cell top is more
-			' than 20 pixels down the grid.
-			If inbounds.Y > 20 And (i.ConversionType = Zeus_Hardware.CONVERSION_TYPE.ENUMERATED Or i.ConversionType = Zeus_Hardware.CONVERSION_TYPE.USER_DEFINED) Then
+			' The button appears only for ENUMERATED or USER_DEFINED items whose cell top is below
+			' the column header (the first row starts 19 pixels down under Mono).
+			If inbounds.Y > 15 And (i.ConversionType = Zeus_Hardware.CONVERSION_TYPE.ENUMERATED Or i.ConversionType = Zeus_Hardware.CONVERSION_TYPE.USER_DEFINED) Then
 				btnDropDown.Visible = True
 				btnDropDown.BringToFront()
 				lstDropDown.Tag = i.EnumText
@@ -492,6 +503,9 @@ Namespace Properties.A429
 				Decoder.Decode(i.ConversionType, Output, CType("&H" & txtRaw.Text, Long))
 				dsTransmitValues.Tables("TransmitValue").Rows.Add(New String() {i.Name, Zeus_Hardware.Helper.GetConversionText(i.ConversionType), Output})
 			Next i
+			' Mono's grid keeps the rows it had before the table was refilled, so it is bound again.
+			grdTransmitValues.DataSource = Nothing
+			grdTransmitValues.DataSource = dvTransmitValues
 
 			' Mono's grid refuses a current cell before its handle exists (while loading); it then
 			' starts at the first row.
@@ -521,7 +535,7 @@ Namespace Properties.A429
 
 				rv = dsTransmitValues.Tables("TransmitValue").Select()
 				' Any pending cell edit is committed before the row's Value is read.
-				grdTransmitValues.EndEdit(grdTransmitValues.TableStyles(0).GridColumnStyles(1), RowNumber, False)
+				grdTransmitValues.EndEdit(grdTransmitValues.TableStyles(0).GridColumnStyles(2), RowNumber, False)
 				Value = rv(RowNumber).Item("Value")
 
 				With Decoder
