@@ -257,9 +257,9 @@ Namespace Properties.A717
                     pnlConversionProperties.Visible = False
 
                     DataItemEntry.SIGN = 0
-                    ' Fixed formats always start at bit 29 with a length set by the type. A type
+                    ' Fixed formats always start at bit 12 with a length set by the type. A type
                     ' not listed here keeps the previous length.
-                    DataItemEntry.MSB = 29
+                    DataItemEntry.MSB = 12
 
                     Data = cboConversionType.SelectedItem.Type
 
@@ -440,7 +440,8 @@ Namespace Properties.A717
 
         Private Sub txtSign_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtSign.Validating
 
-            e.Cancel = NotWithinRange(sender, "Sign Position", DataItemEntry.MinSIGNPosition, DataItemEntry.MaxSIGNPosition, _SIGNPOS_DEFAULT)
+            ' Mono validates every box as the form closes, disabled ones too: a disabled box holds no sign.
+            e.Cancel = txtSign.Enabled AndAlso NotWithinRange(sender, "Sign Position", DataItemEntry.MinSIGNPosition, DataItemEntry.MaxSIGNPosition, _SIGNPOS_DEFAULT)
 
             If e.Cancel = False Then
 

@@ -439,6 +439,7 @@ Public Class SequenceItem
 
         Me.ItemName = "<No Label Selected>"
         SetProperties()
+        cboSync.SelectedIndex = 0 : cboFunc.SelectedIndex = 0
 
     End Sub
 
