@@ -381,8 +381,11 @@ Public Class SequenceItem
             dsTransmitValues.Tables("TransmitValue").Rows.Add(New String() {DataItem.Name, Zeus_Hardware.Helper.GetConversionText(DataItem.ConversionType), Text})
         Next
 
+        ' Mono's DataGrid shows a first row added to an empty view only once its list is refreshed,
+        ' and takes no current cell before it has its window.
+        If grdTransmitValues.IsHandleCreated Then CType(BindingContext(dvTransmitValues), CurrencyManager).Refresh()
         ' Restores the cursor to the given row in the Value column after the rows are rebuilt.
-        If dsTransmitValues.Tables("TransmitValue").Rows.Count > 0 Then grdTransmitValues.CurrentCell = New DataGridCell(Row, 2)
+        If dsTransmitValues.Tables("TransmitValue").Rows.Count > 0 And grdTransmitValues.IsHandleCreated Then grdTransmitValues.CurrentCell = New DataGridCell(Row, 2)
 
     End Sub
 
