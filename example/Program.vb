@@ -22,10 +22,10 @@ Module Program
             Case "a429-dataitem" : ShowA429(New Properties.A429.DataItem(A429Mode(Args, 5), If(Args(5) = "new", A429Channel(Args).Labels(Library.OctalToDecimal(Args(4))).DataItems.Add(), A429Channel(Args).Labels(Library.OctalToDecimal(Args(4))).DataItems(CInt(Args(5))))))
             Case "a429-txset" : ShowA429(New Properties.A429.TxSet(A429Mode(Args, 3), If(Args(3) = "new", A429Tx(Args).Sets.Add("", 0), A429Tx(Args).Sets(CInt(Args(3)) - 1))))
             Case "a429-sequence" : ShowA429(New Properties.A429.SequenceItem(A429Mode(Args, 5), If(Args(5) = "new", A429Tx(Args).Sets(CInt(Args(3)) - 1).MinorCycles(CInt(Args(4)) - 1).SequenceItems.Add(), A429Tx(Args).Sets(CInt(Args(3)) - 1).MinorCycles(CInt(Args(4)) - 1).SequenceItems(CInt(Args(5)) - 1))))
-            Case "a717-channel" : ShowA429(New Properties.A717.Channel(A429Mode(Args, 3), A717Channel(Args)))
-            Case "a717-item" : ShowA429(New Properties.A717.DataItem(A429Mode(Args, 6), If(Args(6) = "new", A717Word(Args).DataItems.Add(), A717Word(Args).DataItems(CInt(Args(6)))), If(Args.Length > 7, 1, 0)))
-            Case "a717-txset" : ShowA429(New Properties.A717.TxSet(A429Mode(Args, 3), If(Args(3) = "new", A717Tx(Args).Sets.Add(""), A717Tx(Args).Sets(CInt(Args(3)) - 1))))
-            Case "a717-sequence" : ShowA429(New Properties.A717.SequenceItem(A429Mode(Args, 5), If(Args(5) = "new", A717Tx(Args).Sets(CInt(Args(3)) - 1).SubFrames(CInt(Args(4)) - 1).SequenceItems.Add(), A717Tx(Args).Sets(CInt(Args(3)) - 1).SubFrames(CInt(Args(4)) - 1).SequenceItems(CInt(Args(5)) - 1))))
+            Case "a717-channel" : A717Channel(Args) : ShowA429(New Properties.A717.Channel(A429Mode(Args, 3), A717Channel(Args)))
+            Case "a717-item" : A717Channel(Args) : ShowA429(New Properties.A717.DataItem(A429Mode(Args, 6), If(Args(6) = "new", A717Word(Args).DataItems.Add(), A717Word(Args).DataItems(CInt(Args(6)))), If(Args.Length > 7, 1, 0)))
+            Case "a717-txset" : A717Tx(Args) : ShowA429(New Properties.A717.TxSet(A429Mode(Args, 3), If(Args(3) = "new", A717Tx(Args).Sets.Add(""), A717Tx(Args).Sets(CInt(Args(3)) - 1))))
+            Case "a717-sequence" : A717Tx(Args) : ShowA429(New Properties.A717.SequenceItem(A429Mode(Args, 5), If(Args(5) = "new", A717Tx(Args).Sets(CInt(Args(3)) - 1).SubFrames(CInt(Args(4)) - 1).SequenceItems.Add(), A717Tx(Args).Sets(CInt(Args(3)) - 1).SubFrames(CInt(Args(4)) - 1).SequenceItems(CInt(Args(5)) - 1))))
             Case Else : Console.Error.WriteLine("Unknown command: " & Cmd) : Environment.ExitCode = 2
         End Select
     End Sub
@@ -73,7 +73,8 @@ Module Program
     End Function
 
     ' ARINC 717 commands, in the same way: a717-<dialog> <package> [rx|tx] <channel> ...; a missing
-    ' package is made with two ARINC 717 channels each way, each Tx channel with "Set 1".
+    ' package is made with two ARINC 717 channels each way, each Tx channel with "Set 1". The
+    ' package is opened first, before "run" starts the simulated device.
     Private Function A717Channel(ByVal Args() As String) As Zeus_Hardware.A717.BaseChannel
         If Not IO.File.Exists(Args(1)) Then
             Hardware.Package.[New]("Example")
