@@ -382,10 +382,10 @@ Public Class SequenceItem
         Next
 
         ' Mono's DataGrid shows a first row added to an empty view only once its list is refreshed,
-        ' which wants the grid's window (made here), and takes no current cell before it has one.
+        ' which wants the grid's window (made here; the current cell below wants it too).
         If grdTransmitValues.Handle <> IntPtr.Zero Then CType(BindingContext(dvTransmitValues), CurrencyManager).Refresh()
         ' Restores the cursor to the given row in the Value column after the rows are rebuilt.
-        If dsTransmitValues.Tables("TransmitValue").Rows.Count > 0 And grdTransmitValues.IsHandleCreated Then grdTransmitValues.CurrentCell = New DataGridCell(Row, 2)
+        If dsTransmitValues.Tables("TransmitValue").Rows.Count > 0 Then grdTransmitValues.CurrentCell = New DataGridCell(Row, 2)
 
     End Sub
 
