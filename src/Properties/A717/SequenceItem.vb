@@ -381,6 +381,9 @@ Public Class SequenceItem
             dsTransmitValues.Tables("TransmitValue").Rows.Add(New String() {DataItem.Name, Zeus_Hardware.Helper.GetConversionText(DataItem.ConversionType), Text})
         Next
 
+        ' Mono's DataGrid shows a first row added to an empty view only once its list is refreshed,
+        ' which wants the grid's window (made here; the current cell below wants it too).
+        If grdTransmitValues.Handle <> IntPtr.Zero Then CType(BindingContext(dvTransmitValues), CurrencyManager).Refresh()
         ' Restores the cursor to the given row in the Value column after the rows are rebuilt.
         If dsTransmitValues.Tables("TransmitValue").Rows.Count > 0 Then grdTransmitValues.CurrentCell = New DataGridCell(Row, 2)
 
@@ -439,6 +442,7 @@ Public Class SequenceItem
 
         Me.ItemName = "<No Label Selected>"
         SetProperties()
+        cboSync.SelectedIndex = 0 : cboFunc.SelectedIndex = 0
 
     End Sub
 
