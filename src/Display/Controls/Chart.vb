@@ -415,7 +415,7 @@ Public Class Chart
         Dim BoundSourceKey As String
         ' Prefixing the bound source index keeps names unique when two bound sources show the same
         ' data source. The axis and the channel share this key, and YAxisName links them by it.
-        BoundSourceKey = _PageItem.BoundSources.IndexOf(BoundSource).ToString & BoundSource.DataSource.ToString
+        BoundSourceKey = _PageItem.BoundSources.IndexOf(BoundSource).ToString & BoundSource.DataSource?.ToString
 
         If Not BoundSource.DataSource Is Nothing Then
             BoundSource.DataSource.GetRange(ValueMin, UnitsMin, ValueMax, UnitsMax, 0)
@@ -598,7 +598,7 @@ Public Class Chart
                 Me.GridStyle = .GridStyle
                 Me.AxisFont = .AxisFont
                 Me.XAxisSpan = .XAxisSpan
-                Me.XAxisReverse = .XAxisSpan
+                Me.XAxisReverse = .XAxisReverse
                 Me.Rotate = .Rotate
                 Me.LegendVisible = .LegendVisible
                 Me.MarkersVisible = .MarkersVisible

@@ -8,7 +8,7 @@ Namespace Display.Controls
     ''' Wraps an Iocomp Led that fills the control. It lights when the bound value is non-zero and
     ''' blinks if BlinkWhenActive is set.
     ''' </summary>
-    Public Class LED : Inherits Display.Base
+    Public Class LED : Inherits Base
 
         ' ******************************************************************************
         ' Public Properties
@@ -101,7 +101,7 @@ Namespace Display.Controls
                 .BackColor = Color.Transparent
                 .BorderWidth = 0
                 .Text = ""
-                ._ResizeAllowed = Display.RESIZE_TYPE.BOTH
+                ._ResizeAllowed = RESIZE_TYPE.BOTH
                 ._AcceptsRuntimeFocus = True
             End With
 
@@ -147,7 +147,7 @@ Namespace Display.Controls
                     End If
 
                     ' Set Error Flag
-                    If (.DataSource.Message.Parity = Zeus_Hardware.PARITY.ODD) And DisplayErrorFlag Then
+                    If (.DataSource.Message.Parity = Zeus_Hardware.PARITY.BAD) And DisplayErrorFlag Then
                         _ErrorFlag = True
                     Else
                         _ErrorFlag = False

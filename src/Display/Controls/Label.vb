@@ -9,7 +9,7 @@ Namespace Display.Controls
 
 #Region " Private Variables "
 
-    Private _EditTextBox As TextBox
+    Private _EditTextBox As Windows.Forms.TextBox
 
 #End Region
 
@@ -49,7 +49,7 @@ Namespace Display.Controls
     ''' alignment, then gives it focus.
     ''' </summary>
     Public Sub EditStart()
-      _EditTextBox = New TextBox()
+      _EditTextBox = New Windows.Forms.TextBox()
       Dim ColorTemp As Color
       With _EditTextBox
         .Font = Me.Font

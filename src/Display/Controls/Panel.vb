@@ -4,7 +4,7 @@ Namespace Display.Controls
     ''' A container for other display controls. It shows no data of its own and passes Clear on to
     ''' its children.
     ''' </summary>
-    Public Class Panel : Inherits Display.Base
+    Public Class Panel : Inherits Base
 
         ' ******************************************************************************
         ' Public constructor
@@ -19,7 +19,7 @@ Namespace Display.Controls
                 .BackColor = Color.Transparent
                 .BorderWidth = 1
                 .Text = ""
-                ._ResizeAllowed = Display.RESIZE_TYPE.BOTH
+                ._ResizeAllowed = RESIZE_TYPE.BOTH
                 ._AcceptsRuntimeFocus = False
             End With
         End Sub
@@ -30,7 +30,7 @@ Namespace Display.Controls
         Public Overrides Sub Clear()
             ' Every child must derive from Display.Base, because For Each casts each one to that
             ' type.
-            For Each SubControl As Display.Base In Controls
+            For Each SubControl As Base In Controls
                 SubControl.Clear()
             Next
         End Sub

@@ -4,22 +4,22 @@ Namespace Display.Controls
     ''' Draws a static image in one of five size modes with optional text. It binds no data, so
     ''' Clear, RefreshValue and Resized do nothing.
     ''' </summary>
-    Public Class Picture : Inherits Display.Base
+    Public Class Picture : Inherits Base
 
         ' ******************************************************************************
         ' Public Properties
         ' ******************************************************************************
-        Public Overrides ReadOnly Property ResizeAllowed As Display.RESIZE_TYPE
+        Public Overrides ReadOnly Property ResizeAllowed As RESIZE_TYPE
             Get
                 If Not _PageItem Is Nothing Then
                     ' In AUTO_SIZE the size follows the image, so the user may not resize it.
                     If CType(_PageItem, Zeus_Hardware.Display.PageItem.Picture).SizeMode = Zeus_Hardware.Display.PageItem.Picture.SIZE_MODE.AUTO_SIZE Then
-                        Return Display.RESIZE_TYPE.NONE
+                        Return RESIZE_TYPE.NONE
                     Else
-                        Return Display.RESIZE_TYPE.BOTH
+                        Return RESIZE_TYPE.BOTH
                     End If
                 Else
-                    Return Display.RESIZE_TYPE.BOTH
+                    Return RESIZE_TYPE.BOTH
                 End If
             End Get
         End Property
@@ -114,7 +114,7 @@ Namespace Display.Controls
                         Case Zeus_Hardware.Display.PageItem.Picture.SIZE_MODE.CENTER_IMAGE
                             ' Centred in the client area and offset by the border, e.g. a 50 x 50
                             ' image in 200 x 100 with a 1 px border lands at (76, 26).
-                            .DrawImage(_Image, (_ClientRect.Width / 2) - (_Image.Width / 2) + BorderWidth, (_ClientRect.Height / 2) - (_Image.Height / 2) + BorderWidth)
+                            .DrawImage(_Image, (_ClientRect.Width \ 2) - (_Image.Width \ 2) + BorderWidth, (_ClientRect.Height \ 2) - (_Image.Height \ 2) + BorderWidth)
 
                         Case Zeus_Hardware.Display.PageItem.Picture.SIZE_MODE.AUTO_SIZE
                             ' The control takes the image size plus the border on each side, e.g.

@@ -7,7 +7,7 @@ Namespace Display.Controls
     ''' Draws a circle, rounded rectangle or line with optional text. It binds no data, so Clear,
     ''' RefreshValue and Resized do nothing.
     ''' </summary>
-    Public Class Shape : Inherits Display.Base
+    Public Class Shape : Inherits Base
 
         ''' <summary>
         ''' The Type setter stores PageItem.Shape.SHAPE_TYPE values in a field of this enum by
@@ -25,21 +25,21 @@ Namespace Display.Controls
         ' ******************************************************************************
         ' Public properties
         ' ******************************************************************************
-        Public Overrides ReadOnly Property ResizeAllowed As Display.RESIZE_TYPE
+        Public Overrides ReadOnly Property ResizeAllowed As RESIZE_TYPE
             Get
                 ' Lines stretch only along their length. This reads the page item's type, not
                 ' _Type; with no page item both directions are allowed.
                 If Not _PageItem Is Nothing Then
                     Select Case CType(_PageItem, Zeus_Hardware.Display.PageItem.Shape).Type
                         Case Zeus_Hardware.Display.PageItem.Shape.SHAPE_TYPE.HORIZONTAL_LINE
-                            Return Display.RESIZE_TYPE.HORIZONTAL
+                            Return RESIZE_TYPE.HORIZONTAL
                         Case Zeus_Hardware.Display.PageItem.Shape.SHAPE_TYPE.VERTICAL_LINE
-                            Return Display.RESIZE_TYPE.VERTICAL
+                            Return RESIZE_TYPE.VERTICAL
                         Case Else
-                            Return Display.RESIZE_TYPE.BOTH
+                            Return RESIZE_TYPE.BOTH
                     End Select
                 Else
-                    Return Display.RESIZE_TYPE.BOTH
+                    Return RESIZE_TYPE.BOTH
                 End If
             End Get
         End Property
@@ -101,7 +101,7 @@ Namespace Display.Controls
                 .BackColor = Color.Transparent
                 .BorderWidth = 0
                 .Text = ""
-                ._ResizeAllowed = Display.RESIZE_TYPE.BOTH
+                ._ResizeAllowed = RESIZE_TYPE.BOTH
                 ._AcceptsRuntimeFocus = False
             End With
         End Sub

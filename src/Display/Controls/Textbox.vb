@@ -10,7 +10,7 @@ Namespace Display.Controls
     ''' the page item's formatting rules and fades the text while the data is old.
     ''' </summary>
     Public Class TextBox
-        Inherits Display.Base
+        Inherits Base
 
         ' ******************************************************************************
         ' Public Properties
@@ -49,7 +49,7 @@ Namespace Display.Controls
                 .BorderWidth = 1
                 ' The height is derived from the font by RecalcHeight, so only the width may be
                 ' changed.
-                ._ResizeAllowed = Display.RESIZE_TYPE.HORIZONTAL
+                ._ResizeAllowed = RESIZE_TYPE.HORIZONTAL
                 ._AcceptsRuntimeFocus = True
             End With
 
@@ -101,7 +101,7 @@ Namespace Display.Controls
                         If .DataSource.IsFormatableType(.DataSourceFormat) Then
                             ' GET USER FORMATTED DATA
                             Select Case True
-                                Case TypeOf .DataSource.Message Is Label
+                                Case TypeOf .DataSource.Message Is A429.Label
                                     SignBit = 8
                                     NumBits = 32
                                 Case TypeOf .DataSource.Message Is Word
@@ -132,7 +132,7 @@ Namespace Display.Controls
                         End If
 
                         ' Set Error Flag
-                        If (.DataSource.Message.Parity = Zeus_Hardware.PARITY.ODD) And DisplayErrorFlag Then
+                        If (.DataSource.Message.Parity = Zeus_Hardware.PARITY.BAD) And DisplayErrorFlag Then
                             _ErrorFlag = True
                         Else
                             _ErrorFlag = False
