@@ -40,6 +40,7 @@ Module Program
             Case "page" : ShowA429(New Properties.Display.Page(A429Mode(Args, 3), If(Args(3) = "new", PageGroup(Args).Pages.Add("", ""), PageGroup(Args).Pages(CInt(Args(3)) - 1)), , Reg))
             Case "page-item" : ShowA429(New Properties.Display.PageItem(A429Mode(Args, 4), If(Args(4) = "new", Page(Args).PageItems.Add([Enum].Parse(GetType(Zeus_Hardware.Display.CONTROL_TYPE), Args(5), True), ""), Page(Args).PageItems(CInt(Args(4)) - 1))))
             Case "action" : If New Properties.Display.Action(If(Args(5) = "new", Properties.EDIT_MODE.NEW, Properties.EDIT_MODE.EDIT), Page(Args).PageItems(CInt(Args(4)) - 1), If(Args(5) = "new", Nothing, CType(Page(Args).PageItems(CInt(Args(4)) - 1), Zeus_Hardware.Display.PageItem.Button).Actions(CInt(Args(5)) - 1))).ShowDialog() = DialogResult.OK Then Hardware.Package.Save()
+            Case "show-page" : Call New PageWindow(Page(Args), Args.Length > 4 AndAlso Args(4) = "design", Reg).ShowDialog()
             Case Else : Console.Error.WriteLine("Unknown command: " & Cmd) : Environment.ExitCode = 2
         End Select
     End Sub
