@@ -160,6 +160,9 @@ Public Class PageWindow
         If Selection.Contains(sender) Then Exit Sub
         Selection.Add(sender, (ModifierKeys And Keys.Control) = 0)
         For Each S As Selector In Selection.Selectors
+            ' Mono draws a frame's hole as the page's background, so each frame goes just under its
+            ' control, which then shows inside it.
+            If S.Control.Parent Is Me Then S.BringToFront() : Controls.SetChildIndex(S, Controls.GetChildIndex(S.Control))
             If S.Control Is sender Then S.Selector_MouseDown(sender, e)
         Next
     End Sub

@@ -516,7 +516,7 @@ On Error Resume Next
                     End If
 
                     Me._Moving = True
-                    Me._MoveRect.Location = Me.CheckMoveLocation(_Control.PointToScreen(New Point(e.X - Me._MoveXOffset, e.Y - Me._MoveYOffset)))
+                    Me._MoveRect.Location = Me.CheckMoveLocation(Me.PointToScreen(New Point(e.X - Me._MoveXOffset, e.Y - Me._MoveYOffset)))
 
                     ControlPaint.DrawReversibleFrame(_MoveRect, Color.Black, System.Windows.Forms.FrameStyle.Dashed)
 
