@@ -88,6 +88,7 @@ Public Class PageWindow
             Case HD.CONTROL_TYPE.TEXTBOX : C = New DC.TextBox
             Case HD.CONTROL_TYPE.CHART : C = New DC.Chart
             Case HD.CONTROL_TYPE.LED : C = New DC.LED
+            Case HD.CONTROL_TYPE.PANEL : C = New DC.Panel
             Case Else : C = New DC.Label
         End Select
         C.Location = I.Location : C.Size = I.Size

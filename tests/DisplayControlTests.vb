@@ -211,7 +211,7 @@ Public Class DisplayControlTests
     Public Sub PanelClearsItsControls()
         Dim P As HD.Page = NewPage()
         Using Page As New TestPage
-            Dim Panel As DC.Panel = Page.Place(New DC.Panel, P.PageItems.Add(HD.CONTROL_TYPE.LABEL, ""))
+            Dim Panel As DC.Panel = Page.Place(New DC.Panel, P.PageItems.Add(HD.CONTROL_TYPE.PANEL, ""))
             Dim T As New DC.TextBox With {.Caption = "1500"}
             Panel.Controls.Add(T)
             Panel.Clear()

@@ -12,6 +12,8 @@ Namespace Display
         TEXTBOX
         CHART
         LED
+        ''' <summary>A container: the items whose Parent it is are drawn inside it.</summary>
+        PANEL
     End Enum
 
     ''' <summary>The kinds of action a button runs, in the order the action dialog lists them.</summary>

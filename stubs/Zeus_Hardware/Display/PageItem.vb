@@ -22,6 +22,7 @@ Namespace Display
                 Case CONTROL_TYPE.TEXTBOX : I = New PageItem.Textbox
                 Case CONTROL_TYPE.CHART : I = New PageItem.Chart
                 Case CONTROL_TYPE.LED : I = New PageItem.LED
+                Case CONTROL_TYPE.PANEL : I = New PageItem.Panel
                 Case Else : I = New PageItem.Label
             End Select
             I.Name = Name
@@ -143,6 +144,7 @@ Namespace Display.PageItem
         Public ReadOnly Formats As New List(Of Format)
         Public ReadOnly BoundSources As BoundSourceCollection
         Private ReadOnly _Refs As New List(Of String())
+        Private _ParentNumber As Integer
 
         Protected Sub New(Optional ByVal MaxSources As Integer = 1)
             BoundSources = New BoundSourceCollection(MaxSources)
@@ -197,6 +199,7 @@ Namespace Display.PageItem
             X.SetAttribute("Visible", Visible)
             X.SetAttribute("Locked", Locked)
             X.SetAttribute("FormattingEnabled", FormattingEnabled)
+            If Parent IsNot Nothing Then X.SetAttribute("Parent", Parent.Number)
             For Each B As BoundSource In BoundSources
                 If B.DataSource Is Nothing Then Continue For
                 Dim E As XmlElement = X.OwnerDocument.CreateElement("BoundSource")
@@ -233,6 +236,7 @@ Namespace Display.PageItem
             Visible = CBool(X.GetAttribute("Visible"))
             Locked = CBool(X.GetAttribute("Locked"))
             FormattingEnabled = CBool(X.GetAttribute("FormattingEnabled"))
+            _ParentNumber = CInt(Val(X.GetAttribute("Parent")))
             For Each E As XmlElement In X.SelectNodes("BoundSource")
                 _Refs.Add({E.GetAttribute("Source"), E.GetAttribute("Format"), E.GetAttribute("Active")})
             Next
@@ -246,6 +250,7 @@ Namespace Display.PageItem
         ''' <summary>Binds the sources the package file names, once the channels are read; a source
         ''' no longer in the package is dropped.</summary>
         Friend Overridable Sub Resolve()
+            If _ParentNumber > 0 Then Parent = Page.PageItems(_ParentNumber - 1)
             For Each R() As String In _Refs
                 Dim DS As Data.BaseDataSource = Data.BaseDataSource.Find(Page.PageGroup.HW, R(0))
                 If DS Is Nothing Then Continue For
@@ -264,6 +269,18 @@ Namespace Display.PageItem
         Public Overrides ReadOnly Property ControlType() As CONTROL_TYPE
             Get
                 Return CONTROL_TYPE.LABEL
+            End Get
+        End Property
+
+    End Class
+
+    ''' <summary>A container of other items (those whose Parent it is).</summary>
+    Public Class Panel
+        Inherits Base
+
+        Public Overrides ReadOnly Property ControlType() As CONTROL_TYPE
+            Get
+                Return CONTROL_TYPE.PANEL
             End Get
         End Property
 
