@@ -181,7 +181,7 @@ Public Class DisplayControlTests
         Dim P As HD.Page = NewPage()
         Dim Item As HD.PageItem.Chart = P.PageItems.Add(HD.CONTROL_TYPE.CHART, "Chart")
         Item.Size = New Size(400, 300) : Item.XAxisSpan = 5000
-        Item.BoundSources.Add(Source(&O203), 0) : Item.BoundSources.Add(Source(&O270), 0)
+        Item.BoundSources.Add(Source(&O203), 0) : Item.BoundSources.Add(Source(&O270), 0) : Item.BoundSources.Add(Nothing, 0)
         Using Page As New TestPage
             Dim C As DC.Chart = Page.Place(New DC.Chart, Item)
             Dim Plot As Iocomp.Instrumentation.Plotting.Plot = C.Controls(0)
