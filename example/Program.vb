@@ -12,7 +12,8 @@ Module Program
         ' Mono's registry starts empty; on Windows the system makes HKCU\SOFTWARE.
         Microsoft.Win32.Registry.CurrentUser.CreateSubKey("SOFTWARE").Close()
         Reg = New Zeus("3.0", Environment.GetFolderPath(Environment.SpecialFolder.UserProfile) & "\Zeus", Application.StartupPath)
-        Hardware = New HW()
+        If Hardware Is Nothing Then Hardware = New HW()
+        Hardware.LogPath = Reg.LogPath : Hardware.Logging = Hardware.Logging Or Reg.LoggingEnabledOnStartup
         Dim Cmd As String = If(Args.Length > 0, Args(0).ToLower(), "")
         Select Case Cmd
             Case "" : Start()
@@ -36,8 +37,21 @@ Module Program
             Case "m1553-dataitem" : ShowA429(New Properties.M1553.DataItem(A429Mode(Args, 6), If(Args(6) = "new", M1553Message(Args).DataItems.Add(), M1553Message(Args).DataItems(CInt(Args(6)))), If(Args.Length > 7 AndAlso Args(7) = "run", Properties.M1553.DataItem.TAB_PAGES.STATISTICS, 0)))
             Case "m1553-bcset" : ShowA429(New Properties.M1553.BCSet(A429Mode(Args, 3), If(Args(3) = "new", M1553Channel(Args).BusController.Sets.Add("", 0), M1553Channel(Args).BusController.Sets(CInt(Args(3)) - 1))))
             Case "m1553-sequence" : ShowA429(New Properties.M1553.BCSequenceItem(A429Mode(Args, 5), If(Args(5) = "new", M1553Channel(Args).BusController.Sets(CInt(Args(3)) - 1).MinorCycles(CInt(Args(4)) - 1).SequenceItems.Add(), M1553Channel(Args).BusController.Sets(CInt(Args(3)) - 1).MinorCycles(CInt(Args(4)) - 1).SequenceItems(CInt(Args(5)) - 1))))
+            Case "playback" : PlayLog(Args)
+            Case "analysis" : Call New LogAnalysis(Reg, If(Args.Length > 1, Args(1), ""), If(Args.Length > 2, Args(2), "")).ShowDialog() : Reg.Save()
             Case Else : Console.Error.WriteLine("Unknown command: " & Cmd) : Environment.ExitCode = 2
         End Select
+        Hardware.Logging = False
+    End Sub
+
+    ''' <summary>Shows Playback on the log file and keeps its settings. After OK, the arguments after
+    ''' the log file, if any, are a command run on the same hardware, whose statistics then show the
+    ''' values played back (e.g. playback my.log a429-label my.zpa tx 1 203 run).</summary>
+    Private Sub PlayLog(ByVal Args() As String)
+        Dim P As New Playback(Hardware, Reg, If(Args.Length > 1, Args(1), ""))
+        Dim OK As Boolean = P.ShowDialog() = DialogResult.OK AndAlso P.LogFile.Active
+        Reg.Save()
+        If OK AndAlso Args.Length > 2 Then Main(Args.Skip(2).ToArray())
     End Sub
 
     Private Sub Start()

@@ -66,10 +66,7 @@ Partial Public Class Processing
                 lblProcess.Text = "Converting... (" & CStr(Param) & "%, " & Helper.ConvertMilliseconds(_LogFile.CurrentTime) & ")"
             Case ACTION_EVENT.LOG_DONE
                 Select Case Param
-                    ' VB cases do not fall through: CONV_COMPLETE only closes the form, and the
-                    ' fill to 100 and opening the output happen only for CONV_STOP.
-                    Case LOGFILE_PARAM.CONV_COMPLETE
-                    Case LOGFILE_PARAM.CONV_STOP
+                    Case LOGFILE_PARAM.CONV_COMPLETE, LOGFILE_PARAM.CONV_STOP
                         pgbProcess.Value = 100
                         If chkOpenOutput.Checked = True Then
                             Dim MyProcess As New Process
@@ -79,13 +76,13 @@ Partial Public Class Processing
                             Try
                                 MyProcess.Start()
                             Catch
-                                MsgBox("Error opening output file. Cannot find associated XML viewer...", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Error Opening Output File")
+                                MsgBox("Error opening output file. Cannot find associated XML viewer...", MsgBoxStyle.Critical Or MsgBoxStyle.OkOnly, "Error Opening Output File")
                             End Try
                         End If
                     Case Else
-                        If Param <> LOGFILE_PARAM.CONV_ERROR Then 'Already closed when stopped, dont repeat message
+                        If Param = LOGFILE_PARAM.CONV_ERROR Then
                            
-                            MsgBox("An error occured processing the log file (" & _XMLFileName & "). Please check that the specified file names and locations are correct.", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Error Processing Log File")
+                            MsgBox("An error occured processing the log file (" & _XMLFileName & "). Please check that the specified file names and locations are correct.", MsgBoxStyle.Critical Or MsgBoxStyle.OkOnly, "Error Processing Log File")
                         End If
                 End Select
 

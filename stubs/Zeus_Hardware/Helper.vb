@@ -77,4 +77,10 @@ Public Class Helper
         Return Names(Type)
     End Function
 
+    ''' <summary>A duration in ms as "hh:mm:ss.fff".</summary>
+    Public Shared Function ConvertMilliseconds(ByVal Milliseconds As Long) As String
+        Dim T As TimeSpan = TimeSpan.FromMilliseconds(Milliseconds)
+        Return Format(Math.Floor(T.TotalHours), "00") & T.ToString("\:mm\:ss\.fff")
+    End Function
+
 End Class

@@ -194,6 +194,16 @@ Namespace A429
             End Get
         End Property
 
+        ''' <summary>The Filter's tick: False leaves this label out of log conversion and playback.</summary>
+        Public Property Refreshable() As Boolean
+            Get
+                Return Channel.HW.Refreshable("A429," & Flow.ToString & Channel.Number & "," & Octal)
+            End Get
+            Set(ByVal Value As Boolean)
+                Channel.HW.Refreshable("A429," & Flow.ToString & Channel.Number & "," & Octal) = Value
+            End Set
+        End Property
+
         Friend Overrides Sub Carry(ByVal Word As UInt32, ByVal Time As Double, ByVal Speed As BUS_SPEED)
             MyBase.Carry(Word, Time, Speed)
             SDILabels((Word >> 8) And 3UI).Carry(Word, Time, Speed)

@@ -27,6 +27,8 @@ Partial Public Class HW
                     If T Is Nothing Then Continue For
                     T.Label.Carry(T.Raw, At, Tx.BusSpeed)
                     If Rx IsNot Nothing Then Rx.Labels(T.Label.Number).Carry(T.Raw, At, Tx.BusSpeed)
+                    Record(At, BUS_TYPE.A429, Tx, T.Label.Octal, Hex(T.Raw).PadLeft(8, "0"c))
+                    If Rx IsNot Nothing Then Record(At, BUS_TYPE.A429, Rx, T.Label.Octal, Hex(T.Raw).PadLeft(8, "0"c))
                     If ActiveDevice IsNot Nothing Then ActiveDevice._MessageCount += 1
                     At += (32 + S.InterwordGap) / Tx.BitRate
                 Next

@@ -41,10 +41,12 @@ Partial Public Class HW
                     If Steps.TryGetValue(W, Q) Then Raw = Q.TransmitItem.Raw
                 End If
                 W.Carry(Raw, NextTime, A717.SYNC_FOM.IN_SYNC)
+                Record(NextTime, BUS_TYPE.A717, Tx, F + 1, I + 1, Hex(Raw And &HFFFS).PadLeft(3, "0"c))
                 If Rx IsNot Nothing Then
                     If I = 0 Then Rx.InSync(F) = (Raw = Rx.BarkerCode(F))
                     If Rx.InSync(F) OrElse Not Rx.SyncPolicy OrElse I = 0 Then
                         Rx.SubFrames(F).Words(I).Carry(Raw, NextTime, If(Rx.InSync(F), A717.SYNC_FOM.IN_SYNC, A717.SYNC_FOM.NO_SYNC))
+                        Record(NextTime, BUS_TYPE.A717, Rx, F + 1, I + 1, Hex(Raw And &HFFFS).PadLeft(3, "0"c))
                     End If
                 End If
                 If Q IsNot Nothing AndAlso Q.FunctionRef = 1 Then Q.TransmitItem.SetValue(Raw + 1S And &HFFFS)

@@ -161,6 +161,16 @@ Namespace A717
             End Get
         End Property
 
+        ''' <summary>The Filter's tick: False leaves this word out of log conversion and playback.</summary>
+        Public Property Refreshable() As Boolean
+            Get
+                Return Channel.HW.Refreshable("A717," & Flow.ToString & Channel.Number & "," & (SubFrame.Number + 1) & "," & Number)
+            End Get
+            Set(ByVal Value As Boolean)
+                Channel.HW.Refreshable("A717," & Flow.ToString & Channel.Number & "," & (SubFrame.Number + 1) & "," & Number) = Value
+            End Set
+        End Property
+
         ''' <summary>Records a word carried at device time Time (ms).</summary>
         Friend Sub Carry(ByVal Raw As Short, ByVal Time As Double, ByVal FOM As SYNC_FOM)
             If _Count > 0 Then _Interval = Time - _Time

@@ -45,6 +45,16 @@ Namespace M1553
             _ActiveSet = SetNumber
         End Sub
 
+        ''' <summary>The Filter's tick: False leaves this RT out of log conversion and playback.</summary>
+        Public Property Refreshable() As Boolean
+            Get
+                Return Channel.HW.Refreshable("M1553," & Channel.Number & "," & Number)
+            End Get
+            Set(ByVal Value As Boolean)
+                Channel.HW.Refreshable("M1553," & Channel.Number & "," & Number) = Value
+            End Set
+        End Property
+
         ''' <summary>True when the emulated RT listens on that bus.</summary>
         Friend Function Answers(ByVal Bus As BUS_HALF) As Boolean
             Return Emulated AndAlso Channel.AllowRTEmulation AndAlso (EmulatedBusHalf = EMULATED_BUS_HALF.BOTH OrElse CInt(EmulatedBusHalf) = CInt(Bus) + 1)

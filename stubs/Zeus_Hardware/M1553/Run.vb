@@ -28,6 +28,7 @@ Partial Public Class HW
                 For Each Step1 As BusController.SequenceItem In S.MinorCycles(Cycle Mod S.MinorCycles.Count).SequenceItems
                     If Step1.TransmitItem Is Nothing Then Continue For
                     Transfer(Step1.TransmitItem, Step1.Bus, At)
+                    Record(At, If(Step1.TransmitItem.Source, Step1.TransmitItem.Destination), Step1.Bus)
                     If ActiveDevice IsNot Nothing Then ActiveDevice._MessageCount += 1
                     At += (Step1.TransmitItem.Duration + S.IntermessageGap) / 1000
                 Next
