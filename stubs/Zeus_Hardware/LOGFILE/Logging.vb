@@ -53,7 +53,7 @@ Partial Public Class HW
                 If Value = Logging Then Exit Property
                 If Value Then
                     Dim D As DEVICE.Device = ActiveDevice
-                    _LogWriter = New IO.StreamWriter(IO.Path.Combine(LogPath, "Log " & Now.ToString("yyyyMMdd-HHmmss") & ".log"))
+                    _LogWriter = New IO.StreamWriter(LogPath & "\Log " & Now.ToString("yyyyMMdd-HHmmss") & ".log")
                     _LogWriter.WriteLine(LOGFILE.LogFile.Signature)
                     _LogWriter.WriteLine("Device," & If(D Is Nothing, "", D.Serial))
                     _LogWriter.WriteLine("Created," & Now.ToString("s"))
@@ -75,7 +75,7 @@ Partial Public Class HW
         If _LogStart < 0 Then _LogStart = At
         _LogEnd = Math.Max(_LogEnd, At - _LogStart)
         Dim Name As String = If(TypeOf C Is M1553.Channel, "", If(C.GetType.Name.StartsWith("Tx"), "TX", "RX")) & C.Number
-        _LogWriter.WriteLine((At - _LogStart).ToString("0.000", CultureInfo.InvariantCulture) & "," & Bus.ToString & "," & Name & "," & String.Join(",", Fields))
+        _LogWriter.WriteLine((At - _LogStart).ToString("0.000", CultureInfo.InvariantCulture) & "," & {"A429", "A717", "M1553"}(Bus) & "," & Name & "," & String.Join(",", Fields))
     End Sub
 
     ''' <summary>Records the transfer of a 1553 message: RT, type, sub-address or mode code, bus,
