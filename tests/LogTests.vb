@@ -104,7 +104,8 @@ Public Class LogTests
         Assert.Equal(0, X.SelectNodes("//Message[@Bus='M1553']").Count)
         X = Convert(H, L, CV_TYPE.CV_TYPE_ALL, CV_PARAMS.CV_MODE_CODES)
         Assert.Equal("MODE", X.SelectSingleNode("//Message[@Bus='M1553']/@Type").Value)
-        X = Convert(H, L, CV_TYPE.CV_TYPE_ALL, CV_PARAMS.CV_MODE_CODES Or CV_PARAMS.CV_MALFORMED_DATA)
+        H.M1553_Channels.Add("", True)
+        X = Convert(H, L, CV_TYPE.CV_TYPE_ALL, CV_PARAMS.CV_MODE_CODES Or CV_PARAMS.CV_MALFORMED_DATA Or CV_PARAMS.CV_PACKAGE_DEFINITION)
         Assert.Equal(2, X.SelectNodes("//Message[@Bus='M1553']").Count)
     End Sub
 

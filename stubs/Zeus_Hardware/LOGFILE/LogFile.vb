@@ -336,7 +336,7 @@ Namespace LOGFILE
         Private Function Channel(ByVal Bus As String, ByVal Name As String) As Zeus_Hardware.Channel
             Dim N As Integer = CInt(Name.TrimStart("TXR".ToCharArray)) - 1
             Dim L As System.Collections.IList = _HW.M1553_Channels.List
-            Select Case Bus & Name.Substring(0, 2)
+            Select Case Bus & Left(Name, 2)
                 Case "A429TX" : L = _HW.A429_TxChannels.List
                 Case "A429RX" : L = _HW.A429_RxChannels.List
                 Case "A717TX" : L = _HW.A717_TxChannels.List
@@ -381,17 +381,25 @@ Namespace LOGFILE
                 If _Player Is Nothing Then Exit Sub
                 _PlayTime += PB_Rate
                 SyncLock _HW
-                    _HW._A429Time = _PlayTime : _HW._A717Time = _PlayTime : _HW._M1553Time = _PlayTime
-                    Do
-                        If _PlayLine Is Nothing Then
-                            If Not Source.MoveNext Then _Player.Dispose() : _Player = Nothing : _PlayReader.Close() : Exit Sub
-                            _PlayLine = Source.Current
-                        End If
-                        Dim T As Double = Double.Parse(_PlayLine(0), CultureInfo.InvariantCulture)
-                        If T > _PlayTime Then Exit Do
-                        Play(_PlayLine, T)
-                        _PlayLine = Nothing
-                    Loop
+                    ' Words are carried at the device's time when it runs, else at the log's time.
+                    Dim Clock As Double = _PlayTime, D As DEVICE.Device = _HW.ActiveDevice
+                    If D IsNot Nothing AndAlso D.Status = DEVICE.DEVICE_STATUS.Opened Then Clock = D.TimeTickCount
+                    If Clock = _PlayTime Then _HW._A429Time = Clock : _HW._A717Time = Clock : _HW._M1553Time = Clock
+                    Try
+                        Do
+                            If _PlayLine Is Nothing Then
+                                If Not Source.MoveNext Then Exit Do
+                                _PlayLine = Source.Current
+                            End If
+                            Dim T As Double = Double.Parse(_PlayLine(0), CultureInfo.InvariantCulture)
+                            If T > _PlayTime Then Exit Sub
+                            Play(_PlayLine, T - _PlayTime + Clock)
+                            _PlayLine = Nothing
+                        Loop
+                    Catch
+                    End Try
+                    ' The end of the file or window, or a record that is not a log's, ends the playback.
+                    _Player.Dispose() : _Player = Nothing : _PlayReader.Close()
                 End SyncLock
             End SyncLock
         End Sub

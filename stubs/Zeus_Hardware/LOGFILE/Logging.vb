@@ -25,6 +25,8 @@ Partial Public Class HW
     Private _LogWriter As IO.StreamWriter
     Private _LogStart As Double = -1
     Private _LogEnd As Double
+    Private _LogCreated As Date
+    Private _Logging As Boolean
     ''' <summary>The folder new log files go to.</summary>
     Public LogPath As String = ""
 
@@ -43,23 +45,19 @@ Partial Public Class HW
     End Property
 
     ''' <summary>True while words are written to a log file: setting it starts a new file under
-    ''' LogPath ("Log yyyyMMdd-HHmmss.log"), False ends it.</summary>
+    ''' LogPath ("Log yyyyMMdd-HHmmss.log", made with the first word), False ends it.</summary>
     Public Property Logging() As Boolean
         Get
-            Return _LogWriter IsNot Nothing
+            Return _Logging
         End Get
         Set(ByVal Value As Boolean)
             SyncLock Me
-                If Value = Logging Then Exit Property
+                If Value = _Logging Then Exit Property
+                _Logging = Value
                 If Value Then
-                    Dim D As DEVICE.Device = ActiveDevice
-                    _LogWriter = New IO.StreamWriter(LogPath & "\Log " & Now.ToString("yyyyMMdd-HHmmss") & ".log")
-                    _LogWriter.WriteLine(LOGFILE.LogFile.Signature)
-                    _LogWriter.WriteLine("Device," & If(D Is Nothing, "", D.Serial))
-                    _LogWriter.WriteLine("Created," & Now.ToString("s"))
-                    _LogWriter.WriteLine("Channels," & M1553_Channels.Count & "," & A429_RxChannels.Count & "," & A429_TxChannels.Count & "," & A717_RxChannels.Count & "," & A717_TxChannels.Count)
+                    _LogCreated = Now
                     _LogStart = -1 : _LogEnd = 0
-                Else
+                ElseIf _LogWriter IsNot Nothing Then
                     _LogWriter.WriteLine("END," & Math.Round(_LogEnd).ToString(CultureInfo.InvariantCulture))
                     _LogWriter.Close()
                     _LogWriter = Nothing
@@ -71,17 +69,27 @@ Partial Public Class HW
     ''' <summary>Writes one word carried at device time At: "time,bus,channel,..." (time in ms from
     ''' the first word logged).</summary>
     Friend Sub Record(ByVal At As Double, ByVal Bus As BUS_TYPE, ByVal C As Channel, ByVal ParamArray Fields() As Object)
-        If _LogWriter Is Nothing Then Exit Sub
-        If _LogStart < 0 Then _LogStart = At
+        If Not _Logging Then Exit Sub
+        If _LogStart < 0 Then _LogStart = At : WriteLogHeader()
         _LogEnd = Math.Max(_LogEnd, At - _LogStart)
         Dim Name As String = If(TypeOf C Is M1553.Channel, "", If(C.GetType.Name.StartsWith("Tx"), "TX", "RX")) & C.Number
         _LogWriter.WriteLine((At - _LogStart).ToString("0.000", CultureInfo.InvariantCulture) & "," & {"A429", "A717", "M1553"}(Bus) & "," & Name & "," & String.Join(",", Fields))
     End Sub
 
+    ''' <summary>The header, written with the first word: the channels are those of the package then.</summary>
+    Private Sub WriteLogHeader()
+        Dim D As DEVICE.Device = ActiveDevice
+        _LogWriter = New IO.StreamWriter(LogPath & "\Log " & _LogCreated.ToString("yyyyMMdd-HHmmss") & ".log")
+        _LogWriter.WriteLine(LOGFILE.LogFile.Signature)
+        _LogWriter.WriteLine("Device," & If(D Is Nothing, "", D.Serial))
+        _LogWriter.WriteLine("Created," & _LogCreated.ToString("s"))
+        _LogWriter.WriteLine("Channels," & M1553_Channels.Count & "," & A429_RxChannels.Count & "," & A429_TxChannels.Count & "," & A717_RxChannels.Count & "," & A717_TxChannels.Count)
+    End Sub
+
     ''' <summary>Records the transfer of a 1553 message: RT, type, sub-address or mode code, bus,
     ''' the answering status word ("-" when none) and the data words ("!" after one of bad parity).</summary>
     Friend Sub Record(ByVal At As Double, ByVal M As M1553.BaseMessage, ByVal Bus As M1553.BUS_HALF)
-        If _LogWriter Is Nothing OrElse M Is Nothing Then Exit Sub
+        If Not _Logging OrElse M Is Nothing Then Exit Sub
         Dim S As M1553.DataWord = Nothing
         If TypeOf M Is M1553.RxMessage Then S = DirectCast(M, M1553.RxMessage).StatusWord
         If TypeOf M Is M1553.ModeMessage Then S = DirectCast(M, M1553.ModeMessage).StatusWord
