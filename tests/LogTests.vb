@@ -136,7 +136,7 @@ Public Class LogTests
             Assert.StartsWith("00:00:01.", D.lblDuration.Text)
             D.lstEvents.SelectedIndex = 0
             Assert.Equal("1 1", D.txtStart.Text & " " & D.lstEvents.Items.Count)
-            D.chkAnalyseAll.Checked = True
+            D.chkAnalyseAll.Checked = True : D.optCVTypeAll.Checked = True
             D.chkIncomplete.Checked = False
             D.btnOK.PerformClick()
             Dim X As New Xml.XmlDocument
