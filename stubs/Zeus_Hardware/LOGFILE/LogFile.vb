@@ -187,22 +187,21 @@ Namespace LOGFILE
         End Function
 
         ''' <summary>Starts writing the messages to XML on another thread and returns; HW.ConvertAction
-        ''' reports on this thread. SampleRate (ms) is the step of a sampled conversion.</summary>
+        ''' reports on this thread through its message loop (with none, the conversion runs here before
+        ''' returning). SampleRate (ms) is the step of a sampled conversion.</summary>
         Public Sub StartConversion(ByVal Type As CV_TYPE, ByVal XMLFileName As String, ByVal Params As CV_PARAMS, ByVal SampleRate As Integer)
             Dim Context As Threading.SynchronizationContext = Threading.SynchronizationContext.Current
-            Dim Report As Action(Of ACTION_EVENT, Long) = Sub(A, P)
-                                                              If Context Is Nothing Then _HW.OnConvertAction(A, P) Else Context.Post(Sub() _HW.OnConvertAction(A, P), Nothing)
-                                                          End Sub
             _Stop = False
-            _Worker = New Threading.Thread(Sub() Convert(Type, XMLFileName, Params, SampleRate, Report))
+            If Context Is Nothing Then Convert(Type, XMLFileName, Params, SampleRate, AddressOf _HW.OnConvertAction) : Exit Sub
+            _Worker = New Threading.Thread(Sub() Convert(Type, XMLFileName, Params, SampleRate, Sub(A, P) Context.Post(Sub() _HW.OnConvertAction(A, P), Nothing)))
             _Worker.IsBackground = True
-            If Context Is Nothing Then _Worker.Start() : _Worker.Join() Else _Worker.Start()
+            _Worker.Start()
         End Sub
 
         ''' <summary>Stops the conversion; it ends with LOG_DONE, CONV_STOP.</summary>
         Public Sub StopConversion()
             _Stop = True
-            If _Worker IsNot Nothing AndAlso _Worker IsNot Threading.Thread.CurrentThread Then _Worker.Join()
+            If _Worker IsNot Nothing Then _Worker.Join()
         End Sub
 
         Private Sub Convert(ByVal Type As CV_TYPE, ByVal XMLFileName As String, ByVal Params As CV_PARAMS, ByVal SampleRate As Integer, ByVal Report As Action(Of ACTION_EVENT, Long))
