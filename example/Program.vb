@@ -12,7 +12,8 @@ Module Program
         ' Mono's registry starts empty; on Windows the system makes HKCU\SOFTWARE.
         Microsoft.Win32.Registry.CurrentUser.CreateSubKey("SOFTWARE").Close()
         Reg = New Zeus("3.0", Environment.GetFolderPath(Environment.SpecialFolder.UserProfile) & "\Zeus", Application.StartupPath)
-        Hardware = New HW()
+        If Hardware Is Nothing Then Hardware = New HW()
+        Hardware.LogPath = Reg.LogPath : Hardware.Logging = Hardware.Logging Or Reg.LoggingEnabledOnStartup
         Dim Cmd As String = If(Args.Length > 0, Args(0).ToLower(), "")
         Select Case Cmd
             Case "" : Start()
@@ -41,8 +42,21 @@ Module Program
             Case "page-item" : ShowA429(New Properties.Display.PageItem(A429Mode(Args, 4), If(Args(4) = "new", Page(Args).PageItems.Add([Enum].Parse(GetType(Zeus_Hardware.Display.CONTROL_TYPE), Args(5), True), ""), Page(Args).PageItems(CInt(Args(4)) - 1))))
             Case "action" : If New Properties.Display.Action(If(Args(5) = "new", Properties.EDIT_MODE.NEW, Properties.EDIT_MODE.EDIT), Page(Args).PageItems(CInt(Args(4)) - 1), If(Args(5) = "new", Nothing, CType(Page(Args).PageItems(CInt(Args(4)) - 1), Zeus_Hardware.Display.PageItem.Button).Actions(CInt(Args(5)) - 1))).ShowDialog() = DialogResult.OK Then Hardware.Package.Save()
             Case "show-page" : Call New PageWindow(Page(Args), Args.Length > 4 AndAlso Args(4) = "design", Reg).ShowDialog()
+            Case "playback" : PlayLog(Args)
+            Case "analysis" : Call New LogAnalysis(Reg, If(Args.Length > 1, Args(1), ""), If(Args.Length > 2, Args(2), "")).ShowDialog() : Reg.Save()
             Case Else : Console.Error.WriteLine("Unknown command: " & Cmd) : Environment.ExitCode = 2
         End Select
+        Hardware.Logging = False
+    End Sub
+
+    ''' <summary>Shows Playback on the log file and keeps its settings. After OK, the arguments after
+    ''' the log file, if any, are a command run on the same hardware, whose statistics then show the
+    ''' values played back (e.g. playback my.log a429-label my.zpa tx 1 203 run).</summary>
+    Private Sub PlayLog(ByVal Args() As String)
+        Dim P As New Playback(Hardware, Reg, If(Args.Length > 1, Args(1), ""))
+        Dim OK As Boolean = P.ShowDialog() = DialogResult.OK AndAlso P.LogFile.Active
+        Reg.Save()
+        If OK AndAlso Args.Length > 2 Then Main(Args.Skip(2).ToArray())
     End Sub
 
     Private Sub Start()
