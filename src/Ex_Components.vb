@@ -477,6 +477,7 @@ Public Class Ex_DataGrid
     Public Event DeletePressed()
 
     Private _AllowColumnHeaderMouseDown As Boolean = True
+    Private _CellChanging As Boolean
 
     Public Property AllowColumnHeaderMouseDown() As Boolean
 
@@ -489,6 +490,25 @@ Public Class Ex_DataGrid
         End Set
     End Property
 
+
+    ''' <summary>
+    ''' Mono's grid ignores a current cell set while it is still setting one, as a CurrentCellChanged
+    ''' handler does to move on to another column: such a cell is set once the grid has finished.
+    ''' </summary>
+    Public Shadows Property CurrentCell() As DataGridCell
+        Get
+            Return MyBase.CurrentCell
+        End Get
+        Set(ByVal Value As DataGridCell)
+            If _CellChanging Then BeginInvoke(New Action(Sub() CurrentCell = Value)) Else MyBase.CurrentCell = Value
+        End Set
+    End Property
+
+    Protected Overrides Sub OnCurrentCellChanged(ByVal e As System.EventArgs)
+        _CellChanging = True
+        MyBase.OnCurrentCellChanged(e)
+        _CellChanging = False
+    End Sub
 
     Protected Overrides Function ProcessCmdKey(ByRef msg As System.Windows.Forms.Message, ByVal keyData As System.Windows.Forms.Keys) As Boolean
 
