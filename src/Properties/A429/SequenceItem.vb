@@ -483,6 +483,9 @@ Namespace Properties.A429
 		End Sub
 
 		Private Sub PopulateGrid(Optional ByVal Row As Integer = 0)
+			' Mono's grid fails (and then ignores every current cell) when rows come into its empty
+			' list while bound, and keeps the rows it had: it is unbound while the table is refilled.
+			grdTransmitValues.DataSource = Nothing
 			dsTransmitValues.Tables("TransmitValue").Rows.Clear()
 
 			Dim Decoder As Zeus_Hardware.Data.Convert
@@ -503,8 +506,6 @@ Namespace Properties.A429
 				Decoder.Decode(i.ConversionType, Output, CType("&H" & txtRaw.Text, Long))
 				dsTransmitValues.Tables("TransmitValue").Rows.Add(New String() {i.Name, Zeus_Hardware.Helper.GetConversionText(i.ConversionType), Output})
 			Next i
-			' Mono's grid keeps the rows it had before the table was refilled, so it is bound again.
-			grdTransmitValues.DataSource = Nothing
 			grdTransmitValues.DataSource = dvTransmitValues
 
 			' Mono's grid refuses a current cell before its handle exists (while loading); it then
