@@ -365,6 +365,9 @@ Public Class SequenceItem
         Dim Text As String
         Dim Conversion As Zeus_Hardware.Data.Convert
 
+        ' Mono's grid fails (and then ignores every current cell) when rows come into its empty
+        ' list while bound, and keeps the rows it had: it is unbound while the table is refilled.
+        grdTransmitValues.DataSource = Nothing
         dsTransmitValues.Tables("TransmitValue").Rows.Clear()
         For Each DataItem In _Word.DataItems
             With Conversion
@@ -381,9 +384,8 @@ Public Class SequenceItem
             dsTransmitValues.Tables("TransmitValue").Rows.Add(New String() {DataItem.Name, Zeus_Hardware.Helper.GetConversionText(DataItem.ConversionType), Text})
         Next
 
-        ' Mono's DataGrid shows a first row added to an empty view only once its list is refreshed,
-        ' which wants the grid's window (made here; the current cell below wants it too).
-        If grdTransmitValues.Handle <> IntPtr.Zero Then CType(BindingContext(dvTransmitValues), CurrencyManager).Refresh()
+        ' The grid is bound again once it has its window (made here; the current cell below wants it).
+        If grdTransmitValues.Handle <> IntPtr.Zero Then grdTransmitValues.DataSource = dvTransmitValues
         ' Restores the cursor to the given row in the Value column after the rows are rebuilt.
         If dsTransmitValues.Tables("TransmitValue").Rows.Count > 0 Then grdTransmitValues.CurrentCell = New DataGridCell(Row, 2)
 
@@ -404,7 +406,7 @@ Public Class SequenceItem
         ' cancelled.
         If Not (grdTransmitValues.ReadOnly) Then
             TransmitRow = dsTransmitValues.Tables("TransmitValue").Select()
-            grdTransmitValues.EndEdit(grdTransmitValues.TableStyles(0).GridColumnStyles(1), RowNumber, False)
+            grdTransmitValues.EndEdit(grdTransmitValues.TableStyles(0).GridColumnStyles(2), RowNumber, False)
             NewVal = TransmitRow(RowNumber)("Value")
             With Conversion
                 .Enum_Text = DataItem.EnumText
