@@ -654,6 +654,9 @@ Public Class BCSequenceItem
 
         ' The grid is filled only when the BC sends; otherwise the data group is hidden.
         If cboSourceRT.SelectedIndex <> 0 Then Exit Sub
+        ' Mono's grid fails (and then ignores every current cell) when rows come into its empty
+        ' list while bound, and keeps the rows it had: it is unbound while its table is refilled.
+        grdTransmitValues.DataSource = Nothing
 
         ' Label4's text doubles as the mode code flag here and in SetTransmitItem. Changing the
         ' "Mode Code:" wording in the handlers breaks both checks.
@@ -698,12 +701,14 @@ Public Class BCSequenceItem
         End If
         ' Data items are decoded from the raw rows, so this must follow adding them.
         RebuildDataItemGrid()
+        If optRawWords.Checked Then grdTransmitValues.DataSource = dvTransmitValuesRaw
     End Sub
 
     Private Sub RebuildDataItemGrid(Optional ByVal Row As Integer = 0)
         Dim DataItem As Zeus_Hardware.M1553.DataItem
         If cboSourceRT.SelectedIndex <> 0 Then Exit Sub
 
+        If optDataItems.Checked Then grdTransmitValues.DataSource = Nothing
         dsTransmitValues.Tables("TransmitValue").Rows.Clear()
 
         If Not _TransmitItem Is Nothing Then
@@ -721,6 +726,7 @@ Public Class BCSequenceItem
         End If
 
         If optDataItems.Checked = True Then
+            grdTransmitValues.DataSource = dvTransmitValues
             If dsTransmitValues.Tables("TransmitValue").Rows.Count > 0 Then
                 ' Column 2 is read-only, so CurrentCellChanged moves the cursor on to Value.
                 grdTransmitValues.CurrentCell = New DataGridCell(Row, 2)
