@@ -164,20 +164,16 @@ Public Class A429Tests
             .Name = "Alt" : .ConversionType = CONVERSION_TYPE.BINARY_TWOS_COMPLEMENT : .MSBWeight = 65536 : .MSBPos = 28 : .Length = 17 : .SignPos = 29
         End With
         Tx.Labels(&O203).SDISpecified = True
-        Dim Values As DataView = Nothing
         Edit(New Properties.A429.SequenceItem(Mode.NEW, Tx.Sets(0).MinorCycles(0).SequenceItems.Add()), Sub(D)
                                                                                                             D.cboSource.SelectedIndex = &O203
                                                                                                             D.cboSDI.SelectedIndex = 1
                                                                                                             D.cboSSM.SelectedIndex = 3
-                                                                                                            Values = D.grdTransmitValues.DataSource
-                                                                                                            Values(0)("Value") = "12000"
-                                                                                                            Raise(D.grdTransmitValues, "OnValidating", New CancelEventArgs())
+                                                                                                            TypeInRow(D.grdTransmitValues, 0, "12000")
                                                                                                             Assert.Equal("61770183", D.txtRaw.Text)
-                                                                                                            Values(0)("Value") = "999999"
-                                                                                                            Dim Seen As List(Of String) = Answering(Sub() Raise(D.grdTransmitValues, "OnValidating", New CancelEventArgs()))
+                                                                                                            Dim Seen As List(Of String) = Answering(Sub() TypeInRow(D.grdTransmitValues, 0, "999999"))
                                                                                                             Assert.Contains(Seen, Function(M) M.StartsWith("Invalid Value"))
                                                                                                             Assert.Equal("61770183", D.txtRaw.Text)
-                                                                                                            Values(0)("Value") = "12000"
+                                                                                                            TypeInRow(D.grdTransmitValues, 0, "12000")
                                                                                                         End Sub)
         H = Reopen(H)
         Dim Item As SequenceItem = H.A429_TxChannels(0).Sets(0).MinorCycles(0).SequenceItems(0)

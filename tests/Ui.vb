@@ -32,6 +32,20 @@ Module Ui
         Return Seen
     End Function
 
+    ''' <summary>Clicks the first cell of the grid's row, types Text into the cell the grid then
+    ''' edits and presses Enter, each key handed on as the message loop does.</summary>
+    Public Sub TypeInRow(ByVal Grid As DataGrid, ByVal Row As Integer, ByVal Text As String)
+        Dim Cell As Drawing.Rectangle = Grid.GetCellBounds(Row, 0)
+        Raise(Grid, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, Cell.X + 2, Cell.Y + 2, 0))
+        Application.DoEvents()
+        Dim Box As TextBox = Grid.Controls.OfType(Of DataGridTextBox)().Single(Function(B) B.Visible)
+        For Each C As Char In Text
+            GetType(Control).GetMethod("WndProc", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Box, New Object() {Message.Create(Box.Handle, &H102, New IntPtr(AscW(C)), IntPtr.Zero)})
+        Next
+        Box.PreProcessMessage(Message.Create(Box.Handle, &H100, New IntPtr(Keys.Enter), IntPtr.Zero))
+        Application.DoEvents()
+    End Sub
+
     Public Function NewSettings() As Zeus
         Microsoft.Win32.Registry.CurrentUser.CreateSubKey("SOFTWARE").Close()
         Return New Zeus("3.0", IO.Path.Combine(IO.Path.GetTempPath(), "ZeusTests"), AppDomain.CurrentDomain.BaseDirectory)
