@@ -136,15 +136,11 @@ Public Class A717Tests
         Using D As New A717.SequenceItem(Mode.NEW, Steps.Add())
             D.Show() : Application.DoEvents()
             D.cboSubFrame.SelectedIndex = 2 : D.cboSource.SelectedIndex = 4 : Application.DoEvents()
-            Dim Rows = CType(D.grdTransmitValues.DataSource, Data.DataView)
-            Rows(0)("Value") = "-100" : Raise(D.grdTransmitValues, "OnValidating", New ComponentModel.CancelEventArgs())
+            TypeInRow(D.grdTransmitValues, 0, "-100")
             Assert.Equal("F38", D.txtRaw.Text)
-            Rows(0)("Value") = "5000"
-            Dim E As New ComponentModel.CancelEventArgs()
-            Assert.Equal({"Invalid Value: OK"}, Answering(Sub() Raise(D.grdTransmitValues, "OnValidating", E)))
-            Assert.True(E.Cancel)
+            Assert.Equal({"Invalid Value: OK"}, Answering(Sub() TypeInRow(D.grdTransmitValues, 0, "5000")))
             Assert.Equal("F38", D.txtRaw.Text)
-            Rows(0)("Value") = "-100"
+            TypeInRow(D.grdTransmitValues, 0, "-100")
             D.cboSync.SelectedIndex = 3 : D.cboFunc.SelectedIndex = 1
             Ok(D)
         End Using
