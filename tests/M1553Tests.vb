@@ -199,8 +199,7 @@ Public Class M1553Tests
         Using F As New M.BCSequenceItem(EDIT.NEW, Cycle.SequenceItems.Add())
             F.Show()
             F.cboDestinationRT.SelectedIndex = 5 : F.cboDestinationMsg.SelectedIndex = 3 : F.cboWordCount.SelectedIndex = 1
-            Dim Raw As DataTable = DirectCast(F.grdTransmitValues.DataSource, DataView).Table
-            Raw.Rows(0)("Raw") = "1234" : Raw.Rows(1)("Raw") = "ABCD"
+            TypeInRow(F.grdTransmitValues, 0, "1234") : TypeInRow(F.grdTransmitValues, 1, "abcd")
             Ok(F)
         End Using
         Using F As New M.BCSequenceItem(EDIT.NEW, Cycle.SequenceItems.Add())
