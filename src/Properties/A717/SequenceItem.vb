@@ -257,7 +257,7 @@ Public Class SequenceItem
 
         ' Grid rows are built one per data item in order, so the row number indexes DataItems.
         DataItem = _Word.DataItems(grdTransmitValues.CurrentCell.RowNumber)
-        If CellRect.Y > 20 AndAlso (DataItem.ConversionType = Zeus_Hardware.CONVERSION_TYPE.CONV_TYPE_ENUM Or DataItem.ConversionType = Zeus_Hardware.CONVERSION_TYPE.CONV_TYPE_CUSTOM) Then
+        If CellRect.Y > 15 AndAlso (DataItem.ConversionType = Zeus_Hardware.CONVERSION_TYPE.CONV_TYPE_ENUM Or DataItem.ConversionType = Zeus_Hardware.CONVERSION_TYPE.CONV_TYPE_CUSTOM) Then
 
             btnDropDown.Visible = True
             btnDropDown.BringToFront()

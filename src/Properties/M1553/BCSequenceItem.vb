@@ -506,7 +506,7 @@ Public Class BCSequenceItem
 
 
                 DI = _TransmitItem.Destination.DataItems(grdTransmitValues.CurrentCell.RowNumber)
-                If DB.Y > 20 Then
+                If DB.Y > 15 Then
                     If DI.ConversionType = Zeus_Hardware.CONVERSION_TYPE.ENUMERATION Or DI.ConversionType = Zeus_Hardware.CONVERSION_TYPE.BIT_GRAPH Then
                         btnDropDown.Visible = True
                         btnDropDown.BringToFront()
@@ -523,7 +523,7 @@ Public Class BCSequenceItem
                 btnDropDown.Visible = False
                 lstDropDown.Visible = False
 
-                If DB.Y > 20 Then
+                If DB.Y > 15 Then
                     ' The Parity column is read-only in its style, so this list is the only way to
                     ' change it.
                     If grdTransmitValues.CurrentCell.ColumnNumber = 3 Then
