@@ -98,9 +98,10 @@ Namespace Properties.A429
 		Private Sub SequenceItem_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
 
 			' Mono's grid shows no rows that were added before it had a handle (while loading), so
-			' it is bound again once the form is up.
+			' it is bound again once the form is up, and given the current cell it refused then.
 			grdTransmitValues.DataSource = Nothing
 			grdTransmitValues.DataSource = dvTransmitValues
+			If dvTransmitValues.Count > 0 Then grdTransmitValues.CurrentCell = New DataGridCell(0, 2)
 
 		End Sub
 
