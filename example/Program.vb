@@ -21,25 +21,25 @@ Module Program
             Case "new" : ShowPackage(Args(1), Properties.Base.EDIT_MODE.NEW)
             Case "package" : ShowPackage(Args(1), Properties.Base.EDIT_MODE.EDIT)
             Case "functions" : ManageFunctions(Args(1), If(Args.Length > 2, CInt(Args(2)), -1))
-            Case "a429-channel" : ShowA429(New Properties.A429.Channel(A429Mode(Args, 3), A429Channel(Args)))
-            Case "a429-label" : ShowA429(New Properties.A429.Label(A429Mode(Args, 4), A429Channel(Args).Labels(Library.OctalToDecimal(Args(4))), If(Args.Length > 5, 1, 0)))
-            Case "a429-dataitem" : ShowA429(New Properties.A429.DataItem(A429Mode(Args, 5), If(Args(5) = "new", A429Channel(Args).Labels(Library.OctalToDecimal(Args(4))).DataItems.Add(), A429Channel(Args).Labels(Library.OctalToDecimal(Args(4))).DataItems(CInt(Args(5))))))
-            Case "a429-txset" : ShowA429(New Properties.A429.TxSet(A429Mode(Args, 3), If(Args(3) = "new", A429Tx(Args).Sets.Add("", 0), A429Tx(Args).Sets(CInt(Args(3)) - 1))))
-            Case "a429-sequence" : ShowA429(New Properties.A429.SequenceItem(A429Mode(Args, 5), If(Args(5) = "new", A429Tx(Args).Sets(CInt(Args(3)) - 1).MinorCycles(CInt(Args(4)) - 1).SequenceItems.Add(), A429Tx(Args).Sets(CInt(Args(3)) - 1).MinorCycles(CInt(Args(4)) - 1).SequenceItems(CInt(Args(5)) - 1))))
-            Case "a717-channel" : A717Channel(Args) : ShowA429(New Properties.A717.Channel(A429Mode(Args, 3), A717Channel(Args)))
-            Case "a717-item" : A717Channel(Args) : ShowA429(New Properties.A717.DataItem(A429Mode(Args, 6), If(Args(6) = "new", A717Word(Args).DataItems.Add(), A717Word(Args).DataItems(CInt(Args(6)))), If(Args.Length > 7, 1, 0)))
-            Case "a717-txset" : A717Tx(Args) : ShowA429(New Properties.A717.TxSet(A429Mode(Args, 3), If(Args(3) = "new", A717Tx(Args).Sets.Add(""), A717Tx(Args).Sets(CInt(Args(3)) - 1))))
-            Case "a717-sequence" : A717Tx(Args) : ShowA429(New Properties.A717.SequenceItem(A429Mode(Args, 5), If(Args(5) = "new", A717Tx(Args).Sets(CInt(Args(3)) - 1).SubFrames(CInt(Args(4)) - 1).SequenceItems.Add(), A717Tx(Args).Sets(CInt(Args(3)) - 1).SubFrames(CInt(Args(4)) - 1).SequenceItems(CInt(Args(5)) - 1))))
-            Case "m1553-channel" : ShowA429(New Properties.M1553.Channel(A429Mode(Args, 2), M1553Channel(Args)))
-            Case "m1553-rt" : ShowA429(New Properties.M1553.RT(A429Mode(Args, 3), M1553Channel(Args).RTs(CInt(Args(3)))))
-            Case "m1553-rtset" : ShowA429(New Properties.M1553.RTSet(A429Mode(Args, 4), If(Args(4) = "new", M1553Channel(Args).RTs(CInt(Args(3))).Sets.Add(""), M1553Channel(Args).RTs(CInt(Args(3))).Sets(CInt(Args(4)) - 1))))
-            Case "m1553-message" : ShowA429(New Properties.M1553.RTMessageData(A429Mode(Args, 5), M1553Channel(Args).RTs(CInt(Args(3))).Sets(CInt(Args(4)) - 1).Messages(CInt(Args(5)))))
-            Case "m1553-dataitem" : ShowA429(New Properties.M1553.DataItem(A429Mode(Args, 6), If(Args(6) = "new", M1553Message(Args).DataItems.Add(), M1553Message(Args).DataItems(CInt(Args(6)))), If(Args.Length > 7 AndAlso Args(7) = "run", Properties.M1553.DataItem.TAB_PAGES.STATISTICS, 0)))
-            Case "m1553-bcset" : ShowA429(New Properties.M1553.BCSet(A429Mode(Args, 3), If(Args(3) = "new", M1553Channel(Args).BusController.Sets.Add("", 0), M1553Channel(Args).BusController.Sets(CInt(Args(3)) - 1))))
-            Case "m1553-sequence" : ShowA429(New Properties.M1553.BCSequenceItem(A429Mode(Args, 5), If(Args(5) = "new", M1553Channel(Args).BusController.Sets(CInt(Args(3)) - 1).MinorCycles(CInt(Args(4)) - 1).SequenceItems.Add(), M1553Channel(Args).BusController.Sets(CInt(Args(3)) - 1).MinorCycles(CInt(Args(4)) - 1).SequenceItems(CInt(Args(5)) - 1))))
-            Case "page-group" : ShowA429(New Properties.Display.PageGroup(A429Mode(Args, 2), PageGroup(Args)))
-            Case "page" : ShowA429(New Properties.Display.Page(A429Mode(Args, 3), If(Args(3) = "new", PageGroup(Args).Pages.Add("", ""), PageGroup(Args).Pages(CInt(Args(3)) - 1)), , Reg))
-            Case "page-item" : ShowA429(New Properties.Display.PageItem(A429Mode(Args, 4), If(Args(4) = "new", Page(Args).PageItems.Add([Enum].Parse(GetType(Zeus_Hardware.Display.CONTROL_TYPE), Args(5), True), ""), Page(Args).PageItems(CInt(Args(4)) - 1))))
+            Case "a429-channel" : ShowProperties(New Properties.A429.Channel(ItemMode(Args, 3), A429Channel(Args)))
+            Case "a429-label" : ShowProperties(New Properties.A429.Label(ItemMode(Args, 4), A429Channel(Args).Labels(Library.OctalToDecimal(Args(4))), If(Args.Length > 5, 1, 0)))
+            Case "a429-dataitem" : ShowProperties(New Properties.A429.DataItem(ItemMode(Args, 5), If(Args(5) = "new", A429Channel(Args).Labels(Library.OctalToDecimal(Args(4))).DataItems.Add(), A429Channel(Args).Labels(Library.OctalToDecimal(Args(4))).DataItems(CInt(Args(5))))))
+            Case "a429-txset" : ShowProperties(New Properties.A429.TxSet(ItemMode(Args, 3), If(Args(3) = "new", A429Tx(Args).Sets.Add("", 0), A429Tx(Args).Sets(CInt(Args(3)) - 1))))
+            Case "a429-sequence" : ShowProperties(New Properties.A429.SequenceItem(ItemMode(Args, 5), If(Args(5) = "new", A429Tx(Args).Sets(CInt(Args(3)) - 1).MinorCycles(CInt(Args(4)) - 1).SequenceItems.Add(), A429Tx(Args).Sets(CInt(Args(3)) - 1).MinorCycles(CInt(Args(4)) - 1).SequenceItems(CInt(Args(5)) - 1))))
+            Case "a717-channel" : ShowProperties(New Properties.A717.Channel(ItemMode(Args, 3), A717Channel(Args)))
+            Case "a717-item" : ShowProperties(New Properties.A717.DataItem(ItemMode(Args, 6), If(Args(6) = "new", A717Word(Args).DataItems.Add(), A717Word(Args).DataItems(CInt(Args(6)))), If(Args.Length > 7, 1, 0)))
+            Case "a717-txset" : ShowProperties(New Properties.A717.TxSet(ItemMode(Args, 3), If(Args(3) = "new", A717Tx(Args).Sets.Add(""), A717Tx(Args).Sets(CInt(Args(3)) - 1))))
+            Case "a717-sequence" : ShowProperties(New Properties.A717.SequenceItem(ItemMode(Args, 5), If(Args(5) = "new", A717Tx(Args).Sets(CInt(Args(3)) - 1).SubFrames(CInt(Args(4)) - 1).SequenceItems.Add(), A717Tx(Args).Sets(CInt(Args(3)) - 1).SubFrames(CInt(Args(4)) - 1).SequenceItems(CInt(Args(5)) - 1))))
+            Case "m1553-channel" : ShowProperties(New Properties.M1553.Channel(ItemMode(Args, 2), M1553Channel(Args)))
+            Case "m1553-rt" : ShowProperties(New Properties.M1553.RT(ItemMode(Args, 3), M1553Channel(Args).RTs(CInt(Args(3)))))
+            Case "m1553-rtset" : ShowProperties(New Properties.M1553.RTSet(ItemMode(Args, 4), If(Args(4) = "new", M1553Channel(Args).RTs(CInt(Args(3))).Sets.Add(""), M1553Channel(Args).RTs(CInt(Args(3))).Sets(CInt(Args(4)) - 1))))
+            Case "m1553-message" : ShowProperties(New Properties.M1553.RTMessageData(ItemMode(Args, 5), M1553Channel(Args).RTs(CInt(Args(3))).Sets(CInt(Args(4)) - 1).Messages(CInt(Args(5)))))
+            Case "m1553-dataitem" : ShowProperties(New Properties.M1553.DataItem(ItemMode(Args, 6), If(Args(6) = "new", M1553Message(Args).DataItems.Add(), M1553Message(Args).DataItems(CInt(Args(6)))), If(Args.Length > 7 AndAlso Args(7) = "run", Properties.M1553.DataItem.TAB_PAGES.STATISTICS, 0)))
+            Case "m1553-bcset" : ShowProperties(New Properties.M1553.BCSet(ItemMode(Args, 3), If(Args(3) = "new", M1553Channel(Args).BusController.Sets.Add("", 0), M1553Channel(Args).BusController.Sets(CInt(Args(3)) - 1))))
+            Case "m1553-sequence" : ShowProperties(New Properties.M1553.BCSequenceItem(ItemMode(Args, 5), If(Args(5) = "new", M1553Channel(Args).BusController.Sets(CInt(Args(3)) - 1).MinorCycles(CInt(Args(4)) - 1).SequenceItems.Add(), M1553Channel(Args).BusController.Sets(CInt(Args(3)) - 1).MinorCycles(CInt(Args(4)) - 1).SequenceItems(CInt(Args(5)) - 1))))
+            Case "page-group" : ShowProperties(New Properties.Display.PageGroup(ItemMode(Args, 2), PageGroup(Args)))
+            Case "page" : ShowProperties(New Properties.Display.Page(ItemMode(Args, 3), If(Args(3) = "new", PageGroup(Args).Pages.Add("", ""), PageGroup(Args).Pages(CInt(Args(3)) - 1)), , Reg))
+            Case "page-item" : ShowProperties(New Properties.Display.PageItem(ItemMode(Args, 4), If(Args(4) = "new", Page(Args).PageItems.Add([Enum].Parse(GetType(Zeus_Hardware.Display.CONTROL_TYPE), Args(5), True), ""), Page(Args).PageItems(CInt(Args(4)) - 1))))
             Case "action" : If New Properties.Display.Action(If(Args(5) = "new", Properties.EDIT_MODE.NEW, Properties.EDIT_MODE.EDIT), Page(Args).PageItems(CInt(Args(4)) - 1), If(Args(5) = "new", Nothing, CType(Page(Args).PageItems(CInt(Args(4)) - 1), Zeus_Hardware.Display.PageItem.Button).Actions(CInt(Args(5)) - 1))).ShowDialog() = DialogResult.OK Then Hardware.Package.Save()
             Case "show-page" : Call New PageWindow(Page(Args), Args.Length > 4 AndAlso Args(4) = "design", Reg).ShowDialog()
             Case "playback" : PlayLog(Args)
@@ -105,20 +105,51 @@ Module Program
         Return If(Dialog.ShowDialog() = DialogResult.OK, Dialog.FileName, "")
     End Function
 
-    ' ARINC 429 commands: a429-<dialog> <package> [rx|tx] <channel> ... opens the package (a missing
-    ' one is made with two ARINC 429 channels each way, each Tx channel with "Set 1" of one minor
-    ' cycle) and shows the dialog for the item named by its numbers; OK saves the package.
-    Private Function A429Channel(ByVal Args() As String) As Zeus_Hardware.A429.BaseChannel
-        If Not IO.File.Exists(Args(1)) Then
-            Hardware.Package.[New]("Example")
-            For I As Integer = 1 To 2
-                Hardware.A429_RxChannels.Add("", False)
-                Hardware.A429_TxChannels.Add("", False).Sets.Add("Set 1", 1)
-            Next
-            Hardware.Package.Save(Args(1))
-        ElseIf Hardware.Package.FileName <> Args(1) AndAlso Hardware.Package.Open(Args(1), False) <> 0 Then
-            Throw New IO.InvalidDataException("Not a package: " & Args(1))
+    ' The item commands name a package file and the item by its numbers. A file that does not exist
+    ' yet is made as an example package: two ARINC 429 and two ARINC 717 channels each way, each Tx
+    ' channel with "Set 1"; on each ARINC 429 channel label 203 "ALT" with the BNR data item "Alt"
+    ' and label 270 with the discrete "Gear Down"; one MIL-STD-1553 channel that may control the bus
+    ' and emulate RTs, with an active bus-controller "Set 1" and an active emulator "Set 1" for every
+    ' RT; and "Group 1" of two pages. The package is opened before "run" starts the device.
+    Private Sub OpenOrMake(ByVal FileName As String)
+        If IO.File.Exists(FileName) Then
+            If Hardware.Package.FileName <> FileName AndAlso Hardware.Package.Open(FileName, False) <> 0 Then Throw New IO.InvalidDataException("Not a package: " & FileName)
+            Exit Sub
         End If
+        Hardware.Package.[New]("Example")
+        For I As Integer = 1 To 2
+            Hardware.A429_RxChannels.Add("", False)
+            Hardware.A429_TxChannels.Add("", False).Sets.Add("Set 1", 1)
+            Hardware.A717_RxChannels.Add("", False)
+            Hardware.A717_TxChannels.Add("", False).Sets.Add("Set 1")
+        Next
+        For Each C As Zeus_Hardware.A429.BaseChannel In Hardware.A429_RxChannels.Cast(Of Zeus_Hardware.A429.BaseChannel).Concat(Hardware.A429_TxChannels)
+            C.Labels(&O203).Name = "ALT" : C.Labels(&O203).SDISpecified = True
+            With C.Labels(&O203).DataItems.Add()
+                .Name = "Alt" : .MSBPos = 28 : .Length = 17 : .MSBWeight = 65536 : .Units = "ft"
+            End With
+            With C.Labels(&O270).DataItems.Add()
+                .Name = "Gear Down" : .ConversionType = CONVERSION_TYPE.DISCRETE : .MSBPos = 11 : .Length = 1 : .EnumText = "Up;Down"
+            End With
+        Next
+        With Hardware.M1553_Channels.Add("", False)
+            .AllowBusControl = True : .AllowRTEmulation = True
+            .BusController.Sets.Add("Set 1", 1)
+            .BusController.MakeActiveSet(1)
+            For Each R As Zeus_Hardware.M1553.RT In .RTs
+                R.Sets.Add("Set 1")
+                R.MakeActiveSet(1)
+            Next
+        End With
+        With Hardware.Package.PageGroups.Add("Group 1")
+            .Pages.Add("Page 1", "") : .Pages.Add("Page 2", "")
+        End With
+        Hardware.Package.Save(FileName)
+    End Sub
+
+    ''' <summary>The channel of an a429-* command: package rx|tx channel ...</summary>
+    Private Function A429Channel(ByVal Args() As String) As Zeus_Hardware.A429.BaseChannel
+        OpenOrMake(Args(1))
         If Args(2) = "rx" Then Return Hardware.A429_RxChannels(CInt(Args(3)) - 1)
         Return Hardware.A429_TxChannels(CInt(Args(3)) - 1)
     End Function
@@ -128,26 +159,9 @@ Module Program
         Return A429Channel(New String() {Args(0), Args(1), "tx", Args(2)})
     End Function
 
-    ' MIL-STD-1553 commands: m1553-<dialog> <package> <channel> ... opens the package (a missing one
-    ' is made with one channel that may control the bus and emulate RTs, its active bus-controller
-    ' "Set 1" of one minor cycle, and an active RT emulator "Set 1" for every RT) and shows the
-    ' dialog for the item named by its numbers; OK saves the package.
+    ''' <summary>The channel of an m1553-* command: package channel ...</summary>
     Private Function M1553Channel(ByVal Args() As String) As Zeus_Hardware.M1553.Channel
-        If Not IO.File.Exists(Args(1)) Then
-            Hardware.Package.[New]("Example")
-            With Hardware.M1553_Channels.Add("", False)
-                .AllowBusControl = True : .AllowRTEmulation = True
-                .BusController.Sets.Add("Set 1", 1)
-                .BusController.MakeActiveSet(1)
-                For Each R As Zeus_Hardware.M1553.RT In .RTs
-                    R.Sets.Add("Set 1")
-                    R.MakeActiveSet(1)
-                Next
-            End With
-            Hardware.Package.Save(Args(1))
-        ElseIf Hardware.Package.FileName <> Args(1) AndAlso Hardware.Package.Open(Args(1), False) <> 0 Then
-            Throw New IO.InvalidDataException("Not a package: " & Args(1))
-        End If
+        OpenOrMake(Args(1))
         Return Hardware.M1553_Channels(CInt(Args(2)) - 1)
     End Function
 
@@ -160,8 +174,9 @@ Module Program
     End Function
 
     ''' <summary>NEW when the item argument is "new"; "run" after it runs the simulated device and
-    ''' edits at run time, with live statistics.</summary>
-    Private Function A429Mode(ByVal Args() As String, ByVal Item As Integer) As Properties.Base.EDIT_MODE
+    ''' edits at run time, with live statistics (the package is opened first).</summary>
+    Private Function ItemMode(ByVal Args() As String, ByVal Item As Integer) As Properties.Base.EDIT_MODE
+        OpenOrMake(Args(1))
         If Args.Length > Item + 1 AndAlso Args(Item + 1) = "run" Then
             Hardware.ActiveDevice.Open()
             Return Properties.Base.EDIT_MODE.EDIT_RUNTIME
@@ -169,20 +184,9 @@ Module Program
         Return If(Args.Length > Item AndAlso Args(Item) = "new", Properties.Base.EDIT_MODE.NEW, Properties.Base.EDIT_MODE.EDIT)
     End Function
 
-    ' ARINC 717 commands, in the same way: a717-<dialog> <package> [rx|tx] <channel> ...; a missing
-    ' package is made with two ARINC 717 channels each way, each Tx channel with "Set 1". The
-    ' package is opened first, before "run" starts the simulated device.
+    ''' <summary>The channel of an a717-* command: package rx|tx channel ...</summary>
     Private Function A717Channel(ByVal Args() As String) As Zeus_Hardware.A717.BaseChannel
-        If Not IO.File.Exists(Args(1)) Then
-            Hardware.Package.[New]("Example")
-            For I As Integer = 1 To 2
-                Hardware.A717_RxChannels.Add("", False)
-                Hardware.A717_TxChannels.Add("", False).Sets.Add("Set 1")
-            Next
-            Hardware.Package.Save(Args(1))
-        ElseIf Hardware.Package.FileName <> Args(1) AndAlso Hardware.Package.Open(Args(1), False) <> 0 Then
-            Throw New IO.InvalidDataException("Not a package: " & Args(1))
-        End If
+        OpenOrMake(Args(1))
         If Args(2) = "rx" Then Return Hardware.A717_RxChannels(CInt(Args(3)) - 1)
         Return Hardware.A717_TxChannels(CInt(Args(3)) - 1)
     End Function
@@ -197,26 +201,9 @@ Module Program
         Return A717Channel(Args).SubFrames(CInt(Args(4)) - 1).Words(CInt(Args(5)) - 1)
     End Function
 
-    ' Display commands: page-group|page|page-item|action <package> <group> [<page> [<item> [<action>]]],
-    ' numbers from 1 or new (a new page item names its type), open the package (a missing one is
-    ' made as for a429-*, each channel's label 203 "ALT" with SDIs and the data item "Alt", label 270
-    ' with the discrete "Gear Down", and "Group 1" of two pages) and show the dialog; OK saves it.
+    ''' <summary>The page group of a display command: package group|new ...</summary>
     Private Function PageGroup(ByVal Args() As String) As Zeus_Hardware.Display.PageGroup
-        Dim Made As Boolean = Not IO.File.Exists(Args(1))
-        A429Channel(New String() {Args(0), Args(1), "rx", "1"})
-        If Made Then
-            For Each C As Zeus_Hardware.A429.BaseChannel In Hardware.A429_RxChannels.Cast(Of Zeus_Hardware.A429.BaseChannel).Concat(Hardware.A429_TxChannels)
-                C.Labels(&O203).Name = "ALT" : C.Labels(&O203).SDISpecified = True
-                C.Labels(&O203).DataItems.Add().Name = "Alt"
-                With C.Labels(&O270).DataItems.Add()
-                    .Name = "Gear Down" : .ConversionType = CONVERSION_TYPE.DISCRETE : .MSBPos = 11 : .Length = 1 : .EnumText = "Up;Down"
-                End With
-            Next
-            With Hardware.Package.PageGroups.Add("Group 1")
-                .Pages.Add("Page 1", "") : .Pages.Add("Page 2", "")
-            End With
-            Hardware.Package.Save()
-        End If
+        OpenOrMake(Args(1))
         If Args(2) = "new" Then Return Hardware.Package.PageGroups.Add("")
         Return Hardware.Package.PageGroups(CInt(Args(2)) - 1)
     End Function
@@ -226,7 +213,7 @@ Module Program
     End Function
 
     ''' <summary>Saves the package on OK, and on leaving an edit that Apply may have changed.</summary>
-    Private Sub ShowA429(ByVal Dialog As Properties.Base)
+    Private Sub ShowProperties(ByVal Dialog As Properties.Base)
         If Dialog.ShowDialog() = DialogResult.OK OrElse Dialog.EditMode <> Properties.Base.EDIT_MODE.NEW Then Hardware.Package.Save()
     End Sub
 
