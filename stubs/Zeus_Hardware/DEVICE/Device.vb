@@ -1,7 +1,8 @@
 ' Plain simulated stand-in for the analyser hardware: HW finds one simulated device. Opening and
 ' closing it change its Status, Active makes it HW's ActiveDevice, and its counters count what it
-' really carries: nothing while it is idle. While it is open it carries the ARINC 429 words of each
-' Tx channel's active set to the Rx channel of the same number (A429/Run.vb), counting each.
+' really carries: nothing while it is idle. While it is open it carries the traffic of each bus
+' (A429/Run.vb, A717/Run.vb, M1553/Run.vb), counting each word, logs it while logging is on and
+' plays an active log file back (LOGFILE/).
 
 Namespace DEVICE
 
