@@ -71,6 +71,7 @@ Public Class A717Tests
         Using D As New A717.DataItem(Mode.NEW, W.DataItems.Add())
             D.Show()
             D.cboConversionType.SelectedIndex = 5
+            TypeInRow(D.grdEnumList, 0, "Shut") : TypeInRow(D.grdEnumList, 1, "Open")
             D.ItemName = "Valve"
             Ok(D)
         End Using
@@ -81,7 +82,7 @@ Public Class A717Tests
             Assert.Equal("2's Complement 10 1023.00 -1024.00", D.cboConversionType.Text & " " & D.txtLength.Text & " " & D.lblMaximum.Text & " " & D.lblMinimum.Text)
         End Using
         Using D As New A717.DataItem(Mode.EDIT, W.DataItems(1))
-            Assert.Equal("Valve Discrete 1 1 0", D.ItemName & " " & D.cboConversionType.Text & " " & D.txtLength.Text & " " & D.lblMaximum.Text & " " & D.lblMinimum.Text)
+            Assert.Equal("Valve Discrete 1 1 0 Shut;Open", D.ItemName & " " & D.cboConversionType.Text & " " & D.txtLength.Text & " " & D.lblMaximum.Text & " " & D.lblMinimum.Text & " " & W.DataItems(1).EnumText)
         End Using
         ' Word 5 sends 0x00B (5 in the BNR item, 1 in the discrete one) at 64 words a second.
         Tx.Sets(0).SubFrames(0).SequenceItems.Add().TransmitItem = Tx.Sets(0).TransmitItems.Add(W, &HB)

@@ -764,6 +764,8 @@ Namespace Properties.A717
             Dim dtListItem As DataTable = dsEnumList.Tables("ListItem")
             Dim Data() As String
 
+            ' Mono's grid ignores every click once rows come into its empty list while bound.
+            grdEnumList.DataSource = Nothing
             dtListItem.Clear()
 
             If (grdEnumList.Tag <> "") Then
@@ -783,6 +785,7 @@ Namespace Properties.A717
                 End If
                 dtListItem.LoadDataRow(Items, True)
             Next
+            grdEnumList.DataSource = dvEnumList
 
         End Sub
 
