@@ -133,6 +133,10 @@ Public Class A717Tests
         With Tx.SubFrames(2).Words(4).DataItems.Add()
             .ConversionType = CONVERSION_TYPE.TWOS_COMPLIMENT : .MSBPos = 11 : .SignPos = 12 : .Length = 10 : .MSBWeight = 512 : .Precision = 0
         End With
+        ' A second item, so that Enter on a refused value would move on to another row.
+        With Tx.SubFrames(2).Words(4).DataItems.Add()
+            .ConversionType = CONVERSION_TYPE.DISCRETE : .MSBPos = 1 : .Length = 1
+        End With
         Dim Steps = Tx.Sets(0).SubFrames(2).SequenceItems
         Using D As New A717.SequenceItem(Mode.NEW, Steps.Add())
             D.Show() : Application.DoEvents()

@@ -139,7 +139,8 @@ Public Class SequenceItem
 
 
     Private Sub grdTransmitValues_EnterPressed() Handles grdTransmitValues.EnterPressed
-        ValidateTransmitValue(grdTransmitValues.CurrentCell.RowNumber)
+        ' A refused value keeps the cursor, so that the row is not refused again on leaving it.
+        If ValidateTransmitValue(grdTransmitValues.CurrentCell.RowNumber) Then Exit Sub
         ' Enter moves down one row in the same column and wraps from the last row to the first.
         If grdTransmitValues.CurrentCell.RowNumber = dvTransmitValues.Count - 1 Then
             grdTransmitValues.CurrentCell = New DataGridCell(0, grdTransmitValues.CurrentCell.ColumnNumber)
