@@ -407,7 +407,9 @@ Public Class SequenceItem
         ' cancelled.
         If Not (grdTransmitValues.ReadOnly) Then
             TransmitRow = dsTransmitValues.Tables("TransmitValue").Select()
-            grdTransmitValues.EndEdit(grdTransmitValues.TableStyles(0).GridColumnStyles(2), RowNumber, False)
+            ' Mono ends the edit on the current cell whatever row is given: a row already left is not ended
+            ' again, as that would write its text into the row the cursor has moved to.
+            If RowNumber = grdTransmitValues.CurrentCell.RowNumber Then grdTransmitValues.EndEdit(grdTransmitValues.TableStyles(0).GridColumnStyles(2), RowNumber, False)
             NewVal = TransmitRow(RowNumber)("Value")
             With Conversion
                 .Enum_Text = DataItem.EnumText
