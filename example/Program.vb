@@ -177,11 +177,12 @@ Module Program
     ''' edits at run time, with live statistics (the package is opened first).</summary>
     Private Function ItemMode(ByVal Args() As String, ByVal Item As Integer) As Properties.Base.EDIT_MODE
         OpenOrMake(Args(1))
+        Dim IsNew As Boolean = Args.Length > Item AndAlso Args(Item) = "new"
         If Args.Length > Item + 1 AndAlso Args(Item + 1) = "run" Then
             Hardware.ActiveDevice.Open()
-            Return Properties.Base.EDIT_MODE.EDIT_RUNTIME
+            If Not IsNew Then Return Properties.Base.EDIT_MODE.EDIT_RUNTIME
         End If
-        Return If(Args.Length > Item AndAlso Args(Item) = "new", Properties.Base.EDIT_MODE.NEW, Properties.Base.EDIT_MODE.EDIT)
+        Return If(IsNew, Properties.Base.EDIT_MODE.NEW, Properties.Base.EDIT_MODE.EDIT)
     End Function
 
     ''' <summary>The channel of an a717-* command: package rx|tx channel ...</summary>
