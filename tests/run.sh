@@ -4,5 +4,7 @@ set -euo pipefail
 cd "$(dirname "$0")/.."
 dotnet build ZeusUIComp.sln -nologo -v q
 export MONO_IOMAP=all
+# Mono's file dialogs stop on a message box when the user's Desktop folder is missing.
+mkdir -p "$HOME/Desktop"
 runner=$(ls -d "${NUGET_PACKAGES:-$HOME/.nuget/packages}"/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
-xvfb-run -a mono "$runner" tests/bin/Debug/net48/Tests.dll
+timeout 1800 xvfb-run -a mono "$runner" tests/bin/Debug/net48/Tests.dll
