@@ -59,6 +59,9 @@ Public Class Action
 	Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
 		If _ActionCtl.Save() = False Then
 			_CancelClose = True
+		ElseIf _Action IsNot Nothing AndAlso _Action.Type <> Me.cboAction.SelectedIndex Then
+			' The type was changed: the new action made by the panel replaces the edited one.
+			_Action.Delete()
 		End If
 	End Sub
 
@@ -66,20 +69,22 @@ Public Class Action
 		Me.Controls.Remove(_ActionCtl)
 
 		_ActionCtl = Nothing
+		' A panel edits the action only when it is of the panel's kind; another kind starts empty.
+		Dim A As Zeus_Hardware.Display.Action.Base = If(_Action IsNot Nothing AndAlso _Action.Type = Me.cboAction.SelectedIndex, _Action, Nothing)
 		' Cases follow the combo item order.
 		Select Case Me.cboAction.SelectedIndex
 			Case 0
-				_ActionCtl = New Zeus_UI_Comp.Properties.Display.Actions.ChangeSet(_PageItem, _Action)
+				_ActionCtl = New Zeus_UI_Comp.Properties.Display.Actions.ChangeSet(_PageItem, A)
 			Case 1
-				_ActionCtl = New Zeus_UI_Comp.Properties.Display.Actions.GotoPage(_PageItem, _Action)
+				_ActionCtl = New Zeus_UI_Comp.Properties.Display.Actions.GotoPage(_PageItem, A)
 			Case 2
-				_ActionCtl = New Zeus_UI_Comp.Properties.Display.Actions.Execute(_PageItem, _Action)
+				_ActionCtl = New Zeus_UI_Comp.Properties.Display.Actions.Execute(_PageItem, A)
 			Case 3
-				_ActionCtl = New Zeus_UI_Comp.Properties.Display.Actions.ChangePageItem(_PageItem, _Action)
+				_ActionCtl = New Zeus_UI_Comp.Properties.Display.Actions.ChangePageItem(_PageItem, A)
 			Case 4
-				_ActionCtl = New Zeus_UI_Comp.Properties.Display.Actions.SetLogging(_PageItem, _Action)
+				_ActionCtl = New Zeus_UI_Comp.Properties.Display.Actions.SetLogging(_PageItem, A)
 			Case 5
-				_ActionCtl = New Zeus_UI_Comp.Properties.Display.Actions.ChangeDataItem(_PageItem, _Action)
+				_ActionCtl = New Zeus_UI_Comp.Properties.Display.Actions.ChangeDataItem(_PageItem, A)
 		End Select
 
 		_ActionCtl.Control.Dock = DockStyle.Fill
