@@ -8,12 +8,14 @@ Public Class DisplayTests
     Private ReadOnly File As String = IO.Path.Combine(IO.Path.GetTempPath(), "DisplayTests.zpa")
 
     ''' <summary>A package with an ARINC 429 channel each way (label 203 "ALT" with SDIs and the
-    ''' data item "Alt"; the Tx channel with "Set 1") and a page group of two pages.</summary>
+    ''' data item "Alt", label 270 with the discrete "Gear Down"; the Tx channel with "Set 1") and a
+    ''' page group of two pages.</summary>
     Private Function NewPackage(ByVal H As HW) As HD.Page
         H.Package.[New]("Test")
         For Each C As Zeus_Hardware.A429.BaseChannel In {H.A429_RxChannels.Add("", False), CType(H.A429_TxChannels.Add("", False), Zeus_Hardware.A429.BaseChannel)}
             C.Labels(&O203).SDISpecified = True
             C.Labels(&O203).DataItems.Add().Name = "Alt"
+            C.Labels(&O270).DataItems.Add().Name = "Gear Down" : C.Labels(&O270).DataItems(0).ConversionType = Zeus_Hardware.CONVERSION_TYPE.DISCRETE
         Next
         H.A429_TxChannels(0).Sets.Add("Set 1", 1)
         Dim G As HD.PageGroup = H.Package.PageGroups.Add("Group 1")
@@ -109,9 +111,9 @@ Public Class DisplayTests
             F.Show()
             Dim D As PD.DataSource = Panel(Of PD.DataSource)(F, 1)
             D.cboChannel.SelectedIndex = 1
-            D.cboA429Label.SelectedItem = H.A429_TxChannels(0).Labels(&O203)
-            D.cboA429DataItem.SelectedIndex = 2
+            D.cboA429Label.SelectedItem = H.A429_TxChannels(0).Labels(&O270)
             D.btnAdd.PerformClick()
+            D.cboA429DataItem.SelectedIndex = 2 ' picked, not updated: OK on another tab updates it
             Dim L As PD.LED = Panel(Of PD.LED)(F, 2)
             L.picBezelColour.BackColor = Drawing.Color.Blue : L.cboBezelStyle.SelectedIndex = 2 : L.txtBezelThickness.Text = "4"
             L.cboStyle.SelectedIndex = 2 : L.picActiveColour.BackColor = Drawing.Color.Red : L.chkBlinkonActive.Checked = True
@@ -145,7 +147,7 @@ Public Class DisplayTests
         Dim Items As HD.PageItemCollection = Reopen(H).Pages(1).PageItems
         Dim Led As HD.PageItem.LED = Items(0), Ch As HD.PageItem.Chart = Items(1), Pic As HD.PageItem.Picture = Items(2), Sh As HD.PageItem.Shape = Items(3)
         Assert.Equal({"Blue", "SUNKEN", "4", "DIAMOND", "Red", "True"}, {Led.BezelColour.Name, Led.BezelStyle.ToString, CStr(Led.BezelThickness), Led.Style.ToString, Led.ActiveColour.Name, CStr(Led.BlinkWhenActive)})
-        Assert.Equal("ARINC 429 Tx 1 203 Alt", Led.BoundSources.ActiveBoundSource.ToString)
+        Assert.Equal("ARINC 429 Tx 1 270 Gear Down", Led.BoundSources.ActiveBoundSource.ToString)
         Assert.Equal({"ARINC 429 Rx 1 203 Raw Word", "ARINC 429 Rx 1 203 SSM"}, Ch.BoundSources.Select(Function(B) B.ToString))
         Assert.Equal({"HORIZONTAL", "20000", "True", "False"}, {Ch.GridStyle.ToString, CStr(Ch.XAxisSpan), CStr(Ch.XAxisReverse), CStr(Ch.LegendVisible)})
         Assert.Equal({"/tmp/logo.bmp", "STRETCHED"}, {Pic.Image, Pic.SizeMode.ToString})
@@ -153,8 +155,8 @@ Public Class DisplayTests
     End Sub
 
     ''' <summary>Runs the Action dialog on the button: Fill sets the panel of that kind, then OK.</summary>
-    Private Shared Function AddAction(ByVal Button As HD.PageItem.Button, ByVal Kind As HD.ACTION_TYPE, ByVal Fill As Action(Of Control)) As List(Of String)
-        Using F As New PD.Action(Zeus_UI_Comp.Properties.EDIT_MODE.NEW, Button)
+    Private Shared Function AddAction(ByVal Button As HD.PageItem.Button, ByVal Kind As HD.ACTION_TYPE, ByVal Fill As Action(Of Control), Optional ByVal Edited As HD.Action.Base = Nothing) As List(Of String)
+        Using F As New PD.Action(If(Edited Is Nothing, Zeus_UI_Comp.Properties.EDIT_MODE.NEW, Zeus_UI_Comp.Properties.EDIT_MODE.EDIT), Button, Edited)
             F.Show()
             F.cboAction.SelectedIndex = Kind
             Fill(F.Controls.OfType(Of IAction)().Single().Control)
@@ -181,12 +183,14 @@ Public Class DisplayTests
                                                               .cboValue.Text = "500"
                                                           End With
                                                       End Sub)
+        AddAction(B, HD.ACTION_TYPE.Goto_Page, Sub(C) CType(C, PD.Actions.GotoPage).cboPage.SelectedIndex = 0, B.Actions(2))
+        Assert.Equal({"Hide Warning", "Go to page Group 1 / Page 1"}, {B.Actions(2).ToString, B.Actions(5).ToString})
         Using F As New PD.PageItem(EDIT.EDIT, B)
             F.Show()
             Dim P As PD.Button = Panel(Of PD.Button)(F, 1)
             Assert.Equal(6, P.lstActions.Items.Count)
-            P.lstActions.SetItemChecked(4, False)
-            P.lstActions.SelectedIndex = 2
+            P.lstActions.SetItemChecked(3, False)
+            P.lstActions.SelectedIndex = 5
             P.btnDelete.PerformClick()
             F.btnOK.PerformClick()
         End Using

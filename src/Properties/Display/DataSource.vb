@@ -53,10 +53,10 @@ Public Class DataSource
 #Region " ToolStrip Events "
     Public Sub Save()
 
-        ' Writes the current picks into the selected bound source through the update handler.
-        ' PerformClick does nothing while the button is disabled, which RefreshDisplay does when
-        ' no sources exist.
-        btnUpdate.PerformClick()
+        ' Writes the current picks into the selected bound source through the update handler,
+        ' called straight (PerformClick does nothing while the tab is hidden). The button is
+        ' disabled when no sources exist.
+        If btnUpdate.Enabled Then btnUpdate_Click(btnUpdate, EventArgs.Empty)
 
     End Sub
 #End Region
@@ -67,6 +67,7 @@ Public Class DataSource
     ''' FOM or status word, and 2 for bus.
     ''' </summary>
     Public Sub GetDataSource(ByRef ds As Zeus_Hardware.Data.BaseDataSource, ByRef df As Byte)
+        ' The boxes' own tests stand for their Visible, which is False while the tab is hidden.
         ' The first matching TypeOf wins. If no channel is selected or no text matches, ds and df
         ' keep what was passed in. The button handlers treat a Nothing ds as nothing to save.
         Select Case True
@@ -74,7 +75,7 @@ Public Class DataSource
                 If TypeOf cboA429DataItem.SelectedItem Is String Then
                     ' SDI index 4 is the Any entry. In that case the label itself is used rather
                     ' than one of its four SDI labels.
-                    If cboA429SDI.Visible AndAlso cboA429SDI.SelectedIndex <> 4 Then
+                    If cboA429Label.SelectedItem.SDISpecified AndAlso cboA429SDI.SelectedIndex <> 4 Then
                         Select Case cboA429DataItem.Text
                             Case "Raw Word"
                                 ds = CType(cboA429Label.SelectedItem, Zeus_Hardware.A429.Label).SDILabels(cboA429SDI.SelectedIndex).Value
@@ -94,7 +95,7 @@ Public Class DataSource
                         End Select
                     End If
                 Else
-                    If cboA429SDI.Visible Then
+                    If cboA429Label.SelectedItem.SDISpecified Then
                         ' With the SDI box shown, its index goes straight through, including 4 for
                         ' Any. With it hidden, the label has no SDI, so Any is used.
                         ds = CType(cboA429DataItem.SelectedItem, Zeus_Hardware.A429.DataItem).Value(CByte(cboA429SDI.SelectedIndex))
@@ -120,7 +121,7 @@ Public Class DataSource
                 End If
 
             Case TypeOf cboChannel.SelectedItem Is Zeus_Hardware.M1553.Channel
-                If cboM1553DataItem.Visible Then
+                If cboM1553Word.SelectedIndex > 2 Then
                     If TypeOf cboM1553DataItem.SelectedItem Is String Then
                         Select Case cboM1553DataItem.Text
                             Case "Raw Word"
