@@ -224,7 +224,8 @@ Public Class M1553Tests
     End Sub
 
     ''' <summary>The BC set runs on the simulated device: RT 5 (emulated, Busy) answers its
-    ''' transmit command with its status and set data; RT 6 (not emulated) answers nothing.</summary>
+    ''' transmit command with its status and set data; RT 6 (not emulated) answers nothing, its
+    ''' status shown as missing.</summary>
     <Fact>
     Public Sub RuntimeMessageShowsLiveWordsOfTheRunningSet()
         Dim H As New HW()
@@ -236,6 +237,7 @@ Public Class M1553Tests
         C.BusController.MakeActiveSet(1)
         For Each T In {New BusController.TransmitItem(S, C.RTs(5).TxMessages(3), Nothing, Zeus_Hardware.PARITY.GOOD, 2),
                        New BusController.TransmitItem(S, Nothing, C.RTs(6).RxMessages(1), Zeus_Hardware.PARITY.GOOD, 32),
+                       New BusController.TransmitItem(S, C.RTs(6).TxMessages(2), Nothing, Zeus_Hardware.PARITY.GOOD, 1),
                        New BusController.TransmitItem(S, Nothing, C.RTs(5).ModeMessages(MODE_CODES.SYNCHRONISE_WITH_DATA), Zeus_Hardware.PARITY.BAD, 1)}
             S.MinorCycles(0).SequenceItems.Add().TransmitItem = S.TransmitItems.Add(T)
         Next
@@ -256,6 +258,10 @@ Public Class M1553Tests
             Dim Rx As RxMessage = C.RTs(6).RxMessages(1), Mode As ModeMessage = C.RTs(5).ModeMessages(17)
             Assert.Equal(&H3020US, Rx.CommandWord.Raw)
             Assert.Null(Rx.StatusWord)
+            Using R As New M.RuntimeMessage With {.Message = C.RTs(6).TxMessages(2)}
+                R.RefreshDisplay()
+                Assert.Equal({"MISSING", "NA"}, {R.lblTxStatusWord.Text, R.lblRxStatusWord.Text})
+            End Using
             Assert.Equal({&H2811US, &H2808US}, {Mode.CommandWord.Raw, Mode.StatusWord.Raw})
             Assert.Equal(Zeus_Hardware.PARITY.BAD, Mode.Parity)
         Finally

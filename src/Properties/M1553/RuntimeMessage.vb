@@ -179,14 +179,18 @@ Public Class RuntimeMessage
                         End If
                 End Select
 
-                Select Case _DisplayFormat
-                    Case Zeus_UI_Comp.Display.DISPLAY_FORMAT.DEC
-                        lblTxStatusWord.Text = CType(msg.TxStatusWord.Raw, String)
-                    Case Zeus_UI_Comp.Display.DISPLAY_FORMAT.HEX
-                        lblTxStatusWord.Text = ToHex(msg.TxStatusWord.Raw, 4, True)
-                    Case Zeus_UI_Comp.Display.DISPLAY_FORMAT.BIN
-                        lblTxStatusWord.Text = ToBinary(msg.TxStatusWord.Raw, 16, True)
-                End Select
+                If msg.TxStatusWord Is Nothing Then
+                    lblTxStatusWord.Text = "MISSING"
+                Else
+                    Select Case _DisplayFormat
+                        Case Zeus_UI_Comp.Display.DISPLAY_FORMAT.DEC
+                            lblTxStatusWord.Text = CType(msg.TxStatusWord.Raw, String)
+                        Case Zeus_UI_Comp.Display.DISPLAY_FORMAT.HEX
+                            lblTxStatusWord.Text = ToHex(msg.TxStatusWord.Raw, 4, True)
+                        Case Zeus_UI_Comp.Display.DISPLAY_FORMAT.BIN
+                            lblTxStatusWord.Text = ToBinary(msg.TxStatusWord.Raw, 16, True)
+                    End Select
+                End If
 
             Case TypeOf _Message Is ModeMessage
                 Dim msg As ModeMessage = CType(_Message, ModeMessage)

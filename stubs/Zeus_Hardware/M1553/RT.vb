@@ -370,8 +370,8 @@ Namespace M1553
 
         ''' <summary>The receive command of an RT-to-RT transfer; Nothing when the BC receives.</summary>
         Public RxCommandWord As DataWord
-        ''' <summary>The transmit command, and the transmitter's status (all zero when it did not
-        ''' answer); before any transfer, a command with word count 0.</summary>
+        ''' <summary>The transmit command (before any transfer, one with word count 0), and the
+        ''' transmitter's status, Nothing when it did not answer.</summary>
         Public TxCommandWord As DataWord
         Public RxStatusResponse As STATUS_RESPONSE = STATUS_RESPONSE.NA
         Public RxStatusWord As DataWord
@@ -380,7 +380,6 @@ Namespace M1553
         Friend Sub New(ByVal RT As RT, ByVal SubAddress As Integer)
             MyBase.New(RT, SubAddress, 32)
             TxCommandWord = DataWord.Command(RT.Number, True, SubAddress, 0)
-            TxStatusWord = New DataWord(0, PARITY.GOOD)
         End Sub
 
         Public Overrides ReadOnly Property MessageType() As MESSAGE_TYPE

@@ -60,7 +60,7 @@ Partial Public Class HW
             Tx.TxCommandWord = DataWord.Command(Tx.RT.Number, True, Tx.SubAddress, T.WordCount)
             Tx.RxCommandWord = If(Rx Is Nothing, Nothing, DataWord.Command(Rx.RT.Number, False, Rx.SubAddress, T.WordCount))
             Dim Answered As Boolean = Tx.RT.Answers(Bus)
-            Tx.TxStatusWord = If(Answered, Tx.RT.StatusWord, New DataWord(0, PARITY.GOOD))
+            Tx.TxStatusWord = If(Answered, Tx.RT.StatusWord, Nothing)
             Sent = If(Answered, EmulatedWords(Tx.RT, Tx.SubAddress, T.WordCount, 0), New List(Of DataWord))
             Tx.RxStatusWord = If(Rx IsNot Nothing AndAlso Answered AndAlso Rx.RT.Answers(Bus) AndAlso Rx.RT.Number <> 31, Rx.RT.StatusWord, Nothing)
             Tx.RxStatusResponse = If(Rx Is Nothing, STATUS_RESPONSE.NA, If(Tx.RxStatusWord Is Nothing, STATUS_RESPONSE.MISSING, STATUS_RESPONSE.VALID))
