@@ -35,6 +35,31 @@ Public Class StartTests
     End Sub
 
     <Fact>
+    Public Sub StartPageRefreshReopensTheActiveDeviceListedOnce()
+        Dim Hardware As New HW()
+        Using P As New StartPage("3.0", NewSettings(), Hardware)
+            P.Show() : P.RefreshPage() : Application.DoEvents()
+            Raise(P.lblRefresh, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(P.lblRefresh.Links(0)))
+            Assert.Equal(1, P.cboDevices.Items.Count)
+            Assert.Same(Hardware.ActiveDevice, P.cboDevices.SelectedItem)
+            Assert.Equal(Zeus_Hardware.DEVICE.DEVICE_STATUS.Opened, Hardware.ActiveDevice.Status)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub OptionsApplySavesAndCancelDoesNot()
+        Using O As New Options(NewSettings(), Options.OPTION_TAB.GENERAL, New HW())
+            O.Show()
+            O.txtLogPath.Text = "/tmp/ZeusTests/Applied"
+            O.btnApply.Enabled = True : O.btnApply.PerformClick()
+            Assert.False(O.btnApply.Enabled)
+            O.txtLogPath.Text = "/tmp/ZeusTests/Cancelled"
+            O.btnCancel.PerformClick()
+        End Using
+        Assert.Equal("/tmp/ZeusTests/Applied", NewSettings().LogPath)
+    End Sub
+
+    <Fact>
     Public Sub OptionsSaveIsReadBackByANewZeus()
         Dim Reg = NewSettings()
         Using O As New Options(Reg, Options.OPTION_TAB.GENERAL, New HW())
