@@ -69,6 +69,7 @@ Public Class A429Tests
         Using D As New Properties.A429.Label(Mode.EDIT, L)
             Assert.Equal("Altitude Left Normal Operation", D.txtName.Text & " " & D.cboSDI01.Text & " " & D.cboSSM11.Text)
             Assert.True(D.chkSDISpecified.Checked And D.chkSSMSpecified.Checked And D.chkLogged.Checked)
+            Assert.Equal("GOOD", D.ctlRuntimeLabel.lblParity.Text)
         End Using
         Dim S As [Set] = H.A429_TxChannels(0).Sets(0)
         Dim T As TransmitItem = S.TransmitItems.Add(H.A429_TxChannels(0).Labels(&O203), SDI_VALUES.SDI_01, SSM_VALUES.SSM_11, 0)

@@ -67,10 +67,10 @@ Namespace A429
             End Get
         End Property
 
-        ''' <summary>Good when the word has an odd number of ones.</summary>
+        ''' <summary>Good when the word has an odd number of ones, and before the first word.</summary>
         Public ReadOnly Property Parity() As PARITY
             Get
-                Return If(Ones(_Raw) Mod 2 = 1, PARITY.GOOD, PARITY.BAD)
+                Return If(_Count = 0 OrElse Ones(_Raw) Mod 2 = 1, PARITY.GOOD, PARITY.BAD)
             End Get
         End Property
 
