@@ -126,7 +126,7 @@ Module Program
         For Each C As Zeus_Hardware.A429.BaseChannel In Hardware.A429_RxChannels.Cast(Of Zeus_Hardware.A429.BaseChannel).Concat(Hardware.A429_TxChannels)
             C.Labels(&O203).Name = "ALT" : C.Labels(&O203).SDISpecified = True
             With C.Labels(&O203).DataItems.Add()
-                .Name = "Alt" : .MSBPos = 28 : .Length = 17 : .MSBWeight = 65536 : .Units = "ft"
+                .Name = "Alt" : .MSBPos = 28 : .Length = 17 : .SignPos = 29 : .MSBWeight = 65536 : .Units = "ft"
             End With
             With C.Labels(&O270).DataItems.Add()
                 .Name = "Gear Down" : .ConversionType = CONVERSION_TYPE.DISCRETE : .MSBPos = 11 : .Length = 1 : .EnumText = "Up;Down"
