@@ -194,7 +194,7 @@ Partial Public Class LogAnalysis
         End If
     End Sub
 
-    Private Sub txtStartDuration_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtSampleRate.KeyPress
+    Private Sub txtStartDuration_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtSampleRate.KeyPress, txtStart.KeyPress, txtDuration.KeyPress
         e.Handled = LimitEntry(sender.text, e.KeyChar, False, True)
     End Sub
 
@@ -237,8 +237,8 @@ Partial Public Class LogAnalysis
             pnlLogFileInfo.Visible = True
             btnOK.Enabled = True
 
-            ' With no backslash, InStrRev returns 0 and the whole name is shown.
-            lblName.Text = Mid(_LogFile.FileName, InStrRev(_LogFile.FileName, "\") + 1)
+            ' The name after the last "\" or "/"; with neither, InStrRev returns 0 and the whole name is shown.
+            lblName.Text = Mid(_LogFile.FileName, InStrRev(_LogFile.FileName.Replace("/", "\"), "\") + 1)
             lblCreated.Text = CStr(_LogFile.Created)
             lblFileSize.Text = FormatSize(_LogFile.Size)
 

@@ -148,8 +148,8 @@ Public Class Playback
         If _LogFile.Status = LOG_STATUS.LOG_STATUS_READY Then
             pnlLogFileInfo.Visible = True
             btnOK.Enabled = True
-            ' With no backslash, InStrRev returns 0 and the whole name is shown.
-            lblName.Text = Mid(_LogFile.FileName, InStrRev(_LogFile.FileName, "\") + 1)
+            ' The name after the last "\" or "/"; with neither, InStrRev returns 0 and the whole name is shown.
+            lblName.Text = Mid(_LogFile.FileName, InStrRev(_LogFile.FileName.Replace("/", "\"), "\") + 1)
             lblCreated.Text = CStr(_LogFile.Created)
             lblFileSize.Text = FormatSize(_LogFile.Size)
             If _LogFile.Length = 0 Then
@@ -204,7 +204,7 @@ Public Class Playback
         End If
     End Sub
 
-    Private Sub txt_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles cboPlaybackRate.KeyPress, txtStart.KeyPress, txtDuration.KeyPress, txtIntermessageGap.KeyPress
+    Private Sub txt_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles cboPlaybackRate.KeyPress, cboPlaybackInterval.KeyPress, txtStart.KeyPress, txtDuration.KeyPress, txtIntermessageGap.KeyPress
         ' Setting Handled to True drops the typed key.
         e.Handled = LimitEntry(sender.text, e.KeyChar, True, True)
     End Sub
