@@ -29,6 +29,7 @@ Partial Public Class HW
                     If Step1.TransmitItem Is Nothing Then Continue For
                     Transfer(Step1.TransmitItem, Step1.Bus, At)
                     Record(At, If(Step1.TransmitItem.Source, Step1.TransmitItem.Destination), Step1.Bus)
+                    If Step1.TransmitItem.Source IsNot Nothing Then Record(At, Step1.TransmitItem.Destination, Step1.Bus)
                     If ActiveDevice IsNot Nothing Then ActiveDevice._MessageCount += 1
                     At += (Step1.TransmitItem.Duration + S.IntermessageGap) / 1000
                 Next
