@@ -51,8 +51,10 @@ Module Program
 
     ''' <summary>Shows Playback on the log file and keeps its settings. After OK, the arguments after
     ''' the log file, if any, are a command run on the same hardware, whose statistics then show the
-    ''' values played back (e.g. playback my.log a429-label my.zpa tx 1 203 run).</summary>
+    ''' values played back (e.g. playback my.log a429-label my.zpa tx 1 203 run); its package is
+    ''' opened first, so that the words played from the start find its channels.</summary>
     Private Sub PlayLog(ByVal Args() As String)
+        If Args.Length > 3 Then OpenOrMake(Args(3))
         Dim P As New Playback(Hardware, Reg, If(Args.Length > 1, Args(1), ""))
         Dim OK As Boolean = P.ShowDialog() = DialogResult.OK AndAlso P.LogFile.Active
         Reg.Save()
