@@ -37,7 +37,7 @@ Public Class LogTests
             H.LogPath = Dir : H.Logging = True : H.ActiveDevice.Open()
             Threading.Thread.Sleep(1500)
             H.ActiveDevice.Close(False) : H.Logging = False
-            _Recorded = Dir & "\" & IO.Path.GetFileName(IO.Directory.GetFiles(Dir, "*.log")(0))
+            _Recorded = IO.Directory.GetFiles(Dir, "*.log")(0)
         End If
         Return _Recorded
     End Function
@@ -90,6 +90,24 @@ Public Class LogTests
     End Sub
 
     <Fact>
+    Public Sub RtToRtTransferLogsBothRTs()
+        Dim H As New HW(), D As String = Dir & "\rt"
+        IO.Directory.CreateDirectory(D)
+        With H.M1553_Channels.Add("", False)
+            .AllowBusControl = True
+            Dim S As Zeus_Hardware.M1553.BusController.Set = .BusController.Sets.Add("Set 1", 1)
+            .BusController.MakeActiveSet(1)
+            S.MinorCycles(0).SequenceItems.Add().TransmitItem = S.TransmitItems.Add(New Zeus_Hardware.M1553.BusController.TransmitItem(S, .RTs(5).TxMessages(3), .RTs(6).RxMessages(1), Zeus_Hardware.PARITY.GOOD, 2))
+        End With
+        H.LogPath = D : H.Logging = True : H.ActiveDevice.Open()
+        Threading.Thread.Sleep(300)
+        H.ActiveDevice.Close(False) : H.Logging = False
+        Dim Lines() As String = IO.File.ReadAllLines(IO.Directory.GetFiles(D, "*.log")(0))
+        Assert.Equal(Lines.Count(Function(L) L.Contains(",M1553,1,5,TX,3,")), Lines.Count(Function(L) L.Contains(",M1553,1,6,RX,1,")))
+        Assert.Contains(Lines, Function(L) L.Contains(",M1553,1,6,RX,1,"))
+    End Sub
+
+    <Fact>
     Public Sub ConversionKeepsTheWindowSamplesAndFlags()
         Dim H As New HW(), L As LogFile = H.LogFiles.Add(Written())
         L.Open()
@@ -132,7 +150,7 @@ Public Class LogTests
         Using D As New LogAnalysis(NewSettings(), Log, Pkg)
             D.Show() : Application.DoEvents()
             Assert.True(D.pnlLogFileInfo.Visible And D.btnOK.Enabled)
-            Assert.Equal(Log.Substring(Log.LastIndexOf("\") + 1) & " SIM0001", D.lblName.Text & " " & D.lblDeviceID.Text)
+            Assert.Equal(IO.Path.GetFileName(Log) & " SIM0001", D.lblName.Text & " " & D.lblDeviceID.Text)
             Assert.StartsWith("00:00:01.", D.lblDuration.Text)
             D.lstEvents.SelectedIndex = 0
             Assert.Equal("1 1", D.txtStart.Text & " " & D.lstEvents.Items.Count)
@@ -181,6 +199,7 @@ Public Class LogTests
         Using D As New Playback(H, Reg, Log)
             D.Show() : Application.DoEvents()
             Assert.True(D.pnlLogFileInfo.Visible And D.btnOK.Enabled)
+            Assert.Equal(IO.Path.GetFileName(Log), D.lblName.Text)
             D.cboPlaybackRate.Text = "1000" : D.cboPlaybackInterval.Text = "200"
             D.btnOK.PerformClick()
             Assert.True(D.LogFile.Active)
