@@ -164,14 +164,18 @@ Public Class DisplayControlTests
         Dim Item As HD.PageItem.LED = P.PageItems.Add(HD.CONTROL_TYPE.LED, "Gear")
         Item.BlinkWhenActive = True
         Item.BoundSources.Add(Source(&O270), 0)
+        ' The word's SSM (format 1) is 0 while its raw value is not.
+        Dim Ssm As HD.PageItem.LED = P.PageItems.Add(HD.CONTROL_TYPE.LED, "SSM")
+        Ssm.BoundSources.Add(Source(&O270, False), 1)
         Using Page As New TestPage
-            Dim L As DC.LED = Page.Place(New DC.LED, Item)
+            Dim L As DC.LED = Page.Place(New DC.LED, Item), S As DC.LED = Page.Place(New DC.LED, Ssm)
             Dim Lamp As Iocomp.Instrumentation.Standard.Led = L.Controls(0)
             L.RefreshValue(False)
             Assert.False(Lamp.Value.AsBoolean)
             Live(Sub()
-                     L.RefreshValue(False)
+                     L.RefreshValue(False) : S.RefreshValue(False)
                      Assert.True(Lamp.Value.AsBoolean And Lamp.BlinkerEnabled)
+                     Assert.False(CType(S.Controls(0), Iocomp.Instrumentation.Standard.Led).Value.AsBoolean)
                  End Sub)
         End Using
     End Sub

@@ -143,7 +143,7 @@ Namespace Display.Controls
                     If DataAge = Zeus_Hardware.Data.DATA_AGE.INVALID Then
                         _LED.Value.AsBoolean = False
                     Else
-                        _LED.Value.AsBoolean = Not (.DataSource.Value = 0)
+                        _LED.Value.AsBoolean = Not (.DataSource.Value(.DataSourceFormat) = 0)
                     End If
 
                     ' Set Error Flag
