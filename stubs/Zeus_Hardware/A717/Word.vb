@@ -120,24 +120,21 @@ Namespace A717
         ''' <summary>Milliseconds since the last word; blank before the first.</summary>
         Public ReadOnly Property Age() As String
             Get
-                If _Count = 0 Then Return ""
-                Return Format(Channel.HW._A717Time - _Time, "0.00") & " ms"
+                Return AgeText(_Count, Channel.HW._A717Time, _Time)
             End Get
         End Property
 
         ''' <summary>Milliseconds between the last two words.</summary>
         Public ReadOnly Property LastInterval() As String
             Get
-                If _Count < 2 Then Return ""
-                Return Format(_Interval, "0.00") & " ms"
+                Return IntervalText(_Count, _Interval)
             End Get
         End Property
 
         ''' <summary>The device time of the last word.</summary>
         Public ReadOnly Property ReceivedAt() As String
             Get
-                If _Count = 0 Then Return ""
-                Return Date.MinValue.AddMilliseconds(_Time).ToString("HH:mm:ss.fff")
+                Return ReceivedAtText(_Count, _Time)
             End Get
         End Property
 

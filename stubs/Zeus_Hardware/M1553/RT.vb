@@ -242,22 +242,19 @@ Namespace M1553
         ''' <summary>Milliseconds since the last transfer; blank before the first.</summary>
         Public ReadOnly Property Age() As String
             Get
-                If _Count = 0 Then Return ""
-                Return Format(RT.Channel.HW._M1553Time - _Time, "0.00") & " ms"
+                Return AgeText(_Count, RT.Channel.HW._M1553Time, _Time)
             End Get
         End Property
 
         Public ReadOnly Property LastInterval() As String
             Get
-                If _Count < 2 Then Return ""
-                Return Format(_Interval, "0.00") & " ms"
+                Return IntervalText(_Count, _Interval)
             End Get
         End Property
 
         Public ReadOnly Property ReceivedAt() As String
             Get
-                If _Count = 0 Then Return ""
-                Return Date.MinValue.AddMilliseconds(_Time).ToString("HH:mm:ss.fff")
+                Return ReceivedAtText(_Count, _Time)
             End Get
         End Property
 
