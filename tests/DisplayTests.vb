@@ -119,9 +119,13 @@ Public Class DisplayTests
             L.cboStyle.SelectedIndex = 2 : L.picActiveColour.BackColor = Drawing.Color.Red : L.chkBlinkonActive.Checked = True
             F.btnOK.PerformClick()
         End Using
+        H.A717_RxChannels.Add("", False) : H.M1553_Channels.Add("", False)
         Using F As New PD.PageItem(EDIT.NEW, Page.PageItems.Add(HD.CONTROL_TYPE.CHART, ""))
             F.Show()
             Dim D As PD.DataSource = Panel(Of PD.DataSource)(F, 1)
+            For Each I As Integer In {0, 2, 3} ' 429, 717, 1553: picking a channel picks its first label, word or RT
+                D.cboChannel.SelectedIndex = I : D.btnAdd.PerformClick()
+            Next
             D.cboChannel.SelectedIndex = 0
             D.cboA429Label.SelectedItem = H.A429_RxChannels(0).Labels(&O203)
             D.btnAdd.PerformClick()
@@ -148,7 +152,7 @@ Public Class DisplayTests
         Dim Led As HD.PageItem.LED = Items(0), Ch As HD.PageItem.Chart = Items(1), Pic As HD.PageItem.Picture = Items(2), Sh As HD.PageItem.Shape = Items(3)
         Assert.Equal({"Blue", "SUNKEN", "4", "DIAMOND", "Red", "True"}, {Led.BezelColour.Name, Led.BezelStyle.ToString, CStr(Led.BezelThickness), Led.Style.ToString, Led.ActiveColour.Name, CStr(Led.BlinkWhenActive)})
         Assert.Equal("ARINC 429 Tx 1 270 Gear Down", Led.BoundSources.ActiveBoundSource.ToString)
-        Assert.Equal({"ARINC 429 Rx 1 203 Raw Word", "ARINC 429 Rx 1 203 SSM"}, Ch.BoundSources.Select(Function(B) B.ToString))
+        Assert.Equal({"ARINC 429 Rx 1 000 Raw Word", "ARINC 717 Rx 1 SF1 001 Raw Word", "MIL-STD-1553 1 00  01  Command Word", "ARINC 429 Rx 1 203 Raw Word", "ARINC 429 Rx 1 203 SSM"}, Ch.BoundSources.Select(Function(B) B.ToString))
         Assert.Equal({"HORIZONTAL", "20000", "True", "False"}, {Ch.GridStyle.ToString, CStr(Ch.XAxisSpan), CStr(Ch.XAxisReverse), CStr(Ch.LegendVisible)})
         Assert.Equal({"/tmp/logo.bmp", "STRETCHED"}, {Pic.Image, Pic.SizeMode.ToString})
         Assert.Equal({"VERTICAL_LINE", "3", "Green"}, {Sh.Type.ToString, CStr(Sh.LineThickness), Sh.FillColor.Name})

@@ -183,7 +183,7 @@ Public Class DataSource
                 Next
                 ' Keeps the previous label position when the new channel has that many labels;
                 ' otherwise the first label is used.
-                If Idx < cboA429Label.Items.Count Then
+                If Idx >= 0 AndAlso Idx < cboA429Label.Items.Count Then
                     cboA429Label.SelectedIndex = Idx
                 Else
                     cboA429Label.SelectedIndex = 0
@@ -206,7 +206,7 @@ Public Class DataSource
                 Next
                 ' Same rule as for labels: keep the old word position if it still exists,
                 ' otherwise use the first word.
-                If Idx < cboA717Word.Items.Count Then
+                If Idx >= 0 AndAlso Idx < cboA717Word.Items.Count Then
                     cboA717Word.SelectedIndex = Idx
                 Else
                     cboA717Word.SelectedIndex = 0
@@ -227,7 +227,7 @@ Public Class DataSource
                 Next
                 ' Same rule: keep the old RT position if it still exists, otherwise use the first
                 ' RT.
-                If Idx < cboM1553RT.Items.Count Then
+                If Idx >= 0 AndAlso Idx < cboM1553RT.Items.Count Then
                     cboM1553RT.SelectedIndex = Idx
                 Else
                     cboM1553RT.SelectedIndex = 0
