@@ -158,13 +158,20 @@ Public Class DisplayTests
         Assert.Equal({"VERTICAL_LINE", "3", "Green"}, {Sh.Type.ToString, CStr(Sh.LineThickness), Sh.FillColor.Name})
     End Sub
 
-    ''' <summary>Runs the Action dialog on the button: Fill sets the panel of that kind, then OK.</summary>
+    ''' <summary>Runs the Action dialog modally on the button, as the host does: Fill sets the panel of
+    ''' that kind, then OK, and Cancel if OK left it open. Returns the message boxes' texts, then the
+    ''' dialog's result.</summary>
     Private Shared Function AddAction(ByVal Button As HD.PageItem.Button, ByVal Kind As HD.ACTION_TYPE, ByVal Fill As Action(Of Control), Optional ByVal Edited As HD.Action.Base = Nothing) As List(Of String)
         Using F As New PD.Action(If(Edited Is Nothing, Zeus_UI_Comp.Properties.EDIT_MODE.NEW, Zeus_UI_Comp.Properties.EDIT_MODE.EDIT), Button, Edited)
-            F.Show()
-            F.cboAction.SelectedIndex = Kind
-            Fill(F.Controls.OfType(Of IAction)().Single().Control)
-            Return Answering(Sub() F.btnOK.PerformClick())
+            Dim Seen As New List(Of String)
+            AddHandler F.Shown, Sub()
+                                    F.cboAction.SelectedIndex = Kind
+                                    Fill(F.Controls.OfType(Of IAction)().Single().Control)
+                                    Seen.AddRange(Answering(Sub() F.btnOK.PerformClick()))
+                                    If F.DialogResult = DialogResult.None Then F.btnCancel.PerformClick()
+                                End Sub
+            Seen.Add(F.ShowDialog().ToString())
+            Return Seen
         End Using
     End Function
 
@@ -176,9 +183,9 @@ Public Class DisplayTests
         Dim B As HD.PageItem.Button = Page.PageItems.Add(HD.CONTROL_TYPE.ACTION, "Go")
         AddAction(B, HD.ACTION_TYPE.ChangeSet, Sub(C) CType(C, PD.Actions.ChangeSet).optMakeActive.Checked = True)
         AddAction(B, HD.ACTION_TYPE.Goto_Page, Sub(C) CType(C, PD.Actions.GotoPage).cboPage.SelectedIndex = 1)
-        Assert.Equal("Cannot Save Action: OK", AddAction(B, HD.ACTION_TYPE.Execute, Sub(C) CType(C, PD.Actions.Execute).txtCommand.Text = "").Single())
+        Assert.Equal({"Cannot Save Action: OK", "Cancel"}, AddAction(B, HD.ACTION_TYPE.Execute, Sub(C) CType(C, PD.Actions.Execute).txtCommand.Text = ""))
         Assert.Equal(2, B.Actions.Count)
-        AddAction(B, HD.ACTION_TYPE.Execute, Sub(C) CType(C, PD.Actions.Execute).txtCommand.Text = "notepad.exe")
+        Assert.Equal("OK", AddAction(B, HD.ACTION_TYPE.Execute, Sub(C) CType(C, PD.Actions.Execute).txtCommand.Text = "notepad.exe").Single())
         AddAction(B, HD.ACTION_TYPE.CHANGEPAGEITEM, Sub(C) CType(C, PD.Actions.ChangePageItem).chkShow.Checked = False)
         AddAction(B, HD.ACTION_TYPE.SetLogging, Sub(C) CType(C, PD.Actions.SetLogging).optStart.Checked = True)
         AddAction(B, HD.ACTION_TYPE.Change_Data_Item, Sub(C)

@@ -50,7 +50,6 @@ Partial Class Action
         'btnOK
         '
         Me.btnOK.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.btnOK.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.btnOK.FlatStyle = System.Windows.Forms.FlatStyle.System
         Me.btnOK.Location = New System.Drawing.Point(72, 8)
         Me.btnOK.Name = "btnOK"

@@ -9,7 +9,6 @@ Public Class Action
 	Private _PageItem As Zeus_Hardware.Display.PageItem.Base
 	Private _Action As Zeus_Hardware.Display.Action.Base
 	Private _ActionCtl As IAction
-	Private _CancelClose As Boolean = False
 #End Region
 
 #Region " Public Interface "
@@ -45,24 +44,16 @@ Public Class Action
 	End Property
 #End Region
 
-	''' <summary>
-	''' OK's DialogResult closes the form even when Save fails, so that one close is cancelled and
-	''' the flag reset.
-	''' </summary>
-	Private Sub Action_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
-		If _CancelClose = True Then
-			e.Cancel = True
-			_CancelClose = False
-		End If
-	End Sub
-
 	Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
 		If _ActionCtl.Save() = False Then
-			_CancelClose = True
+			Exit Sub
 		ElseIf _Action IsNot Nothing AndAlso _Action.Type <> Me.cboAction.SelectedIndex Then
 			' The type was changed: the new action made by the panel replaces the edited one.
 			_Action.Delete()
 		End If
+		' The OK result is set only once Save has accepted, so a refused save keeps the dialog open
+		' (Mono starts closing a modal form as soon as its DialogResult is set).
+		Me.DialogResult = System.Windows.Forms.DialogResult.OK : Me.Close()
 	End Sub
 
 	Private Sub cboAction_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboAction.SelectedIndexChanged
