@@ -119,9 +119,13 @@ Public Class DisplayTests
             L.cboStyle.SelectedIndex = 2 : L.picActiveColour.BackColor = Drawing.Color.Red : L.chkBlinkonActive.Checked = True
             F.btnOK.PerformClick()
         End Using
+        H.A717_RxChannels.Add("", False) : H.M1553_Channels.Add("", False)
         Using F As New PD.PageItem(EDIT.NEW, Page.PageItems.Add(HD.CONTROL_TYPE.CHART, ""))
             F.Show()
             Dim D As PD.DataSource = Panel(Of PD.DataSource)(F, 1)
+            For Each I As Integer In {0, 2, 3} ' 429, 717, 1553: picking a channel picks its first label, word or RT
+                D.cboChannel.SelectedIndex = I : D.btnAdd.PerformClick()
+            Next
             D.cboChannel.SelectedIndex = 0
             D.cboA429Label.SelectedItem = H.A429_RxChannels(0).Labels(&O203)
             D.btnAdd.PerformClick()
@@ -148,19 +152,26 @@ Public Class DisplayTests
         Dim Led As HD.PageItem.LED = Items(0), Ch As HD.PageItem.Chart = Items(1), Pic As HD.PageItem.Picture = Items(2), Sh As HD.PageItem.Shape = Items(3)
         Assert.Equal({"Blue", "SUNKEN", "4", "DIAMOND", "Red", "True"}, {Led.BezelColour.Name, Led.BezelStyle.ToString, CStr(Led.BezelThickness), Led.Style.ToString, Led.ActiveColour.Name, CStr(Led.BlinkWhenActive)})
         Assert.Equal("ARINC 429 Tx 1 270 Gear Down", Led.BoundSources.ActiveBoundSource.ToString)
-        Assert.Equal({"ARINC 429 Rx 1 203 Raw Word", "ARINC 429 Rx 1 203 SSM"}, Ch.BoundSources.Select(Function(B) B.ToString))
+        Assert.Equal({"ARINC 429 Rx 1 000 Raw Word", "ARINC 717 Rx 1 SF1 001 Raw Word", "MIL-STD-1553 1 00  01  Command Word", "ARINC 429 Rx 1 203 Raw Word", "ARINC 429 Rx 1 203 SSM"}, Ch.BoundSources.Select(Function(B) B.ToString))
         Assert.Equal({"HORIZONTAL", "20000", "True", "False"}, {Ch.GridStyle.ToString, CStr(Ch.XAxisSpan), CStr(Ch.XAxisReverse), CStr(Ch.LegendVisible)})
         Assert.Equal({"/tmp/logo.bmp", "STRETCHED"}, {Pic.Image, Pic.SizeMode.ToString})
         Assert.Equal({"VERTICAL_LINE", "3", "Green"}, {Sh.Type.ToString, CStr(Sh.LineThickness), Sh.FillColor.Name})
     End Sub
 
-    ''' <summary>Runs the Action dialog on the button: Fill sets the panel of that kind, then OK.</summary>
+    ''' <summary>Runs the Action dialog modally on the button, as the host does: Fill sets the panel of
+    ''' that kind, then OK, and Cancel if OK left it open. Returns the message boxes' texts, then the
+    ''' dialog's result.</summary>
     Private Shared Function AddAction(ByVal Button As HD.PageItem.Button, ByVal Kind As HD.ACTION_TYPE, ByVal Fill As Action(Of Control), Optional ByVal Edited As HD.Action.Base = Nothing) As List(Of String)
         Using F As New PD.Action(If(Edited Is Nothing, Zeus_UI_Comp.Properties.EDIT_MODE.NEW, Zeus_UI_Comp.Properties.EDIT_MODE.EDIT), Button, Edited)
-            F.Show()
-            F.cboAction.SelectedIndex = Kind
-            Fill(F.Controls.OfType(Of IAction)().Single().Control)
-            Return Answering(Sub() F.btnOK.PerformClick())
+            Dim Seen As New List(Of String)
+            AddHandler F.Shown, Sub()
+                                    F.cboAction.SelectedIndex = Kind
+                                    Fill(F.Controls.OfType(Of IAction)().Single().Control)
+                                    Seen.AddRange(Answering(Sub() F.btnOK.PerformClick()))
+                                    If F.DialogResult = DialogResult.None Then F.btnCancel.PerformClick()
+                                End Sub
+            Seen.Add(F.ShowDialog().ToString())
+            Return Seen
         End Using
     End Function
 
@@ -172,9 +183,9 @@ Public Class DisplayTests
         Dim B As HD.PageItem.Button = Page.PageItems.Add(HD.CONTROL_TYPE.ACTION, "Go")
         AddAction(B, HD.ACTION_TYPE.ChangeSet, Sub(C) CType(C, PD.Actions.ChangeSet).optMakeActive.Checked = True)
         AddAction(B, HD.ACTION_TYPE.Goto_Page, Sub(C) CType(C, PD.Actions.GotoPage).cboPage.SelectedIndex = 1)
-        Assert.Equal("Cannot Save Action: OK", AddAction(B, HD.ACTION_TYPE.Execute, Sub(C) CType(C, PD.Actions.Execute).txtCommand.Text = "").Single())
+        Assert.Equal({"Cannot Save Action: OK", "Cancel"}, AddAction(B, HD.ACTION_TYPE.Execute, Sub(C) CType(C, PD.Actions.Execute).txtCommand.Text = ""))
         Assert.Equal(2, B.Actions.Count)
-        AddAction(B, HD.ACTION_TYPE.Execute, Sub(C) CType(C, PD.Actions.Execute).txtCommand.Text = "notepad.exe")
+        Assert.Equal("OK", AddAction(B, HD.ACTION_TYPE.Execute, Sub(C) CType(C, PD.Actions.Execute).txtCommand.Text = "notepad.exe").Single())
         AddAction(B, HD.ACTION_TYPE.CHANGEPAGEITEM, Sub(C) CType(C, PD.Actions.ChangePageItem).chkShow.Checked = False)
         AddAction(B, HD.ACTION_TYPE.SetLogging, Sub(C) CType(C, PD.Actions.SetLogging).optStart.Checked = True)
         AddAction(B, HD.ACTION_TYPE.Change_Data_Item, Sub(C)
