@@ -124,11 +124,20 @@ Public Class M1553Tests
             Raise(F.grdTransmitValues, "OnValidating", New ComponentModel.CancelEventArgs())
             Rows = DirectCast(F.grdTransmitValues.DataSource, DataView).Table.Select()
             Assert.Equal({"171", "AB00"}, {Rows(0)("Value"), Rows(1)("Value")})
+            TypeInRow(F.grdTransmitValues, 1, "AB12")
+            Ok(F)
+        End Using
+        Using F As New M.RTMessageData(EDIT.EDIT, R.Sets(0).Messages(0))
+            F.Show() : Application.DoEvents()
+            F.cboModeCode.SelectedIndex = 1
+            Assert.Equal("19 TRANSMIT BIT WORD", F.cboModeCode.Text)
+            TypeInRow(F.grdTransmitValues, 0, "1234")
             Ok(F)
         End Using
         Dim Again As RTEmulator.DataWord = Reopen(H).RTs(5).Sets(0).Messages(3).DataWords(0)
-        Assert.Equal(&HAB00US, Again.Raw)
+        Assert.Equal(&HAB12US, Again.Raw)
         Assert.Equal(2, Again.Message.RT.TxMessages(3).DataItems.Count)
+        Assert.Equal(&H1234US, Again.Message.RT.Sets(0).Messages(0).DataWords(1).Raw)
     End Sub
 
     <Fact>

@@ -444,6 +444,9 @@ Namespace Properties.M1553
 
 		Private Sub PopulateGrid()
 
+			' Mono's grid fails (and then ignores every current cell) when rows come into its empty
+			' list while bound, and keeps the rows it had: it is unbound while its table is refilled.
+			grdTransmitValues.DataSource = Nothing
 			' Load raw data values.
 			dsTransmitValuesRaw.Tables("TransmitValueRaw").Rows.Clear()
 			' A mode message shows only the word at the combo index, numbered 00.
@@ -460,12 +463,14 @@ Namespace Properties.M1553
 
 			' Load data item values.
 			RebuildDataItemGrid(0)
+			If optRawWords.Checked Then grdTransmitValues.DataSource = dvTransmitValuesRaw
 
 		End Sub
 
 		Private Sub RebuildDataItemGrid(Optional ByVal Row As Integer = 0)
 
 			' Load data item values.
+			If optDataItems.Checked Then grdTransmitValues.DataSource = Nothing
 			dsTransmitValues.Tables("TransmitValue").Rows.Clear()
 			If _Message.Number = 0 Then
 				For Each DataItem As Zeus_Hardware.M1553.DataItem In _Message.RT.ModeMessages(Mid(cboModeCode.Text, 1, 2)).DataItems
@@ -476,6 +481,7 @@ Namespace Properties.M1553
 					AddDataItem(DataItem)
 				Next
 			End If
+			If optDataItems.Checked Then grdTransmitValues.DataSource = dvTransmitValues
 			' CurrentCellChanged moves the selection on to the Value column.
 			If optDataItems.Checked AndAlso dsTransmitValues.Tables("TransmitValue").Rows.Count > 0 Then grdTransmitValues.CurrentCell = New DataGridCell(Row, 2)
 
