@@ -109,9 +109,7 @@ Public Class A429Tests
         Edit(New Properties.A429.DataItem(Mode.NEW, L.DataItems.Add()), Sub(D)
                                                                            D.txtName.Text = "Mode"
                                                                            D.cboConversionType.SelectedIndex = 6
-                                                                           Dim Names As DataView = D.grdEnumList.DataSource
-                                                                           Names(0)("ItemName") = "Off" : Names(1)("ItemName") = "Climb" : Names(2)("ItemName") = "Descend"
-                                                                           Raise(D.grdEnumList, "OnLeave", EventArgs.Empty)
+                                                                           TypeInRow(D.grdEnumList, 0, "Off") : TypeInRow(D.grdEnumList, 1, "Climb") : TypeInRow(D.grdEnumList, 2, "Descend")
                                                                        End Sub)
         Dim Seen As List(Of String) = Answering(Sub() Edit(New Properties.A429.DataItem(Mode.NEW, L.DataItems.Add()), Sub(D) D.DataItemEntry.MSB = 28))
         Assert.Contains(Seen, Function(M) M.StartsWith("Overlapped Data Item"))

@@ -610,7 +610,9 @@ Public Class DataItem
 
         Dim dstSections As DataTable = dsEnumList.Tables("ListItem")
         ' Clearing first means the table always holds exactly NoGridLines rows, and the view
-        ' blocks adding and deleting.
+        ' blocks adding and deleting. Mono's grid ignores every click once rows come into its
+        ' empty list while bound, so it is unbound while the table is refilled.
+        grdEnumList.DataSource = Nothing
         dstSections.Clear()
 
         Dim ArList() As String
@@ -627,6 +629,7 @@ Public Class DataItem
             End If
             dstSections.LoadDataRow(TempArray, True)
         Next
+        grdEnumList.DataSource = dvEnumList
 
     End Sub
     Private Function GetEnumList() As String
