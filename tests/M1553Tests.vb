@@ -132,6 +132,8 @@ Public Class M1553Tests
             F.cboModeCode.SelectedIndex = 1
             Assert.Equal("19 TRANSMIT BIT WORD", F.cboModeCode.Text)
             TypeInRow(F.grdTransmitValues, 0, "1234")
+            F.grdTransmitValues.CurrentCell = New DataGridCell(0, 3)
+            Assert.True(F.btnDropDown.Visible)
             Ok(F)
         End Using
         Dim Again As RTEmulator.DataWord = Reopen(H).RTs(5).Sets(0).Messages(3).DataWords(0)

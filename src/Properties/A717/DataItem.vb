@@ -1017,7 +1017,8 @@ Namespace Properties.A717
             btnDropDown.Visible = False
             lstDropDown.Visible = False
 
-            If bounds.Y > 20 And grdTriggers.CurrentCell.ColumnNumber = 0 Then
+            ' The first row starts 19 pixels down under Mono, whose column header is lower.
+            If bounds.Y > 15 And grdTriggers.CurrentCell.ColumnNumber = 0 Then
 
                 btnDropDown.Visible = True
                 btnDropDown.BringToFront()

@@ -272,7 +272,8 @@ Namespace Properties.Display
             Me.btnDropDown.Visible = False
             Me.lstDropDown.Visible = False
 
-            If rBounds.Y > 20 And (grdFormats.CurrentCell.ColumnNumber = 0 Or _
+            ' The first row starts 19 pixels down under Mono, whose column header is lower.
+            If rBounds.Y > 15 And (grdFormats.CurrentCell.ColumnNumber = 0 Or _
                                    grdFormats.CurrentCell.ColumnNumber = 2 Or _
                                    grdFormats.CurrentCell.ColumnNumber = 3) Then
 

@@ -805,8 +805,9 @@ Public Class DataItem
         lstDropDown.Visible = False
 
         ' The button appears only for the comparator column. That column is read-only, so a
-        ' comparator can only come from the list. Cells with Y of 20 or less get no button.
-        If r.Y > 20 And grdTriggers.CurrentCell.ColumnNumber = 0 Then
+        ' comparator can only come from the list. Cells with Y of 15 or less get no button (the
+        ' first row starts 19 pixels down under Mono, whose column header is lower).
+        If r.Y > 15 And grdTriggers.CurrentCell.ColumnNumber = 0 Then
             btnDropDown.Visible = True
             btnDropDown.BringToFront()
 

@@ -302,7 +302,8 @@ Namespace Properties.M1553
 					End If
 
 					' If row is visible then enable drop down button for enumerated and formatted conversion types.
-					If CellBounds.Y > 20 Then
+					' The first row starts 19 pixels down under Mono, whose column header is lower.
+					If CellBounds.Y > 15 Then
 						' The drop-down is offered only for enumerated and formatted items. Its
 						' entries come from EnumText as a semicolon-separated list.
 						If DataItem.ConversionType = Zeus_Hardware.CONVERSION_TYPE.ENUMERATED Or DataItem.ConversionType = Zeus_Hardware.CONVERSION_TYPE.FORMATTED Then
@@ -323,7 +324,8 @@ Namespace Properties.M1553
 					lstDropDown.Visible = False
 
 					' If row is visible then enable the drop down button for the status column.
-					If CellBounds.Y > 20 Then
+					' The first row starts 19 pixels down under Mono, whose column header is lower.
+					If CellBounds.Y > 15 Then
 						' Column 3 is Parity in raw mode, the only raw column with a list of
 						' choices.
 						If grdTransmitValues.CurrentCell.ColumnNumber = 3 Then
