@@ -90,6 +90,7 @@ Public Class M1553Tests
         Dim R As Zeus_Hardware.M1553.RT = NewChannel(H).RTs(5)
         Using F As New M.RTSet(EDIT.EDIT, R.Sets.Add("Second"))
             F.Show()
+            Assert.Equal("RT Emulator Set Properties (Edit)", F.Text)
             Assert.False(F.chkActive.Checked)
             F.chkActive.Checked = True
             Ok(F)

@@ -30,7 +30,7 @@ Public Class RTSet
             _Set = [Set]
 
             'Initialise the form
-            Initialise(EditMode, "Bus Controller Set")
+            Initialise(EditMode, "RT Emulator Set")
 
             'Select the required Tab
             tabProperty.SelectedIndex = Tab
