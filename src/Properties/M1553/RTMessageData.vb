@@ -302,7 +302,8 @@ Namespace Properties.M1553
 					End If
 
 					' If row is visible then enable drop down button for enumerated and formatted conversion types.
-					If CellBounds.Y > 20 Then
+					' The first row starts 19 pixels down under Mono, whose column header is lower.
+					If CellBounds.Y > 15 Then
 						' The drop-down is offered only for enumerated and formatted items. Its
 						' entries come from EnumText as a semicolon-separated list.
 						If DataItem.ConversionType = Zeus_Hardware.CONVERSION_TYPE.ENUMERATED Or DataItem.ConversionType = Zeus_Hardware.CONVERSION_TYPE.FORMATTED Then
@@ -323,7 +324,8 @@ Namespace Properties.M1553
 					lstDropDown.Visible = False
 
 					' If row is visible then enable the drop down button for the status column.
-					If CellBounds.Y > 20 Then
+					' The first row starts 19 pixels down under Mono, whose column header is lower.
+					If CellBounds.Y > 15 Then
 						' Column 3 is Parity in raw mode, the only raw column with a list of
 						' choices.
 						If grdTransmitValues.CurrentCell.ColumnNumber = 3 Then
@@ -444,6 +446,9 @@ Namespace Properties.M1553
 
 		Private Sub PopulateGrid()
 
+			' Mono's grid fails (and then ignores every current cell) when rows come into its empty
+			' list while bound, and keeps the rows it had: it is unbound while its table is refilled.
+			grdTransmitValues.DataSource = Nothing
 			' Load raw data values.
 			dsTransmitValuesRaw.Tables("TransmitValueRaw").Rows.Clear()
 			' A mode message shows only the word at the combo index, numbered 00.
@@ -460,12 +465,14 @@ Namespace Properties.M1553
 
 			' Load data item values.
 			RebuildDataItemGrid(0)
+			If optRawWords.Checked Then grdTransmitValues.DataSource = dvTransmitValuesRaw
 
 		End Sub
 
 		Private Sub RebuildDataItemGrid(Optional ByVal Row As Integer = 0)
 
 			' Load data item values.
+			If optDataItems.Checked Then grdTransmitValues.DataSource = Nothing
 			dsTransmitValues.Tables("TransmitValue").Rows.Clear()
 			If _Message.Number = 0 Then
 				For Each DataItem As Zeus_Hardware.M1553.DataItem In _Message.RT.ModeMessages(Mid(cboModeCode.Text, 1, 2)).DataItems
@@ -476,6 +483,7 @@ Namespace Properties.M1553
 					AddDataItem(DataItem)
 				Next
 			End If
+			If optDataItems.Checked Then grdTransmitValues.DataSource = dvTransmitValues
 			' CurrentCellChanged moves the selection on to the Value column.
 			If optDataItems.Checked AndAlso dsTransmitValues.Tables("TransmitValue").Rows.Count > 0 Then grdTransmitValues.CurrentCell = New DataGridCell(Row, 2)
 
