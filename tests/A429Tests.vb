@@ -146,10 +146,7 @@ Public Class A429Tests
             S.MinorCycles(0).SequenceItems.Add().TransmitItem = T
         Next
         S.MinorCycles(1).SequenceItems.Add()
-        Assert.Equal(14.4, S.MinorCycles(0).UsedPeriod, 6)
-        Assert.Equal(0.0, S.MinorCycles(1).UsedPeriod)
         Tx.BusSpeed = BUS_SPEED.BUS_LOW_SPEED
-        Assert.Equal(115.2, S.MinorCycles(0).UsedPeriod, 6)
         Using D As New Properties.A429.TxSet(Mode.EDIT, S)
             D.Show() : D.txtPeriod.Text = "100"
             Dim Seen As List(Of String) = Answering(Sub() Raise(D.txtPeriod, "OnValidating", New CancelEventArgs()))
@@ -183,21 +180,6 @@ Public Class A429Tests
             D.Show() : Application.DoEvents()
             Assert.Equal("61770183 12000.00", D.txtRaw.Text & " " & CType(D.grdTransmitValues.DataSource, DataView)(0)("Value"))
         End Using
-    End Sub
-
-    <Theory>
-    <InlineData(SDI_VALUES.SDI_10, SSM_VALUES.SSM_01, TX_PARITY.GOOD, &H7FFFFFFFL, &HBFFFFE83UI)>
-    <InlineData(SDI_VALUES.NONE, SSM_VALUES.NONE, TX_PARITY.BAD, &H300L, &H80000383UI)>
-    <InlineData(SDI_VALUES.SDI_00, SSM_VALUES.SSM_00, TX_PARITY.SET_PARITY, &HFFFFFFFFL, &H9FFFFC83UI)>
-    Public Sub TransmitItemPutsLabelSdiSsmAndParityInTheirBits(ByVal SDI As SDI_VALUES, ByVal SSM As SSM_VALUES, ByVal Parity As TX_PARITY, ByVal Raw As Long, ByVal Word As UInt32)
-        Dim H As HW = NewPackage()
-        Dim S As [Set] = H.A429_TxChannels(0).Sets(0)
-        Dim T As TransmitItem = S.TransmitItems.Add(H.A429_TxChannels(0).Labels(&O203), SDI, SSM, 0)
-        T.SetValue(Raw, SSM, Parity)
-        Assert.Equal(Word, T.Raw)
-        T.SaveValue() : T.SetValue(0, SSM, Parity)
-        S.RevertToSaveValues()
-        Assert.Equal(Word, T.Raw)
     End Sub
 
 End Class

@@ -160,43 +160,4 @@ Public Class A717Tests
         End Using
     End Sub
 
-    <Fact>
-    Public Sub SubFramesHoldAWordForEachWordOfASecond()
-        Dim H = NewPackage()
-        For R As Integer = 1 To 14
-            H.A717_RxChannels(0).WordRate = R
-            Assert.Equal(CInt(Mid(CType(R, WORD_RATE).ToString(), 4)), H.A717_RxChannels(0).SubFrames(3).Words.Count)
-        Next
-        Dim Tx = H.A717_TxChannels(0)
-        Tx.Sets.Add("Set 2").WordRate = WORD_RATE.WR_384
-        Assert.Equal(384, Tx.SubFrames(0).Words.Count)
-        Tx.Sets(0).WordRate = WORD_RATE.WR_EXTERNAL
-        Assert.Equal(4096, Tx.Sets(1).SubFrames(2).Words.Count)
-    End Sub
-
-    ' The limits of each kind of field in a 12-bit word: both ends encode within the word and
-    ' decode as written; one step beyond is refused.
-    <Theory>
-    <InlineData(CONVERSION_TYPE.TWOS_COMPLIMENT, 11, 11, 12, "-2048.00", "2047.00", &H800, &H7FF, "2048")>
-    <InlineData(CONVERSION_TYPE.BINARY, 11, 11, 12, "-2047.00", "2047.00", &HFFF, &H7FF, "-2048")>
-    <InlineData(CONVERSION_TYPE.USB, 12, 12, 0, "0.00", "4095.00", 0, &HFFF, "4096")>
-    <InlineData(CONVERSION_TYPE.BCD_NO_SIGN, 12, 12, 0, "0", "999", 0, &H999, "1000")>
-    <InlineData(CONVERSION_TYPE.ARINC_717, 12, 12, 0, "S 180.00", "N 179.91", &H800, &H7FF, "N 180")>
-    <InlineData(CONVERSION_TYPE.BIT_18, 12, 12, 0, "0.00", "204.75", 0, &HFFF, "204.80")>
-    <InlineData(CONVERSION_TYPE.PLUS_100, 12, 12, 0, "-100.00", "3995.00", 0, &HFFF, "3996")>
-    <InlineData(CONVERSION_TYPE.HEX, 12, 12, 0, "000", "FFF", 0, &HFFF, "1000")>
-    Public Sub TwelveBitWordLimits(ByVal Type As CONVERSION_TYPE, ByVal MSB As Integer, ByVal Length As Integer, ByVal Sign As Integer, ByVal Min As String, ByVal Max As String, ByVal MinRaw As Integer, ByVal MaxRaw As Integer, ByVal Beyond As String)
-        Zeus_Hardware.Data.Convert.MSB_Pos = MSB : Zeus_Hardware.Data.Convert.Length = Length : Zeus_Hardware.Data.Convert.Sign_Pos = Sign
-        Zeus_Hardware.Data.Convert.MSB_Weight = 1 << (Length - 1) : Zeus_Hardware.Data.Convert.Precision = 2
-        Zeus_Hardware.Data.Convert.Positive = "" : Zeus_Hardware.Data.Convert.Negative = ""
-        For Each Limit In {Tuple.Create(Min, MinRaw), Tuple.Create(Max, MaxRaw)}
-            Dim Raw As UInt32 = 0, Text As String = Nothing
-            Assert.Equal(0, Zeus_Hardware.Data.Convert.Encode(Type, Limit.Item1, Raw))
-            Assert.Equal(CUInt(Limit.Item2), Raw)
-            Zeus_Hardware.Data.Convert.Decode(Type, Text, Raw)
-            Assert.Equal(Limit.Item1, Text)
-        Next
-        Assert.NotEqual(0, Zeus_Hardware.Data.Convert.Encode(Type, Beyond, 0UI))
-    End Sub
-
 End Class

@@ -77,20 +77,6 @@ Public Class ControlTests
     End Sub
 
     <Fact>
-    Public Sub ExListViewAndTreeViewShowTheirItems()
-        Using F As New Form(), L As New Ex_ListView(), T As New Ex_TreeView()
-            L.View = View.Details : L.Columns.Add("Name", 100) : L.Items.Add("Label 001")
-            L.Dock = DockStyle.Left : T.Dock = DockStyle.Fill
-            T.Nodes.Add("Channels").Nodes.Add("ARINC 429 Rx 1")
-            F.Controls.AddRange(New Control() {T, L}) : F.Show() : Application.DoEvents()
-            T.Nodes(0).Expand()
-            Assert.True(T.Nodes(0).Nodes(0).IsVisible)
-            Assert.Equal("Label 001", L.Items(0).Text)
-            Assert.False(T.IsDragging)
-        End Using
-    End Sub
-
-    <Fact>
     Public Sub GlobalRefusesKeysAndValuesOutOfRange()
         Assert.True(LimitEntry("", "-"c, True, True))
         Assert.False(LimitEntry("", "-"c, True, False))

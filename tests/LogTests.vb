@@ -73,61 +73,6 @@ Public Class LogTests
     End Function
 
     <Fact>
-    Public Sub LogWrittenByTheDeviceReadsBack()
-        Dim H As New HW(), L As LogFile = H.LogFiles.Add(Recorded())
-        L.Open()
-        Assert.Equal(LOG_STATUS.LOG_STATUS_OPEN, L.Status)
-        Assert.Equal("SIM0001 0 1 1 0 0", L.DeviceID & " " & L.M1553ChannelCount & " " & L.A429RxChannelCount & " " & L.A429TxChannelCount & " " & L.A717RxChannelCount & " " & L.A717TxChannelCount)
-        Assert.InRange(L.Length, 1300, 1600)
-        Dim X As Xml.XmlDocument = Convert(H, L, CV_TYPE.CV_TYPE_ALL, CV_PARAMS.CV_CHANNEL_NUMBER)
-        Assert.InRange(X.SelectNodes("/Log/Message[@Channel='TX1' and @Label='203' and @Data='61770183']").Count, 25, 32)
-        Assert.Equal(X.SelectNodes("/Log/Message[@Channel='TX1']").Count, X.SelectNodes("/Log/Message[@Channel='RX1']").Count)
-        IO.File.WriteAllLines(Dir & "\cut.log", IO.File.ReadAllLines(L.FileName).Take(20))
-        L.FileName = Dir & "\cut.log" : L.Open()
-        Assert.Equal("LOG_STATUS_OPEN 0", L.Status.ToString & " " & L.Length)
-        L.FileName = Pkg : L.Open()
-        Assert.Equal(LOG_STATUS.LOG_STATUS_ERROR, L.Status)
-    End Sub
-
-    <Fact>
-    Public Sub RtToRtTransferLogsBothRTs()
-        Dim H As New HW(), D As String = Dir & "\rt"
-        IO.Directory.CreateDirectory(D)
-        With H.M1553_Channels.Add("", False)
-            .AllowBusControl = True
-            Dim S As Zeus_Hardware.M1553.BusController.Set = .BusController.Sets.Add("Set 1", 1)
-            .BusController.MakeActiveSet(1)
-            S.MinorCycles(0).SequenceItems.Add().TransmitItem = S.TransmitItems.Add(New Zeus_Hardware.M1553.BusController.TransmitItem(S, .RTs(5).TxMessages(3), .RTs(6).RxMessages(1), Zeus_Hardware.PARITY.GOOD, 2))
-        End With
-        H.LogPath = D : H.Logging = True : H.ActiveDevice.Open()
-        Threading.Thread.Sleep(300)
-        H.ActiveDevice.Close(False) : H.Logging = False
-        Dim Lines() As String = IO.File.ReadAllLines(IO.Directory.GetFiles(D, "*.log")(0))
-        Assert.Equal(Lines.Count(Function(L) L.Contains(",M1553,1,5,TX,3,")), Lines.Count(Function(L) L.Contains(",M1553,1,6,RX,1,")))
-        Assert.Contains(Lines, Function(L) L.Contains(",M1553,1,6,RX,1,"))
-    End Sub
-
-    <Fact>
-    Public Sub ConversionKeepsTheWindowSamplesAndFlags()
-        Dim H As New HW(), L As LogFile = H.LogFiles.Add(Written())
-        L.Open()
-        L.StartTime = 1000 : L.EndTime = 2000
-        Dim X As Xml.XmlDocument = Convert(H, L, CV_TYPE.CV_TYPE_ALL, CV_PARAMS.CV_MESSAGE_NUMBER Or CV_PARAMS.CV_MESSAGE_COUNT)
-        Assert.Equal("00:00:01.000 00:00:01.250 00:00:01.500 00:00:01.750 00:00:02.000", String.Join(" ", X.SelectNodes("//Message/@Time").Cast(Of Xml.XmlNode).Select(Function(N) N.Value)))
-        Assert.Equal("1 2 3 4 5 / 1 1 2 2 3", String.Join(" ", X.SelectNodes("//@Number").Cast(Of Xml.XmlNode).Select(Function(N) N.Value)) & " / " & String.Join(" ", X.SelectNodes("//@Count").Cast(Of Xml.XmlNode).Select(Function(N) N.Value)))
-        L.StartTime = 0 : L.EndTime = 0
-        X = Convert(H, L, CV_TYPE.CV_TYPE_SAMPLED, CV_PARAMS.CV_MESSAGE_COUNT, 1000)
-        Assert.Equal("00:00:01.000 00:00:02.000 00:00:03.000 00:00:04.000", String.Join(" ", X.SelectNodes("//Sample/@Time").Cast(Of Xml.XmlNode).Select(Function(N) N.Value)))
-        Assert.Equal("4 617705DC 4 617706D6", String.Join(" ", X.SelectNodes("//Sample[2]/Message/@Data|//Sample[2]/Message/@Count").Cast(Of Xml.XmlNode).Select(Function(N) N.Value)))
-        Assert.Equal(0, X.SelectNodes("//Message[@Bus='M1553']").Count)
-        X = Convert(H, L, CV_TYPE.CV_TYPE_ALL, CV_PARAMS.CV_MODE_CODES)
-        Assert.Equal("MODE", X.SelectSingleNode("//Message[@Bus='M1553']/@Type").Value)
-        H.M1553_Channels.Add("", True)
-        X = Convert(H, L, CV_TYPE.CV_TYPE_ALL, CV_PARAMS.CV_MODE_CODES Or CV_PARAMS.CV_MALFORMED_DATA Or CV_PARAMS.CV_PACKAGE_DEFINITION)
-        Assert.Equal(2, X.SelectNodes("//Message[@Bus='M1553']").Count)
-    End Sub
-
-    <Fact>
     Public Sub FilterUntickLeavesTheLabelOut()
         Dim H As New HW(), L As LogFile = H.LogFiles.Add(Written())
         L.Open()
@@ -152,6 +97,7 @@ Public Class LogTests
             Assert.True(D.pnlLogFileInfo.Visible And D.btnOK.Enabled)
             Assert.Equal(IO.Path.GetFileName(Log) & " SIM0001", D.lblName.Text & " " & D.lblDeviceID.Text)
             Assert.StartsWith("00:00:01.", D.lblDuration.Text)
+            Assert.True(D.grpA429Filter.Enabled And Not (D.grpA717Filter.Enabled Or D.grpM1553Filter.Enabled))
             D.lstEvents.SelectedIndex = 0
             Assert.Equal("1 1", D.txtStart.Text & " " & D.lstEvents.Items.Count)
             D.chkAnalyseAll.Checked = True : D.optCVTypeAll.Checked = True

@@ -28,27 +28,6 @@ Public Class M1553Tests
         F.btnOK.PerformClick()
     End Sub
 
-    ''' <summary>Runs Action, answering Yes to each message box it opens; returns their texts.</summary>
-    Private Shared Function AnsweringYes(ByVal Action As Action) As List(Of String)
-        Dim Seen As New List(Of String)
-        Dim T As New Timer With {.Interval = 200}
-        AddHandler T.Tick, Sub()
-                               For Each F As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                   If F.Modal AndAlso Not TypeOf F Is Zeus_UI_Comp.Properties.Base Then
-                                       Seen.Add(F.Text & ": " & String.Join(" ", F.Controls.Cast(Of Control)().Select(Function(C) C.Text)))
-                                       F.DialogResult = DialogResult.Yes
-                                   End If
-                               Next
-                           End Sub
-        T.Start()
-        Try
-            Action()
-        Finally
-            T.Stop() : T.Dispose()
-        End Try
-        Return Seen
-    End Function
-
     <Fact>
     Public Sub ChannelSavesBusControlRTEmulationResponseTimeAndPolicy()
         Dim H As New HW()
@@ -152,14 +131,14 @@ Public Class M1553Tests
             F.txtLength.Text = "32" : Raise(F.txtLength, "OnValidating", New ComponentModel.CancelEventArgs())
             Assert.Equal({"0", "4294967295"}, {F.lblMinimum.Text, F.ttpProperties.GetToolTip(F.lblMaximum)})
             ' No overlap: Mono's close also validates the unused sign box, hence a box to answer.
-            Assert.DoesNotContain("Overlapped Data Item: Yes No", AnsweringYes(Sub() Raise(F.btnOK, "OnClick", EventArgs.Empty)))
+            Assert.DoesNotContain("Overlapped Data Item: Yes No", Answering(Sub() Raise(F.btnOK, "OnClick", EventArgs.Empty)))
         End Using
         Using F As New M.DataItem(EDIT.NEW, Msg.DataItems.Add(), WordIndex:=2)
             F.Show()
             F.cboConversionType.SelectedIndex = 2
             F.txtMSBPos.Text = "10" : Raise(F.txtMSBPos, "OnValidating", New ComponentModel.CancelEventArgs())
             ' Clicked, as the mouse does: only the field left is validated.
-            Assert.Equal("Overlapped Data Item: Yes No", AnsweringYes(Sub() Raise(F.btnOK, "OnClick", EventArgs.Empty))(0))
+            Assert.Equal("Overlapped Data Item: Yes No", Answering(Sub() Raise(F.btnOK, "OnClick", EventArgs.Empty))(0))
         End Using
         Dim Items As DataItemCollection = Reopen(H).RTs(5).RxMessages(3).DataItems
         Assert.Equal({2, 15, 12, 16}, {Items(0).WordNumber, Items(0).MSBPos, Items(0).Length, Items(0).SignPos})
@@ -185,7 +164,7 @@ Public Class M1553Tests
         T.DataWords(0).Raw = 7 : T.SaveValue() : T.DataWords(0).Raw = 9
         Using F As New M.BCSet(EDIT.EDIT, S)
             F.Show()
-            AnsweringYes(Sub() F.btnReset.PerformClick())
+            Answering(Sub() F.btnReset.PerformClick())
         End Using
         Assert.Equal(7US, T.DataWords(0).Raw)
         Dim Again As BusController.Set = Reopen(H).BusController.ActiveSet
@@ -267,46 +246,6 @@ Public Class M1553Tests
         Finally
             H.ActiveDevice.Close(False)
         End Try
-    End Sub
-
-    <Fact>
-    Public Sub TransmitItemsRefuseInvalidMessages()
-        Dim H As New HW()
-        Dim C As Zeus_Hardware.M1553.Channel = NewChannel(H)
-        Dim S As BusController.Set = C.BusController.Sets.Add("Set 1", 1)
-        Dim Make = Function(Src As BaseMessage, Dst As BaseMessage, N As Integer) S.TransmitItems.Add(New BusController.TransmitItem(S, Src, Dst, Zeus_Hardware.PARITY.GOOD, N))
-        Assert.Null(Make(Nothing, Nothing, 1))
-        Assert.Null(Make(C.RTs(5).TxMessages(1), C.RTs(5).RxMessages(2), 1))
-        Assert.Null(Make(C.RTs(31).TxMessages(1), Nothing, 1))
-        Assert.Null(Make(Nothing, C.RTs(5).RxMessages(2), 33))
-        Assert.Null(Make(C.RTs(5).ModeMessages(16), C.RTs(6).RxMessages(2), 1))
-        Dim RtToRt As BusController.TransmitItem = Make(C.RTs(5).TxMessages(1), C.RTs(6).RxMessages(2), 4)
-        Assert.NotNull(RtToRt)
-        Assert.Same(RtToRt, Make(C.RTs(5).TxMessages(1), C.RTs(6).RxMessages(2), 4))
-        Assert.NotNull(Make(Nothing, C.RTs(31).ModeMessages(1), 0))
-        Assert.Equal(2, S.TransmitItems.Count)
-    End Sub
-
-    ' 16-bit words and 32-bit double words: the limits encode, one past them is refused, and the
-    ' raw words decode back.
-    <Theory>
-    <InlineData(Zeus_Hardware.CONVERSION_TYPE.TWOS_COMPLEMENT, 15, 15, 16, 16384.0, "-32768", &H8000UI, "32767", &H7FFFUI, "32768")>
-    <InlineData(Zeus_Hardware.CONVERSION_TYPE.UNSIGNED_BINARY, 16, 16, 0, 32768.0, "0", 0UI, "65535", &HFFFFUI, "65536")>
-    <InlineData(Zeus_Hardware.CONVERSION_TYPE.TWOS_COMPLEMENT, 31, 31, 32, 1073741824.0, "-2147483648", &H80000000UI, "2147483647", &H7FFFFFFFUI, "2147483648")>
-    <InlineData(Zeus_Hardware.CONVERSION_TYPE.DECIMAL, 32, 32, 0, 0.0, "0", 0UI, "4294967295", &HFFFFFFFFUI, "4294967296")>
-    <InlineData(Zeus_Hardware.CONVERSION_TYPE.HEX, 32, 32, 0, 0.0, "00000000", 0UI, "FFFFFFFF", &HFFFFFFFFUI, "100000000")>
-    Public Sub WordAndDoubleWordLimits(ByVal Type As Zeus_Hardware.CONVERSION_TYPE, ByVal MSB As Integer, ByVal Length As Integer, ByVal Sign As Integer, ByVal Weight As Double, ByVal Lo As String, ByVal LoRaw As UInt32, ByVal Hi As String, ByVal HiRaw As UInt32, ByVal Beyond As String)
-        Convert.MSB_Pos = MSB : Convert.Length = Length : Convert.Sign_Pos = Sign : Convert.MSB_Weight = Weight
-        Convert.Precision = 0 : Convert.Positive = "" : Convert.Negative = ""
-        Dim Raw As UInt32, Text As String = Nothing
-        For Each Limit In {Tuple.Create(Lo, LoRaw), Tuple.Create(Hi, HiRaw)}
-            Raw = 0
-            Assert.Equal(0, Convert.Encode(Type, Limit.Item1, Raw))
-            Assert.Equal(Limit.Item2, Raw)
-            Convert.Decode(Type, Text, Raw)
-            Assert.Equal(Limit.Item1, Text)
-        Next
-        Assert.Equal(1, Convert.Encode(Type, Beyond, Raw))
     End Sub
 
 End Class

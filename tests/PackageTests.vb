@@ -49,9 +49,13 @@ Public Class PackageTests
         ' Shown modally as the host does: OK is refused with a message, and Cancel then closes.
         Using D As New Package(Base.EDIT_MODE.NEW, Hardware.Package)
             For Each Box In {D.txtARINC429Rx, D.txtARINC429Tx, D.txtARINC717Rx, D.txtARINC717Tx, D.txtMILSTD1553} : Box.Text = "0" : Next
-            Dim Result As DialogResult
-            Assert.Equal("No Channels Selected: OK", Driving(Sub() Result = D.ShowDialog(), "", D.btnOK, D.btnCancel).Single())
-            Assert.Equal(DialogResult.Cancel, Result)
+            Dim Seen As List(Of String) = Nothing
+            AddHandler D.Shown, Sub()
+                                    Seen = Answering(Sub() D.btnOK.PerformClick())
+                                    D.btnCancel.PerformClick()
+                                End Sub
+            Assert.Equal(DialogResult.Cancel, D.ShowDialog())
+            Assert.Equal("No Channels Selected: OK", Seen.Single())
         End Using
         Assert.Equal(1, Hardware.Package.Functions.Count)
         Using D = NewPackage(Hardware, "0,3,0,1,1", False)
@@ -101,8 +105,8 @@ Public Class PackageTests
         Using F As New FunctionManager(Hardware)
             F.Show()
             F.txtName.Text = "Ramp"
-            Assert.Empty(Driving(Sub() F.btnLoadData.PerformClick(), IO.Path.Combine(Dir, "ramp.csv")))
-            Dim Seen = Driving(Sub() F.btnLoadData.PerformClick(), IO.Path.Combine(Dir, "bad.csv"))
+            Assert.Empty(Answering(Sub() F.btnLoadData.PerformClick(), IO.Path.Combine(Dir, "ramp.csv")))
+            Dim Seen = Answering(Sub() F.btnLoadData.PerformClick(), IO.Path.Combine(Dir, "bad.csv"))
             Assert.Equal("Error Loading Function Data File: OK", Seen.Single())
             F.btnOK.PerformClick()
         End Using
@@ -111,32 +115,5 @@ Public Class PackageTests
         Assert.Equal("Ramp", Ramp.Name)
         Assert.Equal({1, 2, 3, 4}, Ramp.Data)
     End Sub
-
-    ''' <summary>Runs Action while a timer clicks each of Clicks in turn, picks Path in each file
-    ''' chooser and closes each message box that opens; returns the message boxes' texts.</summary>
-    Private Function Driving(ByVal Action As Action, ByVal Path As String, ByVal ParamArray Clicks() As Button) As List(Of String)
-        Dim Seen As New List(Of String), Queue As New Queue(Of Button)(Clicks)
-        Dim T As New Timer With {.Interval = 150}, Clicker As New Timer With {.Interval = 300}
-        AddHandler T.Tick, Sub()
-                               For Each F As Form In Application.OpenForms.Cast(Of Form)().Where(Function(W) W.Modal AndAlso Not Clicks.Any(Function(B) B.FindForm() Is W)).ToList()
-                                   Dim Box = F.Controls.OfType(Of ComboBox)().FirstOrDefault(Function(C) C.GetType() Is GetType(ComboBox) AndAlso C.DropDownStyle = ComboBoxStyle.DropDown)
-                                   If Box Is Nothing Then
-                                       Seen.Add(F.Text & ": " & String.Join(" ", F.Controls.Cast(Of Control)().Select(Function(C) C.Text))) : F.Close()
-                                   Else
-                                       Box.Text = Path : F.Controls.OfType(Of Button)().First(Function(B) B.Text = "Open").PerformClick()
-                                   End If
-                               Next
-                           End Sub
-        ' A timer does not tick again while its own Tick runs, so the clicks have their own.
-        AddHandler Clicker.Tick, Sub() If Queue.Count > 0 AndAlso Queue.Peek().FindForm().Visible Then Queue.Dequeue().PerformClick()
-        Clicker.Start()
-        T.Start()
-        Try
-            Action()
-        Finally
-            T.Dispose() : Clicker.Dispose()
-        End Try
-        Return Seen
-    End Function
 
 End Class

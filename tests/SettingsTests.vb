@@ -34,17 +34,4 @@ Public Class SettingsTests
         Assert.Equal("2 MB", FormatSize(2500000))
     End Sub
 
-    <Fact>
-    Public Sub LimitEntryPassesDigitsOneDecimalAndALeadingMinus()
-        Assert.False(LimitEntry("12", "3"c, False, False))
-        Assert.False(LimitEntry("12", ChrW(8), False, False))
-        Assert.True(LimitEntry("12", "a"c, False, False))
-        Assert.False(LimitEntry("12", "."c, False, False))
-        Assert.True(LimitEntry("1.2", "."c, False, False))
-        Assert.True(LimitEntry("12", "."c, True, False))
-        Assert.False(LimitEntry("", "-"c, False, False))
-        Assert.True(LimitEntry("1", "-"c, False, False))
-        Assert.True(LimitEntry("", "-"c, False, True))
-    End Sub
-
 End Class

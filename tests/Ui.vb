@@ -10,16 +10,22 @@ Module Ui
         Target.GetType().GetMethod(Method, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public, Nothing, New Type() {Args.GetType()}, Nothing).Invoke(Target, New Object() {Args})
     End Sub
 
-    ''' <summary>Runs Action while a timer closes each message box it opens; returns their texts.</summary>
-    Public Function Answering(ByVal Action As Action) As List(Of String)
+    ''' <summary>Runs Action while a timer answers Yes to each message box it opens (a box
+    ''' without Yes closes) and picks Path in each file chooser; returns the boxes' texts.</summary>
+    Public Function Answering(ByVal Action As Action, Optional ByVal Path As String = Nothing) As List(Of String)
         Dim Seen As New List(Of String)
         Dim Known As New List(Of Form)(Application.OpenForms.Cast(Of Form)())
         Dim T As New Timer With {.Interval = 200}
         AddHandler T.Tick, Sub()
                                For Each F As Form In Application.OpenForms.Cast(Of Form)().ToList()
                                    If Not Known.Contains(F) AndAlso F.Modal Then
-                                       Seen.Add(F.Text & ": " & String.Join(" ", F.Controls.Cast(Of Control)().Select(Function(C) C.Text)))
-                                       F.Close()
+                                       Dim Box = F.Controls.OfType(Of ComboBox)().FirstOrDefault(Function(C) C.GetType() Is GetType(ComboBox) AndAlso C.DropDownStyle = ComboBoxStyle.DropDown)
+                                       If Path Is Nothing OrElse Box Is Nothing Then
+                                           Seen.Add(F.Text & ": " & String.Join(" ", F.Controls.Cast(Of Control)().Select(Function(C) C.Text)))
+                                           F.DialogResult = DialogResult.Yes
+                                       Else
+                                           Box.Text = Path : F.Controls.OfType(Of Button)().First(Function(B) B.Text = "Open").PerformClick()
+                                       End If
                                    End If
                                Next
                            End Sub
