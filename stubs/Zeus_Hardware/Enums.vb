@@ -1,3 +1,4 @@
+' Part of the stand-in for the missing Zeus_Hardware assembly: channel direction and bus type.
 ''' <summary>Direction of a channel.</summary>
 Public Enum FLOW_TYPE
     RX

@@ -1,3 +1,4 @@
+' Part of the stand-in for the missing Zeus_Hardware assembly: conversion types, parity, bit helpers.
 ''' <summary>How a data item's bits become a value. The ARINC 429, ARINC 717 and MIL-STD-1553 forms
 ''' spell some conversions differently: each spelling is an alias with the same value.</summary>
 Public Enum CONVERSION_TYPE

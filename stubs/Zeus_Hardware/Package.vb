@@ -1,3 +1,4 @@
+' Part of the stand-in for the missing Zeus_Hardware assembly: the package and its package file.
 Imports System.Xml
 
 ''' <summary>The package: the user's definition of channels, sets, pages and functions, kept in a

@@ -1,3 +1,4 @@
+' Part of the stand-in for the missing Zeus_Hardware assembly: package items, collections, channels.
 Imports System.Xml
 
 ''' <summary>Anything the package file keeps: it has a name and notes, and writes and reads its

@@ -1,3 +1,4 @@
+' Part of the stand-in for the missing Zeus_Hardware assembly: the package's functions and page groups.
 Imports System.Xml
 
 ''' <summary>The package's own parts beside the channels: its functions and display page groups.</summary>

@@ -1,3 +1,4 @@
+' Part of the stand-in for the missing Zeus_Hardware assembly: the statistics text of labels and words.
 ''' <summary>The statistics text that labels, words and messages show, from their count, the time
 ''' of their last word (ms of device time) and the interval between the last two.</summary>
 Friend Module Statistics

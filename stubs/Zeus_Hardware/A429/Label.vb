@@ -1,3 +1,4 @@
+' Part of the stand-in for the missing Zeus_Hardware assembly: ARINC 429 labels, SDI and SSM.
 Imports System.Xml
 
 Namespace A429

@@ -1,3 +1,4 @@
+' Part of the stand-in for the missing Zeus_Hardware assembly: ARINC 717 Rx and Tx channels.
 Imports System.Xml
 
 Namespace A717

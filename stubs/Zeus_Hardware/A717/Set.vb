@@ -1,3 +1,4 @@
+' Part of the stand-in for the missing Zeus_Hardware assembly: ARINC 717 Tx sets and their items.
 Imports System.Xml
 
 Namespace A717

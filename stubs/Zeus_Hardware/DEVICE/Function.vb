@@ -1,3 +1,4 @@
+' Part of the stand-in for the missing Zeus_Hardware assembly: the package's functions.
 Imports System.Xml
 
 Namespace DEVICE

@@ -1,3 +1,4 @@
+' Part of the stand-in for the missing Zeus_Hardware assembly: the encodings of every conversion type.
 Imports System.Globalization
 
 Namespace Data

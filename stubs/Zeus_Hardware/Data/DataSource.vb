@@ -1,3 +1,4 @@
+' Part of the stand-in for the missing Zeus_Hardware assembly: the data sources display items read.
 Imports System.Globalization
 
 ''' <summary>A message a display shows a value of: a label, a word or a 1553 message.</summary>

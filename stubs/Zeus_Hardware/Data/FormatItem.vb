@@ -1,3 +1,4 @@
+' Part of the stand-in for the missing Zeus_Hardware assembly: the base of every bus's data items.
 Imports System.Xml
 
 Namespace Data

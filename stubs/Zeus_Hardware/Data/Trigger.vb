@@ -1,3 +1,4 @@
+' Part of the stand-in for the missing Zeus_Hardware assembly: a data item's triggers.
 Namespace Data
 
     ''' <summary>An event marker a data item raises when its value compares true with the trigger's

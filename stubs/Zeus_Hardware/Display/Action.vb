@@ -1,3 +1,4 @@
+' Part of the stand-in for the missing Zeus_Hardware assembly: the actions of a page's buttons.
 Imports System.Xml
 
 ''' <summary>A transmit or emulation set that an action can make active or reset.</summary>

@@ -1,3 +1,4 @@
+' Part of the stand-in for the missing Zeus_Hardware assembly: display page groups and pages.
 Imports System.Drawing
 Imports System.Xml
 

@@ -1,3 +1,4 @@
+' Part of the stand-in for the missing Zeus_Hardware assembly: display page items and bound sources.
 Imports System.Drawing
 Imports System.Xml
 

@@ -1,3 +1,4 @@
+' Part of the stand-in for the missing Zeus_Hardware assembly: the MIL-STD-1553 bus controller.
 Imports System.Xml
 
 Namespace M1553

@@ -1,3 +1,4 @@
+' Part of the stand-in for the missing Zeus_Hardware assembly: MIL-STD-1553 RTs and their messages.
 Imports System.Xml
 
 Namespace M1553
