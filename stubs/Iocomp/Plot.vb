@@ -2,8 +2,7 @@
 ' project's Display/Controls/Chart.vb calls. It is not the vendor's control: it keeps channels of
 ' (X, Y) points and draws them itself with GDI+ - labels, legend, the visible X and Y axes with
 ' their grid lines, and one line per visible channel, broken at empty points. Channels find their
-' axes and legend by name. Dragging in the data view pans the axes; ROTATE_90 turns the whole
-' drawing a quarter turn clockwise.
+' axes and legend by name. ROTATE_90 turns the whole drawing a quarter turn clockwise.
 
 Imports System.Collections.ObjectModel
 Imports System.Drawing.Drawing2D
@@ -26,7 +25,6 @@ Namespace Types
         FREE
     End Enum
 
-    ''' <summary>Both styles let the user pan the axis by dragging in the data view.</summary>
     Public Enum PlotTrackingStyle
         STANDARD_MOUSE_AND_PAN
         STANDARD_MOUSE_AND_TAB_AND_PAN
@@ -379,8 +377,6 @@ Namespace Instrumentation.Plotting
         Friend FocusedChannel As PlotChannelBase
         Private _Rotation As RotationQuad = RotationQuad.NONE
         Private _Updating As Integer
-        Private _Data As RectangleF
-        Private _DragFrom As PointF?
 
         Public Sub New()
             Labels = New PlotObjectCollection(Of PlotLabelBasic)(Me)
@@ -484,7 +480,6 @@ Namespace Instrumentation.Plotting
                 Data.X += Widths.Last : Data.Width -= Widths.Last
             Next
             If Data.Width < 2 OrElse Data.Height < 2 Then Exit Sub
-            _Data = Data
 
             If DataViews.Any(Function(V) V.FillInside.Visible) Then G.FillRectangle(Brushes.White, Data)
             For Each Axis As PlotAxis In XShown.Cast(Of PlotAxis).Concat(YShown).Where(Function(A) A.GridLines.Visible)
@@ -599,38 +594,5 @@ Namespace Instrumentation.Plotting
                 G.DrawString(Text, TextFont, Brush, Box, Format)
             End Using
         End Sub
-
-        ' Dragging in the data view pans the X axes and the visible Y axes.
-        Protected Overrides Sub OnMouseDown(ByVal e As MouseEventArgs)
-            Focus()
-            If e.Button = MouseButtons.Left AndAlso _Data.Contains(Logical(e.Location)) Then _DragFrom = Logical(e.Location)
-            MyBase.OnMouseDown(e)
-        End Sub
-
-        Protected Overrides Sub OnMouseMove(ByVal e As MouseEventArgs)
-            If _DragFrom.HasValue Then
-                Dim P As PointF = Logical(e.Location)
-                For Each Axis As PlotXAxis In XAxes
-                    Axis.Pan((_DragFrom.Value.X - P.X) / _Data.Width * Axis.ScaleRange.Span * If(Axis.ScaleRange.Reverse, -1, 1))
-                Next
-                For Each Axis As PlotYAxis In YAxes.Where(Function(A) A.Visible)
-                    Axis.Pan((P.Y - _DragFrom.Value.Y) / _Data.Height * Axis.ScaleRange.Span * If(Axis.ScaleRange.Reverse, -1, 1))
-                Next
-                _DragFrom = P
-                Changed()
-            End If
-            MyBase.OnMouseMove(e)
-        End Sub
-
-        Protected Overrides Sub OnMouseUp(ByVal e As MouseEventArgs)
-            _DragFrom = Nothing
-            MyBase.OnMouseUp(e)
-        End Sub
-
-        ' A point of the control in the drawing's own, unrotated, coordinates.
-        Private Function Logical(ByVal P As Point) As PointF
-            If _Rotation = RotationQuad.ROTATE_90 Then Return New PointF(P.Y, Width - P.X)
-            Return P
-        End Function
     End Class
 End Namespace

@@ -81,27 +81,21 @@ Namespace Data
         ''' <summary>How the package file names the source.</summary>
         Friend MustOverride Function Ref() As String
 
-        Private ReadOnly Property Item() As Object
-            Get
-                Return _DataItem
-            End Get
-        End Property
-
         ''' <summary>The item's text and its field as a number.</summary>
         Private Function Decode(ByRef N As Long) As String
             Dim Raw As Long = ItemRaw()
             Dim Text As String = ""
-            Convert.Decode(Item.ConversionType, Text, Raw)
+            Convert.Decode(DataItem.ConversionType, Text, Raw)
             N = ((Raw And &HFFFFFFFFL) >> (Convert.MSB_Pos - Convert.Length)) And ((1L << Convert.Length) - 1)
             Return Text
         End Function
 
         Public Function Value(Optional ByVal Format As Byte = 0) As Double
             If Not Valid Then Return 0
-            If Item Is Nothing Then Return Word(Format)
+            If DataItem Is Nothing Then Return Word(Format)
             Dim N As Long, V As Double
             Dim Text As String = Decode(N)
-            Select Case CType(Item.ConversionType, CONVERSION_TYPE)
+            Select Case CType(DataItem.ConversionType, CONVERSION_TYPE)
                 Case CONVERSION_TYPE.HEX, CONVERSION_TYPE.RAW_BINARY, CONVERSION_TYPE.DISCRETE, CONVERSION_TYPE.ENUMERATED_LIST
                     Return N
             End Select
@@ -111,7 +105,7 @@ Namespace Data
         ''' <summary>The text shown for a value that DEC/HEX/BIN do not apply to; blank before any data.</summary>
         Public Function DisplayValue(Optional ByVal Format As Byte = 0) As String
             If Not Valid Then Return ""
-            If Item Is Nothing Then Return WordText(Format)
+            If DataItem Is Nothing Then Return WordText(Format)
             Return Decode(0)
         End Function
 
@@ -121,7 +115,7 @@ Namespace Data
 
         ''' <summary>True when the value is a plain word DEC, HEX or BIN can show.</summary>
         Public Overridable Function IsFormatableType(ByVal Format As Byte) As Boolean
-            Return Item Is Nothing AndAlso Format = 0
+            Return DataItem Is Nothing AndAlso Format = 0
         End Function
 
         Public Function GetAge() As DATA_AGE
@@ -131,16 +125,16 @@ Namespace Data
 
         ''' <summary>The engineering range of the value, with the item's units.</summary>
         Public Sub GetRange(ByRef Min As Double, ByRef MinUnits As String, ByRef Max As Double, ByRef MaxUnits As String, ByVal Format As Byte)
-            If Item Is Nothing Then
+            If DataItem Is Nothing Then
                 Min = 0 : Max = WordMax(Format) : MinUnits = "" : MaxUnits = ""
                 Exit Sub
             End If
             Dim Lo As String = "", Hi As String = ""
             ItemRaw()
-            Convert.GetRange(Item.ConversionType, Lo, Hi)
+            Convert.GetRange(DataItem.ConversionType, Lo, Hi)
             If Not Double.TryParse(Lo, NumberStyles.Float, CultureInfo.InvariantCulture, Min) Then Min = 0
             If Not Double.TryParse(Hi, NumberStyles.Float, CultureInfo.InvariantCulture, Max) Then Max = (1L << Convert.Length) - 1
-            MinUnits = Item.Units : MaxUnits = Item.Units
+            MinUnits = DataItem.Units : MaxUnits = DataItem.Units
         End Sub
 
         ''' <summary>The source a package file names; Nothing when it no longer exists.</summary>

@@ -27,18 +27,6 @@ Namespace Data
             Me.Text = Text
         End Sub
 
-        ''' <summary>True when Value meets the trigger.</summary>
-        Public Function IsMet(ByVal Value As Double) As Boolean
-            Select Case Comparitor
-                Case FORMAT_COMPARITOR.EQUAL_TO : Return Value = ComparitorValue
-                Case FORMAT_COMPARITOR.NOT_EQUAL : Return Value <> ComparitorValue
-                Case FORMAT_COMPARITOR.GREATER_THAN_OR_EQUAL_TO : Return Value >= ComparitorValue
-                Case FORMAT_COMPARITOR.LESS_THAN_OR_EQUAL_TO : Return Value <= ComparitorValue
-                Case FORMAT_COMPARITOR.GREATER_THAN : Return Value > ComparitorValue
-                Case Else : Return Value < ComparitorValue
-            End Select
-        End Function
-
     End Class
 
 End Namespace
