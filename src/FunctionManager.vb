@@ -71,10 +71,10 @@ Public Class FunctionManager
                             Else
                                 ReDim Preserve TempData(0 To TempData.Length)    ' redim to the proper length
                             End If
-                            ' CInt rounds half to even, so "2.5" gives 2 and "3.5" gives 4. Text
-                            ' that is no number, or a value outside Integer range, throws and
-                            ' shows the error message.
-                            TempData(TempData.Length - 1) = CInt(list(I))
+                            ' Val reads the leading number and gives 0 for text. CInt rounds half
+                            ' to even, so "2.5" gives 2 and "3.5" gives 4. Values outside Integer
+                            ' range throw and show the error message.
+                            TempData(TempData.Length - 1) = CInt(Val(list(I)))
                         End If
                     Next
 
