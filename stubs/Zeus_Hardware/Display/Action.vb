@@ -136,13 +136,21 @@ Namespace Display.Action
         Friend Shared Function SetRef(ByVal S As ISet) As String
             Select Case True
                 Case TypeOf S Is A429.Set
-                    With CType(S, A429.Set) : Return "A429|" & .Channel.Number & "|" & .Channel.Sets.IndexOf(CType(S, A429.Set)) : End With
+                    With CType(S, A429.Set)
+                        Return "A429|" & .Channel.Number & "|" & .Channel.Sets.IndexOf(CType(S, A429.Set))
+                    End With
                 Case TypeOf S Is A717.Set
-                    With CType(S, A717.Set) : Return "A717|" & .Channel.Number & "|" & .Channel.Sets.IndexOf(CType(S, A717.Set)) : End With
+                    With CType(S, A717.Set)
+                        Return "A717|" & .Channel.Number & "|" & .Channel.Sets.IndexOf(CType(S, A717.Set))
+                    End With
                 Case TypeOf S Is M1553.BusController.Set
-                    With CType(S, M1553.BusController.Set) : Return "BC|" & .Channel.Number & "|" & .Channel.BusController.Sets.IndexOf(CType(S, M1553.BusController.Set)) : End With
+                    With CType(S, M1553.BusController.Set)
+                        Return "BC|" & .Channel.Number & "|" & .Channel.BusController.Sets.IndexOf(CType(S, M1553.BusController.Set))
+                    End With
                 Case Else
-                    With CType(S, M1553.RTEmulator.Set) : Return "RTE|" & .RT.Channel.Number & "|" & .RT.Number & "|" & .RT.Sets.IndexOf(CType(S, M1553.RTEmulator.Set)) : End With
+                    With CType(S, M1553.RTEmulator.Set)
+                        Return "RTE|" & .RT.Channel.Number & "|" & .RT.Number & "|" & .RT.Sets.IndexOf(CType(S, M1553.RTEmulator.Set))
+                    End With
             End Select
         End Function
 
