@@ -1,3 +1,4 @@
+' Part of the stand-in for the missing Zeus_Hardware assembly: a data item's triggers.
 Namespace Data
 
     ''' <summary>An event marker a data item raises when its value compares true with the trigger's
@@ -25,18 +26,6 @@ Namespace Data
             ComparitorValue = Value
             Me.Text = Text
         End Sub
-
-        ''' <summary>True when Value meets the trigger.</summary>
-        Public Function IsMet(ByVal Value As Double) As Boolean
-            Select Case Comparitor
-                Case FORMAT_COMPARITOR.EQUAL_TO : Return Value = ComparitorValue
-                Case FORMAT_COMPARITOR.NOT_EQUAL : Return Value <> ComparitorValue
-                Case FORMAT_COMPARITOR.GREATER_THAN_OR_EQUAL_TO : Return Value >= ComparitorValue
-                Case FORMAT_COMPARITOR.LESS_THAN_OR_EQUAL_TO : Return Value <= ComparitorValue
-                Case FORMAT_COMPARITOR.GREATER_THAN : Return Value > ComparitorValue
-                Case Else : Return Value < ComparitorValue
-            End Select
-        End Function
 
     End Class
 
