@@ -272,6 +272,8 @@ Partial Public Class LogAnalysis
             For intX As Integer = 0 To _LogFile.A717TxChannelCount - 1
                 _HW.A717_TxChannels.Add("", True)
             Next intX
+            ' The package's channels went with the old ones, so Process opens the package again.
+            _HW.Package.FileName = ""
 
             'Set filter group enable flags
             grpA429Filter.Enabled = False

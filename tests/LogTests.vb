@@ -161,6 +161,10 @@ Public Class LogTests
             X.Load(D.txtOutputFile.Text)
             Assert.Equal("12000.00", X.SelectSingleNode("//Message[@Label='203']/DataItem[@Name='Alt']/@Value").Value)
             Assert.Equal(D.txtOutputFile.Text, D.txtXMLFile.Text)
+            IO.File.Copy(Log, Dir & "\again.log", True)
+            D.cboLogFile.Text = Dir & "\again.log" : D.btnOK.PerformClick()
+            X.Load(D.txtOutputFile.Text)
+            Assert.Equal("12000.00", X.SelectSingleNode("//Message[@Label='203']/DataItem[@Name='Alt']/@Value").Value)
             IO.File.WriteAllText(Dir & "\t.xsl", "<xsl:stylesheet version='1.0' xmlns:xsl='http://www.w3.org/1999/XSL/Transform'><xsl:output method='text'/><xsl:template match='/'><xsl:value-of select='count(//Message)'/></xsl:template></xsl:stylesheet>")
             D.txtXSLFile.Text = Dir & "\t.xsl"
             Dim Seen As List(Of String) = Answering(Sub() Raise(D.btnTransform, "OnClick", EventArgs.Empty))
