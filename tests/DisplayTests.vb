@@ -85,6 +85,7 @@ Public Class DisplayTests
             D.cboA429SDI.SelectedIndex = 1 : D.cboA429DataItem.SelectedIndex = 2
             D.btnAdd.PerformClick()
             Assert.False(D.btnAdd.Enabled)
+            Assert.Equal("ARINC 429 Rx 1 203 SDI 01 Alt", D.cboDataSources.Text)
             Dim Fm As PD.Formatting = Panel(Of PD.Formatting)(F, 2)
             Dim V As Object = Fm.grdFormats.DataSource
             Dim Ops() As String = {"=", "!=", ">=", "<=", ">", "<"}

@@ -244,7 +244,7 @@ Namespace A429
         End Function
 
         Public Overrides Function ToString() As String
-            Dim S As String = Label.Channel.Name & " " & Label.ToString
+            Dim S As String = Label.Channel.Name & " " & If(TypeOf Label Is SDILabel, CType(Label, SDILabel).Label, Label).ToString
             If SDI < 4 Then S &= " SDI " & System.Convert.ToString(SDI, 2).PadLeft(2, "0"c)
             Return If(DataItem Is Nothing, S, S & " " & CType(DataItem, DataItem).Name)
         End Function
