@@ -96,6 +96,7 @@ Partial Public Class HW
             RunA429(Time)
             RunA717(Time)
             RunM1553(Time)
+            WriteLog(Time)
         End SyncLock
     End Sub
 

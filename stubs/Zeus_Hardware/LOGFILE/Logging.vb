@@ -3,6 +3,7 @@
 ' layout is in LOGFILE/LogFile.vb and the README).
 
 Imports System.Globalization
+Imports System.Linq
 
 ''' <summary>What a conversion reports through HW.ConvertAction.</summary>
 Public Enum ACTION_EVENT
@@ -23,6 +24,7 @@ Partial Public Class HW
     Private ReadOnly _LogFiles As New LOGFILE.LogFileCollection(Me)
     Private ReadOnly _Unticked As New HashSet(Of String)
     Private _LogWriter As IO.StreamWriter
+    Private ReadOnly _LogHeld As New List(Of KeyValuePair(Of Double, String))
     Private _LogStart As Double = -1
     Private _LogEnd As Double
     Private _LogCreated As Date
@@ -57,7 +59,8 @@ Partial Public Class HW
                 If Value Then
                     _LogCreated = Now
                     _LogStart = -1 : _LogEnd = 0
-                ElseIf _LogWriter IsNot Nothing Then
+                ElseIf _LogWriter IsNot Nothing OrElse _LogHeld.Count > 0 Then
+                    WriteLog(Double.MaxValue)
                     _LogWriter.WriteLine("END," & Math.Round(_LogEnd).ToString(CultureInfo.InvariantCulture))
                     _LogWriter.Close()
                     _LogWriter = Nothing
@@ -66,14 +69,23 @@ Partial Public Class HW
         End Set
     End Property
 
-    ''' <summary>Writes one word carried at device time At: "time,bus,channel,..." (time in ms from
-    ''' the first word logged).</summary>
+    ''' <summary>Holds one word carried at device time At ("bus,channel,...") until WriteLog.</summary>
     Friend Sub Record(ByVal At As Double, ByVal Bus As BUS_TYPE, ByVal C As Channel, ByVal ParamArray Fields() As Object)
         If Not _Logging Then Exit Sub
-        If _LogStart < 0 Then _LogStart = At : WriteLogHeader()
-        _LogEnd = Math.Max(_LogEnd, At - _LogStart)
         Dim Name As String = If(TypeOf C Is M1553.Channel, "", If(C.GetType.Name.StartsWith("Tx"), "TX", "RX")) & C.Number
-        _LogWriter.WriteLine((At - _LogStart).ToString("0.000", CultureInfo.InvariantCulture) & "," & {"A429", "A717", "M1553"}(Bus) & "," & Name & "," & String.Join(",", Fields))
+        _LogHeld.Add(New KeyValuePair(Of Double, String)(At, {"A429", "A717", "M1553"}(Bus) & "," & Name & "," & String.Join(",", Fields)))
+    End Sub
+
+    ''' <summary>Writes the words held up to device time Time in time order, "time,bus,channel,..."
+    ''' (time in ms from the first word logged): a step carries each bus in turn, and a minor
+    ''' cycle's words run past the step's time.</summary>
+    Friend Sub WriteLog(ByVal Time As Double)
+        For Each R As KeyValuePair(Of Double, String) In _LogHeld.Where(Function(H) H.Key <= Time).OrderBy(Function(H) H.Key).ToList
+            If _LogStart < 0 Then _LogStart = R.Key : WriteLogHeader()
+            _LogEnd = Math.Max(_LogEnd, R.Key - _LogStart)
+            _LogWriter.WriteLine((R.Key - _LogStart).ToString("0.000", CultureInfo.InvariantCulture) & "," & R.Value)
+        Next
+        _LogHeld.RemoveAll(Function(H) H.Key <= Time)
     End Sub
 
     ''' <summary>The header, written with the first word: the channels are those of the package then.</summary>
