@@ -18,6 +18,7 @@ Namespace DEVICE
         Private ReadOnly _Owner As DeviceCollection
         Private _Status As DEVICE_STATUS = DEVICE_STATUS.Closed
         Private ReadOnly _Clock As New Diagnostics.Stopwatch
+        Private _From As Double
         Private _Timer As Threading.Timer
         Friend _MessageCount As Long
         Friend _BufferOverflowCount As Long
@@ -64,10 +65,11 @@ Namespace DEVICE
             End Get
         End Property
 
-        ''' <summary>Milliseconds the device has run while open.</summary>
+        ''' <summary>Milliseconds the device has run while open, from the log time a playback
+        ''' reached before it opened (so that the words played then are not younger than now).</summary>
         Public ReadOnly Property TimeTickCount() As Long
             Get
-                Return _Clock.ElapsedMilliseconds
+                Return CLng(_From) + _Clock.ElapsedMilliseconds
             End Get
         End Property
 
@@ -86,8 +88,9 @@ Namespace DEVICE
         Public Function Open() As Integer
             If _Status = DEVICE_STATUS.Opened Then Return 0
             _Status = DEVICE_STATUS.Opened
+            _From = Math.Max(_From, _Owner._HW._A429Time - _Clock.Elapsed.TotalMilliseconds)
             _Clock.Start()
-            _Timer = New Threading.Timer(Sub() _Owner._HW.Run(_Clock.Elapsed.TotalMilliseconds), Nothing, 0, 10)
+            _Timer = New Threading.Timer(Sub() _Owner._HW.Run(_From + _Clock.Elapsed.TotalMilliseconds), Nothing, 0, 10)
             Return 0
         End Function
 
