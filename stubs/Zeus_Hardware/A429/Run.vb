@@ -1,3 +1,4 @@
+' Part of the stand-in for the missing Zeus_Hardware assembly: the simulated ARINC 429 traffic.
 ' The simulated ARINC 429 traffic (a stand-in for the device's buses): while the device is open,
 ' each enabled Tx channel sends its active set, one minor cycle every MinorCyclePeriod ms, each
 ' word after the one before it by 32 bits plus the interword gap at the channel's bit rate. Every

@@ -1,3 +1,4 @@
+' Part of the stand-in for the missing Zeus_Hardware assembly: the simulated ARINC 717 traffic.
 ' The simulated ARINC 717 traffic (a stand-in for the device's buses): while the device is open,
 ' each enabled Tx channel whose active set runs at a word rate (not an external clock) sends
 ' sub-frames 1 to 4 in turn, one word every 1/rate s: word 1 carries the channel's Barker code for

@@ -1,3 +1,4 @@
+' Part of the stand-in for the missing Zeus_Hardware assembly: the simulated device.
 ' Plain simulated stand-in for the analyser hardware: HW finds one simulated device. Opening and
 ' closing it change its Status, Active makes it HW's ActiveDevice, and its counters count what it
 ' really carries: nothing while it is idle. While it is open it carries the traffic of each bus

@@ -1,3 +1,4 @@
+' Part of the stand-in for the missing Zeus_Hardware assembly: log files and their collection.
 ' Log files: a plain text file that the simulated device writes while logging is on (HW.Logging),
 ' then read back for its header, converted to XML, or played back into the channels' live values.
 '

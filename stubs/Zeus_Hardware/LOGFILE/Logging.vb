@@ -1,3 +1,4 @@
+' Part of the stand-in for the missing Zeus_Hardware assembly: HW's logging part.
 ' HW's log part: the log files it knows, the conversion event, and logging. While logging is on and
 ' the simulated device runs, every word it carries is written to a log file under LogPath (the
 ' layout is in LOGFILE/LogFile.vb and the README).

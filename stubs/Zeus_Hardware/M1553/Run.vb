@@ -1,3 +1,4 @@
+' Part of the stand-in for the missing Zeus_Hardware assembly: the simulated MIL-STD-1553 traffic.
 ' The simulated MIL-STD-1553 traffic (a stand-in for the device's buses, with no real RT on them):
 ' while the device is open, the active bus-controller set of each channel that may control the
 ' bus runs its minor cycles, one every MinorCyclePeriod ms, each message after the one before it by
