@@ -81,10 +81,11 @@ Module Program
     End Sub
 
     ''' <summary>Shows the Package dialog on the package file (a new package when Mode is NEW) and
-    ''' saves the package on OK; with no file name yet, the user picks one.</summary>
+    ''' saves the package on OK, and on leaving an edit that Apply may have changed; with no file
+    ''' name yet, the user picks one.</summary>
     Private Sub ShowPackage(ByVal FileName As String, ByVal Mode As Properties.Base.EDIT_MODE)
         If Mode <> Properties.Base.EDIT_MODE.NEW AndAlso Not OpenPackage(FileName) Then Exit Sub
-        If New Properties.Package(Mode, Hardware.Package).ShowDialog() <> DialogResult.OK Then Exit Sub
+        If New Properties.Package(Mode, Hardware.Package).ShowDialog() <> DialogResult.OK AndAlso Mode = Properties.Base.EDIT_MODE.NEW Then Exit Sub
         If FileName = "" Then FileName = ChooseFile(New SaveFileDialog With {.FileName = Hardware.Package.Name & ".zpa"})
         If FileName <> "" Then Hardware.Package.Save(FileName)
     End Sub

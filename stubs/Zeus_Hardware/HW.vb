@@ -65,11 +65,13 @@ Partial Public Class HW
         Return 0
     End Function
 
-    ''' <summary>Empties the channels, as a new package starts.</summary>
+    ''' <summary>Empties the channels, as a new package starts, under the lock of the device's step.</summary>
     Friend Sub ClearChannels()
-        A429_RxChannels.Clear() : A429_TxChannels.Clear()
-        A717_RxChannels.Clear() : A717_TxChannels.Clear()
-        M1553_Channels.Clear()
+        SyncLock Me
+            A429_RxChannels.Clear() : A429_TxChannels.Clear()
+            A717_RxChannels.Clear() : A717_TxChannels.Clear()
+            M1553_Channels.Clear()
+        End SyncLock
     End Sub
 
     Friend Sub WriteXml(ByVal X As Xml.XmlElement)
@@ -81,12 +83,14 @@ Partial Public Class HW
     End Sub
 
     Friend Sub ReadXml(ByVal X As Xml.XmlElement)
-        ClearChannels()
-        A429_RxChannels.ReadXml(X, "A429Rx", Function(E) A429_RxChannels.Add(E.GetAttribute("Name"), False))
-        A429_TxChannels.ReadXml(X, "A429Tx", Function(E) A429_TxChannels.Add(E.GetAttribute("Name"), False))
-        A717_RxChannels.ReadXml(X, "A717Rx", Function(E) A717_RxChannels.Add(E.GetAttribute("Name"), False))
-        A717_TxChannels.ReadXml(X, "A717Tx", Function(E) A717_TxChannels.Add(E.GetAttribute("Name"), False))
-        M1553_Channels.ReadXml(X, "M1553", Function(E) M1553_Channels.Add(E.GetAttribute("Name"), False))
+        SyncLock Me
+            ClearChannels()
+            A429_RxChannels.ReadXml(X, "A429Rx", Function(E) A429_RxChannels.Add(E.GetAttribute("Name"), False))
+            A429_TxChannels.ReadXml(X, "A429Tx", Function(E) A429_TxChannels.Add(E.GetAttribute("Name"), False))
+            A717_RxChannels.ReadXml(X, "A717Rx", Function(E) A717_RxChannels.Add(E.GetAttribute("Name"), False))
+            A717_TxChannels.ReadXml(X, "A717Tx", Function(E) A717_TxChannels.Add(E.GetAttribute("Name"), False))
+            M1553_Channels.ReadXml(X, "M1553", Function(E) M1553_Channels.Add(E.GetAttribute("Name"), False))
+        End SyncLock
     End Sub
 
     ''' <summary>One step of the simulated device while it is open: Time is in ms since it opened.

@@ -99,8 +99,10 @@ Public Class ChannelCollection(Of T As {Channel, New})
         C.HW = _HW
         C.Number = List.Count + 1
         C.Name = If(Name = "", _Kind & " " & C.Number, Name)
-        List.Add(C)
-        C.Initialise()
+        SyncLock _HW
+            List.Add(C)
+            C.Initialise()
+        End SyncLock
         Return C
     End Function
 
