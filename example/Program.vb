@@ -87,7 +87,16 @@ Module Program
         If Mode <> Properties.Base.EDIT_MODE.NEW AndAlso Not OpenPackage(FileName) Then Exit Sub
         If New Properties.Package(Mode, Hardware.Package).ShowDialog() <> DialogResult.OK AndAlso Mode = Properties.Base.EDIT_MODE.NEW Then Exit Sub
         If FileName = "" Then FileName = ChooseFile(New SaveFileDialog With {.FileName = Hardware.Package.Name & ".zpa"})
-        If FileName <> "" Then Hardware.Package.Save(FileName)
+        If FileName <> "" Then Hardware.Package.Save(FileName) : RememberPackage(FileName)
+    End Sub
+
+    ''' <summary>Puts the package file first in the start page's recent packages ("name;path"
+    ''' entries joined by "|", at most four, none twice) and saves the settings.</summary>
+    Private Sub RememberPackage(ByVal FileName As String)
+        FileName = IO.Path.GetFullPath(FileName)
+        Dim Others As IEnumerable(Of String) = Reg.MRUPackages.Split("|"c).Where(Function(E) E <> "" AndAlso Mid(E, InStr(E, ";") + 1) <> FileName)
+        Reg.MRUPackages = String.Join("|", {Hardware.Package.Name & ";" & FileName}.Concat(Others).Take(4))
+        Reg.Save()
     End Sub
 
     ''' <summary>Shows the Function Manager on a function of the package file (a new one for
