@@ -16,35 +16,105 @@ Module Program
         Hardware.LogPath = Reg.LogPath : Hardware.Logging = Hardware.Logging Or Reg.LoggingEnabledOnStartup
         Dim Cmd As String = If(Args.Length > 0, Args(0).ToLower(), "")
         Select Case Cmd
-            Case "" : Start()
-            Case "options" : Call New Options(Reg, [Enum].Parse(GetType(Options.OPTION_TAB), If(Args.Length > 1, Args(1), "general"), True), Hardware).ShowDialog()
-            Case "new" : ShowPackage(Args(1), Properties.Base.EDIT_MODE.NEW)
-            Case "package" : ShowPackage(Args(1), Properties.Base.EDIT_MODE.EDIT)
-            Case "functions" : ManageFunctions(Args(1), If(Args.Length > 2, CInt(Args(2)), -1))
-            Case "a429-channel" : ShowProperties(New Properties.A429.Channel(ItemMode(Args, 3), A429Channel(Args)))
-            Case "a429-label" : ShowProperties(New Properties.A429.Label(ItemMode(Args, 4), A429Channel(Args).Labels(Library.OctalToDecimal(Args(4))), If(Args.Length > 5, 1, 0)))
-            Case "a429-dataitem" : ShowProperties(New Properties.A429.DataItem(ItemMode(Args, 5), If(Args(5) = "new", A429Channel(Args).Labels(Library.OctalToDecimal(Args(4))).DataItems.Add(), A429Channel(Args).Labels(Library.OctalToDecimal(Args(4))).DataItems(CInt(Args(5))))))
-            Case "a429-txset" : ShowProperties(New Properties.A429.TxSet(ItemMode(Args, 3), If(Args(3) = "new", A429Tx(Args).Sets.Add("", 0), A429Tx(Args).Sets(CInt(Args(3)) - 1))))
-            Case "a429-sequence" : ShowProperties(New Properties.A429.SequenceItem(ItemMode(Args, 5), If(Args(5) = "new", A429Tx(Args).Sets(CInt(Args(3)) - 1).MinorCycles(CInt(Args(4)) - 1).SequenceItems.Add(), A429Tx(Args).Sets(CInt(Args(3)) - 1).MinorCycles(CInt(Args(4)) - 1).SequenceItems(CInt(Args(5)) - 1))))
-            Case "a717-channel" : ShowProperties(New Properties.A717.Channel(ItemMode(Args, 3), A717Channel(Args)))
-            Case "a717-item" : ShowProperties(New Properties.A717.DataItem(ItemMode(Args, 6), If(Args(6) = "new", A717Word(Args).DataItems.Add(), A717Word(Args).DataItems(CInt(Args(6)))), If(Args.Length > 7, 1, 0)))
-            Case "a717-txset" : ShowProperties(New Properties.A717.TxSet(ItemMode(Args, 3), If(Args(3) = "new", A717Tx(Args).Sets.Add(""), A717Tx(Args).Sets(CInt(Args(3)) - 1))))
-            Case "a717-sequence" : ShowProperties(New Properties.A717.SequenceItem(ItemMode(Args, 5), If(Args(5) = "new", A717Tx(Args).Sets(CInt(Args(3)) - 1).SubFrames(CInt(Args(4)) - 1).SequenceItems.Add(), A717Tx(Args).Sets(CInt(Args(3)) - 1).SubFrames(CInt(Args(4)) - 1).SequenceItems(CInt(Args(5)) - 1))))
-            Case "m1553-channel" : ShowProperties(New Properties.M1553.Channel(ItemMode(Args, 2), M1553Channel(Args)))
-            Case "m1553-rt" : ShowProperties(New Properties.M1553.RT(ItemMode(Args, 3), M1553Channel(Args).RTs(CInt(Args(3)))))
-            Case "m1553-rtset" : ShowProperties(New Properties.M1553.RTSet(ItemMode(Args, 4), If(Args(4) = "new", M1553Channel(Args).RTs(CInt(Args(3))).Sets.Add(""), M1553Channel(Args).RTs(CInt(Args(3))).Sets(CInt(Args(4)) - 1))))
-            Case "m1553-message" : ShowProperties(New Properties.M1553.RTMessageData(ItemMode(Args, 5), M1553Channel(Args).RTs(CInt(Args(3))).Sets(CInt(Args(4)) - 1).Messages(CInt(Args(5)))))
-            Case "m1553-dataitem" : ShowProperties(New Properties.M1553.DataItem(ItemMode(Args, 6), If(Args(6) = "new", M1553Message(Args).DataItems.Add(), M1553Message(Args).DataItems(CInt(Args(6)))), If(Args.Length > 7 AndAlso Args(7) = "run", Properties.M1553.DataItem.TAB_PAGES.STATISTICS, 0)))
-            Case "m1553-bcset" : ShowProperties(New Properties.M1553.BCSet(ItemMode(Args, 3), If(Args(3) = "new", M1553Channel(Args).BusController.Sets.Add("", 0), M1553Channel(Args).BusController.Sets(CInt(Args(3)) - 1))))
-            Case "m1553-sequence" : ShowProperties(New Properties.M1553.BCSequenceItem(ItemMode(Args, 5), If(Args(5) = "new", M1553Channel(Args).BusController.Sets(CInt(Args(3)) - 1).MinorCycles(CInt(Args(4)) - 1).SequenceItems.Add(), M1553Channel(Args).BusController.Sets(CInt(Args(3)) - 1).MinorCycles(CInt(Args(4)) - 1).SequenceItems(CInt(Args(5)) - 1))))
-            Case "page-group" : ShowProperties(New Properties.Display.PageGroup(ItemMode(Args, 2), PageGroup(Args)))
-            Case "page" : ShowProperties(New Properties.Display.Page(ItemMode(Args, 3), If(Args(3) = "new", PageGroup(Args).Pages.Add("", ""), PageGroup(Args).Pages(CInt(Args(3)) - 1)), , Reg))
-            Case "page-item" : ShowProperties(New Properties.Display.PageItem(ItemMode(Args, 4), If(Args(4) = "new", Page(Args).PageItems.Add([Enum].Parse(GetType(Zeus_Hardware.Display.CONTROL_TYPE), Args(5), True), ""), Page(Args).PageItems(CInt(Args(4)) - 1))))
-            Case "action" : If New Properties.Display.Action(If(Args(5) = "new", Properties.EDIT_MODE.NEW, Properties.EDIT_MODE.EDIT), Page(Args).PageItems(CInt(Args(4)) - 1), If(Args(5) = "new", Nothing, CType(Page(Args).PageItems(CInt(Args(4)) - 1), Zeus_Hardware.Display.PageItem.Button).Actions(CInt(Args(5)) - 1))).ShowDialog() = DialogResult.OK Then Hardware.Package.Save()
-            Case "show-page" : Call New PageWindow(Page(Args), Args.Length > 4 AndAlso Args(4) = "design", Reg).ShowDialog()
-            Case "playback" : PlayLog(Args)
-            Case "analysis" : Call New LogAnalysis(Reg, If(Args.Length > 1, Args(1), ""), If(Args.Length > 2, Args(2), "")).ShowDialog() : Reg.Save()
-            Case Else : Console.Error.WriteLine("Unknown command: " & Cmd) : Environment.ExitCode = 2
+            Case ""
+                Start()
+            Case "options"
+                Call New Options(Reg, _
+                    [Enum].Parse(GetType(Options.OPTION_TAB), If(Args.Length > 1, Args(1), "general"), True), _
+                    Hardware).ShowDialog()
+            Case "new"
+                ShowPackage(Args(1), Properties.Base.EDIT_MODE.NEW)
+            Case "package"
+                ShowPackage(Args(1), Properties.Base.EDIT_MODE.EDIT)
+            Case "functions"
+                ManageFunctions(Args(1), If(Args.Length > 2, CInt(Args(2)), -1))
+            Case "a429-channel"
+                ShowProperties(New Properties.A429.Channel(ItemMode(Args, 3), A429Channel(Args)))
+            Case "a429-label"
+                ShowProperties(New Properties.A429.Label(ItemMode(Args, 4), _
+                    A429Channel(Args).Labels(Library.OctalToDecimal(Args(4))), _
+                    If(Args.Length > 5, 1, 0)))
+            Case "a429-dataitem"
+                ShowProperties(New Properties.A429.DataItem(ItemMode(Args, 5), _
+                    If(Args(5) = "new", _
+                       A429Channel(Args).Labels(Library.OctalToDecimal(Args(4))).DataItems.Add(), _
+                       A429Channel(Args).Labels(Library.OctalToDecimal(Args(4))).DataItems(CInt(Args(5))))))
+            Case "a429-txset"
+                ShowProperties(New Properties.A429.TxSet(ItemMode(Args, 3), _
+                    If(Args(3) = "new", A429Tx(Args).Sets.Add("", 0), A429Tx(Args).Sets(CInt(Args(3)) - 1))))
+            Case "a429-sequence"
+                ShowProperties(New Properties.A429.SequenceItem(ItemMode(Args, 5), _
+                    If(Args(5) = "new", _
+                       A429Tx(Args).Sets(CInt(Args(3)) - 1).MinorCycles(CInt(Args(4)) - 1).SequenceItems.Add(), _
+                       A429Tx(Args).Sets(CInt(Args(3)) - 1).MinorCycles(CInt(Args(4)) - 1).SequenceItems(CInt(Args(5)) - 1))))
+            Case "a717-channel"
+                ShowProperties(New Properties.A717.Channel(ItemMode(Args, 3), A717Channel(Args)))
+            Case "a717-item"
+                ShowProperties(New Properties.A717.DataItem(ItemMode(Args, 6), _
+                    If(Args(6) = "new", A717Word(Args).DataItems.Add(), A717Word(Args).DataItems(CInt(Args(6)))), _
+                    If(Args.Length > 7, 1, 0)))
+            Case "a717-txset"
+                ShowProperties(New Properties.A717.TxSet(ItemMode(Args, 3), _
+                    If(Args(3) = "new", A717Tx(Args).Sets.Add(""), A717Tx(Args).Sets(CInt(Args(3)) - 1))))
+            Case "a717-sequence"
+                ShowProperties(New Properties.A717.SequenceItem(ItemMode(Args, 5), _
+                    If(Args(5) = "new", _
+                       A717Tx(Args).Sets(CInt(Args(3)) - 1).SubFrames(CInt(Args(4)) - 1).SequenceItems.Add(), _
+                       A717Tx(Args).Sets(CInt(Args(3)) - 1).SubFrames(CInt(Args(4)) - 1).SequenceItems(CInt(Args(5)) - 1))))
+            Case "m1553-channel"
+                ShowProperties(New Properties.M1553.Channel(ItemMode(Args, 2), M1553Channel(Args)))
+            Case "m1553-rt"
+                ShowProperties(New Properties.M1553.RT(ItemMode(Args, 3), M1553Channel(Args).RTs(CInt(Args(3)))))
+            Case "m1553-rtset"
+                ShowProperties(New Properties.M1553.RTSet(ItemMode(Args, 4), _
+                    If(Args(4) = "new", _
+                       M1553Channel(Args).RTs(CInt(Args(3))).Sets.Add(""), _
+                       M1553Channel(Args).RTs(CInt(Args(3))).Sets(CInt(Args(4)) - 1))))
+            Case "m1553-message"
+                ShowProperties(New Properties.M1553.RTMessageData(ItemMode(Args, 5), _
+                    M1553Channel(Args).RTs(CInt(Args(3))).Sets(CInt(Args(4)) - 1).Messages(CInt(Args(5)))))
+            Case "m1553-dataitem"
+                ShowProperties(New Properties.M1553.DataItem(ItemMode(Args, 6), _
+                    If(Args(6) = "new", M1553Message(Args).DataItems.Add(), M1553Message(Args).DataItems(CInt(Args(6)))), _
+                    If(Args.Length > 7 AndAlso Args(7) = "run", Properties.M1553.DataItem.TAB_PAGES.STATISTICS, 0)))
+            Case "m1553-bcset"
+                ShowProperties(New Properties.M1553.BCSet(ItemMode(Args, 3), _
+                    If(Args(3) = "new", _
+                       M1553Channel(Args).BusController.Sets.Add("", 0), _
+                       M1553Channel(Args).BusController.Sets(CInt(Args(3)) - 1))))
+            Case "m1553-sequence"
+                ShowProperties(New Properties.M1553.BCSequenceItem(ItemMode(Args, 5), _
+                    If(Args(5) = "new", _
+                       M1553Channel(Args).BusController.Sets(CInt(Args(3)) - 1).MinorCycles(CInt(Args(4)) - 1).SequenceItems.Add(), _
+                       M1553Channel(Args).BusController.Sets(CInt(Args(3)) - 1).MinorCycles(CInt(Args(4)) - 1).SequenceItems(CInt(Args(5)) - 1))))
+            Case "page-group"
+                ShowProperties(New Properties.Display.PageGroup(ItemMode(Args, 2), PageGroup(Args)))
+            Case "page"
+                ShowProperties(New Properties.Display.Page(ItemMode(Args, 3), _
+                    If(Args(3) = "new", PageGroup(Args).Pages.Add("", ""), PageGroup(Args).Pages(CInt(Args(3)) - 1)), , Reg))
+            Case "page-item"
+                ShowProperties(New Properties.Display.PageItem(ItemMode(Args, 4), _
+                    If(Args(4) = "new", _
+                       Page(Args).PageItems.Add([Enum].Parse(GetType(Zeus_Hardware.Display.CONTROL_TYPE), Args(5), True), ""), _
+                       Page(Args).PageItems(CInt(Args(4)) - 1))))
+            Case "action"
+                If New Properties.Display.Action(If(Args(5) = "new", Properties.EDIT_MODE.NEW, Properties.EDIT_MODE.EDIT), _
+                    Page(Args).PageItems(CInt(Args(4)) - 1), _
+                    If(Args(5) = "new", _
+                       Nothing, _
+                       CType(Page(Args).PageItems(CInt(Args(4)) - 1), Zeus_Hardware.Display.PageItem.Button).Actions(CInt(Args(5)) - 1))).ShowDialog() = DialogResult.OK Then
+                    Hardware.Package.Save()
+                End If
+            Case "show-page"
+                Call New PageWindow(Page(Args), Args.Length > 4 AndAlso Args(4) = "design", Reg).ShowDialog()
+            Case "playback"
+                PlayLog(Args)
+            Case "analysis"
+                Call New LogAnalysis(Reg, If(Args.Length > 1, Args(1), ""), If(Args.Length > 2, Args(2), "")).ShowDialog()
+                Reg.Save()
+            Case Else
+                Console.Error.WriteLine("Unknown command: " & Cmd)
+                Environment.ExitCode = 2
         End Select
         Hardware.Logging = False
     End Sub
