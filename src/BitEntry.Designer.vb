@@ -20,7 +20,7 @@ Partial Class BitEntry
     Friend WithEvents lblBitFieldLabel As System.Windows.Forms.Label
     <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container
-        BitEntry.ToolTip = New System.Windows.Forms.ToolTip(Me.components)
+        If BitEntry.ToolTip Is Nothing Then BitEntry.ToolTip = New System.Windows.Forms.ToolTip()
         Me.lblBitFieldLabel = New System.Windows.Forms.Label
         Me.SuspendLayout()
         '

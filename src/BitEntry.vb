@@ -1017,7 +1017,7 @@ Public Class BitEntry
                     ' never become one, so markers cannot be dragged onto them.
                     If (_BitType = BIT_TYPE.UNKNOWN Or _BitType = BIT_TYPE.SSM) Then _Control.AllowDrop = True
                     ' ToolTip is the Shared field of BitEntry, one instance for all BitEntry
-                    ' controls, and each InitializeComponent replaces it.
+                    ' controls, made by the first InitializeComponent.
                     ToolTip.SetToolTip(_Control, _BitPos & ": " & GetBitTypeText(_BitType))
                 Else
                     ToolTip.SetToolTip(_Control, GetBitTypeText(_BitType))
