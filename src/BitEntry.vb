@@ -65,6 +65,8 @@ Public Class BitEntry
     Private _Dragging As Boolean
     Private _DragCursor As Cursor = Cursors.Default
 
+    Private Declare Function DestroyIcon Lib "user32.dll" (ByVal hIcon As IntPtr) As Boolean
+
 #End Region
 
 #Region "Public props/ methods"
@@ -293,7 +295,7 @@ Public Class BitEntry
 
         ' BitNo is passed to Bit() as a bit position, not a list index, and positions with no item
         ' are skipped.
-        For BitNo = 0 To _DisplayItems.Count - 1
+        For BitNo = 0 To _DisplayItems.Count
             DispItm = _DisplayItems.Bit(BitNo)
             If Not DispItm Is Nothing Then DispItm.Used = False
         Next
@@ -379,6 +381,7 @@ Public Class BitEntry
         Dim n As Integer
 
         _DisplayWidth = 0
+        _Sign = 0
         _FirstBitFieldLabelPos = 0
         _LastBitFieldLabelPos = 0
         ' The control is hidden while the columns are rebuilt.
@@ -388,6 +391,8 @@ Public Class BitEntry
         For n = 0 To _DisplayItems.Count - 1
             ' The loop bound is read once, so removing index 0 that many times empties the list.
             Me.Controls.Remove(_DisplayItems(0).Control)
+            ToolTip.SetToolTip(_DisplayItems(0).Control, Nothing)
+            _DisplayItems(0).Control.Dispose()
             _DisplayItems(0).Control = Nothing
             _DisplayItems.RemoveAt(0)
         Next
@@ -543,7 +548,7 @@ Public Class BitEntry
                     .Control.BorderStyle = BorderStyle.FixedSingle
                     .Control.Text = ""
                     .Control.Visible = True
-                    .Control.Font = New System.Drawing.Font(.Control.Font.FontFamily, 6, FontStyle.Regular)
+                    If .Control.Font.Size <> 6 Then .Control.Font = New System.Drawing.Font(.Control.Font.FontFamily, 6, FontStyle.Regular)
                     .Control.TextAlign = ContentAlignment.BottomRight
                     .Control.ForeColor = Color.White
                     .Control.FlatStyle = System.Windows.Forms.FlatStyle.Flat
@@ -553,14 +558,16 @@ Public Class BitEntry
 
                     ' The Contains check keeps a cell from being added twice when Redraw runs
                     ' again on resize.
-                    If Not Me.Controls.Contains(.Control) Then Me.Controls.Add(.Control)
+                    If Not Me.Controls.Contains(.Control) Then
+                        Me.Controls.Add(.Control)
 
-                    'Set up appropriate events
-                    AddHandler .Control.MouseDown, AddressOf Label_MouseDown
-                    AddHandler .Control.MouseMove, AddressOf Label_MouseMove
-                    AddHandler .Control.DragEnter, AddressOf Label_DragEnter
-                    AddHandler .Control.DragDrop, AddressOf Label_DragDrop
-                    AddHandler .Control.Click, AddressOf Label_Click
+                        'Set up appropriate events
+                        AddHandler .Control.MouseDown, AddressOf Label_MouseDown
+                        AddHandler .Control.MouseMove, AddressOf Label_MouseMove
+                        AddHandler .Control.DragEnter, AddressOf Label_DragEnter
+                        AddHandler .Control.DragDrop, AddressOf Label_DragDrop
+                        AddHandler .Control.Click, AddressOf Label_Click
+                    End If
                 End If
             End With
         Next
@@ -608,6 +615,7 @@ Public Class BitEntry
                 ' The LSB is shifted by the current span first, with IgnoreMSB so it does not call
                 ' back here. With MSB 20, LSB 13 and NewPos 25, the LSB moves to 18. A 0 result
                 ' means SIGN blocked the LSB, and the MSB move is dropped.
+                If NewPos - (_MSB - _LSB) < _MinEditableBitPos Then Return (0) 'LSB would fall below the range
                 Result = SetLSBPos(NewPos - (_MSB - _LSB), True)
                 If Result = 0 Then Return (0) 'LSB stops you moving the MSB TOO far    
             End If
@@ -693,10 +701,15 @@ Public Class BitEntry
     Private Sub FillData()
         Dim n As Integer
 
-        ' DATA cells are cleared to UNKNOWN before refilling, so a shrinking field leaves no stale
-        ' data cells. DataLengthChanged is raised on every MSB or LSB move, even when the length
-        ' is unchanged.
+        ' DATA cells are cleared to UNKNOWN, or SSM for ARINC 429 bits 30 and 31, before
+        ' refilling, so a shrinking field leaves no stale data cells. DataLengthChanged is raised
+        ' on every MSB or LSB move, even when the length is unchanged.
         _DisplayItems.ClearDataBits()
+        If _EntryType = BitEntryType.ARINC429 Or _EntryType = BitEntryType.ARINC429_SDI Then
+            For n = 30 To 31
+                If _DisplayItems.Bit(n).BitType = DisplayItem.BIT_TYPE.UNKNOWN Then _DisplayItems.Bit(n).BitType = DisplayItem.BIT_TYPE.SSM
+            Next
+        End If
 
         'fill data between LSB and MSB with DATA
         If _MSB <> _LSB Then
@@ -716,7 +729,13 @@ Public Class BitEntry
         'Check if clearing the sign
         If NewPos = 0 Then
             OldSIGN = _DisplayItems.Bit(_Sign)
-            If Not OldSIGN Is Nothing Then OldSIGN.BitType = DisplayItem.BIT_TYPE.UNKNOWN
+            If Not OldSIGN Is Nothing Then
+                If (OldSIGN.BitPos = 30 Or OldSIGN.BitPos = 31) And (_EntryType = BitEntryType.ARINC429 Or _EntryType = BitEntryType.ARINC429_SDI) Then
+                    OldSIGN.BitType = DisplayItem.BIT_TYPE.SSM
+                Else
+                    OldSIGN.BitType = DisplayItem.BIT_TYPE.UNKNOWN
+                End If
+            End If
             _Sign = 0
             RaiseEvent SIGNChanged(_Sign)
             Return (0)
@@ -800,14 +819,17 @@ Public Class BitEntry
         If Not _ReadOnly Then
             Dim DispItm As DisplayItem
             Dim Result As Integer
+            Dim DragType As Integer
 
             DispItm = _DisplayItems.Bit(sender.tag)
 
             If Not DispItm Is Nothing Then
+                If Not Integer.TryParse(CStr(e.Data.GetData("System.String")), DragType) Then Exit Sub
+                If DragType <> DisplayItem.BIT_TYPE.MSB And DragType <> DisplayItem.BIT_TYPE.LSB And DragType <> DisplayItem.BIT_TYPE.SIGN Then Exit Sub
                 e.Effect = DragDropEffects.Move
 
                 'Check whether drop is valid
-                Select Case CInt(e.Data.GetData("System.String").ToString)
+                Select Case DragType
                     ' The move is applied as soon as the drag enters a cell, so the field follows
                     ' the pointer, and DragDrop only ends the drag. A refused move sets the effect
                     ' to None, which GiveFeedback turns into the default cursor.
@@ -828,7 +850,14 @@ Public Class BitEntry
                         End If
                 End Select
 
-                _DragCursor = BuildDragCursor(CInt(e.Data.GetData("System.String").ToString), DispItm.BitPos)
+                Dim OldCursor As Cursor = _DragCursor
+                _DragCursor = BuildDragCursor(DragType, DispItm.BitPos)
+                If Me.Cursor Is OldCursor Then Me.Cursor = _DragCursor
+                If Not OldCursor Is Cursors.Default Then
+                    ' The icon handle is a Windows one; Mono has no user32 to free it.
+                    If Environment.OSVersion.Platform = PlatformID.Win32NT Then DestroyIcon(OldCursor.Handle)
+                    OldCursor.Dispose()
+                End If
             End If
         End If
     End Sub
@@ -911,12 +940,17 @@ Public Class BitEntry
         bitmap = New Bitmap(textwidth, textheight)
         tempgraphic = Graphics.FromImage(bitmap)
         tempgraphic.FillRectangle(background, 0, 0, textwidth, textheight)
-        tempgraphic.DrawRectangle(New Pen(Color.Black), 0, 0, textwidth - 1, textheight - 1)
+        Dim borderpen As New Pen(Color.Black)
+        tempgraphic.DrawRectangle(borderpen, 0, 0, textwidth - 1, textheight - 1)
         tempgraphic.DrawString(drawstring, drawfont, forecolor, 2, 2)
 
         ' BitType must be MSB, LSB or SIGN, so that the text and brushes above are set.
         Dim cursor As New Cursor(bitmap.GetHicon)
         tempgraphic.Dispose()
+        borderpen.Dispose()
+        drawfont.Dispose()
+        drawbrush.Dispose()
+        bitmap.Dispose()
 
         Return (cursor)
     End Function
@@ -1013,9 +1047,9 @@ Public Class BitEntry
 
                 If _Type = ITEM_TYPE.BIT Then
                     ' AllowDrop is only ever switched on here, never off, so a bit cell that has
-                    ' once been UNKNOWN or SSM stays a drop target. LABEL, SDI and PARITY cells
+                    ' once been UNKNOWN, SSM or MSB stays a drop target. LABEL, SDI and PARITY cells
                     ' never become one, so markers cannot be dragged onto them.
-                    If (_BitType = BIT_TYPE.UNKNOWN Or _BitType = BIT_TYPE.SSM) Then _Control.AllowDrop = True
+                    If (_BitType = BIT_TYPE.UNKNOWN Or _BitType = BIT_TYPE.SSM Or _BitType = BIT_TYPE.MSB) Then _Control.AllowDrop = True
                     ' ToolTip is the Shared field of BitEntry, one instance for all BitEntry
                     ' controls, made by the first InitializeComponent.
                     ToolTip.SetToolTip(_Control, _BitPos & ": " & GetBitTypeText(_BitType))
@@ -1068,6 +1102,7 @@ Public Class BitEntry
             If Used Then
                 ' The paint handler hatches used cells, and the Refresh below repaints so the
                 ' hatching appears or disappears at once.
+                RemoveHandler _Control.Paint, AddressOf BitPaint
                 AddHandler _Control.Paint, AddressOf BitPaint
                 If _Type = ITEM_TYPE.BIT Then
                     sTip = _BitPos & ": " & GetBitTypeText(_BitType) & " (Used)"
