@@ -87,10 +87,14 @@ Namespace Display.Controls
             MyBase.UpdateTextOrigin()
 
             If Me.Enabled Then
-                g.DrawString(Me.Text, Me.Font, New SolidBrush(Me.ForeColor), MyBase._TextRect, MyBase._StringFormat)
+                Using TextBrush As New SolidBrush(Me.ForeColor)
+                    g.DrawString(Me.Text, Me.Font, TextBrush, MyBase._TextRect, MyBase._StringFormat)
+                End Using
             Else
                 ' Disabled text is faded towards the back colour instead of using ForeColor.
-                g.DrawString(Me.Text, Me.Font, New SolidBrush([Global].FadeColor(Me.ForeColor, Me.BackColor, 100)), MyBase._TextRect, MyBase._StringFormat)
+                Using TextBrush As New SolidBrush([Global].FadeColor(Me.ForeColor, Me.BackColor, 100))
+                    g.DrawString(Me.Text, Me.Font, TextBrush, MyBase._TextRect, MyBase._StringFormat)
+                End Using
             End If
 
             ' Focus rectangle is inset 4 pixels inside the client rectangle, clear of the 3D
