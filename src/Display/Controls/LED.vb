@@ -174,7 +174,6 @@ Namespace Display.Controls
         Private Sub LED_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs)
             ' We always want to get focus, not the indicator control
             Me.Focus()
-            sender.Focus()
         End Sub
 
         Private Sub LED_Click(ByVal sender As Object, ByVal e As System.EventArgs)
