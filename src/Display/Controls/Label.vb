@@ -94,6 +94,7 @@ Namespace Display.Controls
           Me.Controls.Remove(_EditTextBox)
         Catch ex As Exception
         End Try
+        _EditTextBox.Dispose()
         ' Cleared so a repeated call does nothing.
         _EditTextBox = Nothing
       End If
@@ -136,7 +137,9 @@ Namespace Display.Controls
       UpdateTextOrigin()
 
       'Draw Label text
-      g.DrawString(Me.Text, Me.Font, New SolidBrush(Me.ForeColor), _TextRect, _StringFormat)
+      Using TextBrush As New SolidBrush(Me.ForeColor)
+        g.DrawString(Me.Text, Me.Font, TextBrush, _TextRect, _StringFormat)
+      End Using
 
       g = Nothing
     End Sub
