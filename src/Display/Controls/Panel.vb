@@ -62,7 +62,9 @@ Namespace Display.Controls
                 UpdateTextOrigin()
 
                 ' Draw text
-                .DrawString(Text, Font, New SolidBrush(ForeColor), _TextRect, _StringFormat)
+                Using TextBrush As New SolidBrush(ForeColor)
+                    .DrawString(Text, Font, TextBrush, _TextRect, _StringFormat)
+                End Using
             End With
         End Sub
 
