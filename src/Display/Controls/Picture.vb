@@ -125,7 +125,9 @@ Namespace Display.Controls
                             .DrawImage(_Image, _ClientRect)
                         Case Zeus_Hardware.Display.PageItem.Picture.SIZE_MODE.TILED
                             ' The brush repeats the image across the client area.
-                            .FillRectangle(New TextureBrush(_Image), _ClientRect)
+                            Using TileBrush As New TextureBrush(_Image)
+                                .FillRectangle(TileBrush, _ClientRect)
+                            End Using
                     End Select
                 End If
 
@@ -136,7 +138,9 @@ Namespace Display.Controls
                 UpdateTextOrigin()
 
                 ' Draw text
-                .DrawString(Text, Font, New SolidBrush(ForeColor), _TextRect, _StringFormat)
+                Using TextBrush As New SolidBrush(ForeColor)
+                    .DrawString(Text, Font, TextBrush, _TextRect, _StringFormat)
+                End Using
             End With
         End Sub
 
