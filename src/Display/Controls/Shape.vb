@@ -172,6 +172,7 @@ Namespace Display.Controls
             Dim R As Rectangle
             Dim Path As GraphicsPath
             Dim CornerRadius As Integer
+            Dim LinePen As New Pen(ForeColor, _LineThickness)
 
             With e.Graphics
                 ' Paint background
@@ -186,10 +187,9 @@ Namespace Display.Controls
                         ' example, thickness 2 shrinks a 100 px width to 98.
                         R.Inflate(_LineThickness - (_LineThickness * 1.5), _LineThickness - (_LineThickness * 1.5))
                         .FillEllipse(_FillBrush, R)
-                        If _LineThickness > 0 Then .DrawEllipse(New Pen(ForeColor, _LineThickness), R)
+                        If _LineThickness > 0 Then .DrawEllipse(LinePen, R)
                     Case SHAPE_TYPE.ROUNDED_RECTANGLE
                         R = _ClientRect
-                        Path = New GraphicsPath
                         R.Inflate(_LineThickness - (_LineThickness * 1.5), _LineThickness - (_LineThickness * 1.5))
 
                         ' The corner radius is a fifth of the shorter side, e.g. 100 x 40 gives 8.
@@ -201,13 +201,14 @@ Namespace Display.Controls
 
                         Path = GetRoundedRect(R, CornerRadius)
                         .FillPath(_FillBrush, Path)
-                        If _LineThickness > 0 Then .DrawPath(New Pen(ForeColor, _LineThickness), Path)
+                        If _LineThickness > 0 Then .DrawPath(LinePen, Path)
+                        Path.Dispose()
                     ' The height is forced from the thickness on every paint, e.g. thickness 4
                     ' gives 3 px. The line runs along the top edge of _ClientRect.
                     Case SHAPE_TYPE.HORIZONTAL_LINE
                         ' Set the height so control can't be resized vertically
                         Height = _LineThickness / 2 + 1
-                        .DrawLine(New Pen(ForeColor, _LineThickness), _
+                        .DrawLine(LinePen, _
                                            _ClientRect.X, _
                                            _ClientRect.Y, _
                                            _ClientRect.X + _ClientRect.Width, _
@@ -218,14 +219,14 @@ Namespace Display.Controls
                     Case SHAPE_TYPE.VERTICAL_LINE
                         ' Set the width so control can't be resized horizontally
                         Width = _LineThickness / 2 + 1
-                        .DrawLine(New Pen(ForeColor, _LineThickness), _
+                        .DrawLine(LinePen, _
                                            _ClientRect.X, _
                                            _ClientRect.Y, _
                                            _ClientRect.X, _
                                            _ClientRect.Y + _ClientRect.Height)
                     Case SHAPE_TYPE.FREE_LINE
                         ' ClientRect field is used to store the X2 and Y2 coordinates
-                        .DrawLine(New Pen(ForeColor, _LineThickness), _
+                        .DrawLine(LinePen, _
                                            _ClientRect.X, _
                                            _ClientRect.Y, _
                                            _ClientRect.X + _ClientRect.Width, _
@@ -236,8 +237,11 @@ Namespace Display.Controls
                 UpdateTextOrigin()
 
                 ' Draw text
-                .DrawString(Text, Font, New SolidBrush(ForeColor), _TextRect, _StringFormat)
+                Using TextBrush As New SolidBrush(ForeColor)
+                    .DrawString(Text, Font, TextBrush, _TextRect, _StringFormat)
+                End Using
             End With
+            LinePen.Dispose()
         End Sub
 
     End Class
