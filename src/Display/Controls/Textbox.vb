@@ -38,8 +38,8 @@ Namespace Display.Controls
             OriginalFont = Font
             OriginalVisible = Visible
 
-            ' The snapshot above is taken before the defaults below are set, so ResetAttributes
-            ' restores the inherited values rather than these.
+            ' The snapshot above is taken before the defaults below are set; the colours those
+            ' defaults change are saved again after them, so ResetAttributes restores these.
             With Me
                 .SetStyle(ControlStyles.ContainerControl, False)
                 .SetStyle(ControlStyles.Selectable, True)
@@ -52,6 +52,8 @@ Namespace Display.Controls
                 ._ResizeAllowed = RESIZE_TYPE.HORIZONTAL
                 ._AcceptsRuntimeFocus = True
             End With
+            OriginalBackColor = BackColor
+            OriginalBorderColor = BorderColor
 
             ' Next, we set the control size based on the text size
             RecalcHeight()
@@ -211,7 +213,7 @@ Namespace Display.Controls
                 Case False
                     Select Case (BackColor.R < RedVal - 30)
                         Case True
-                            RedFade = ForeColor.R - (ForeColor.R - BackColor.R) / NUM_FADE_STEPS + 1
+                            RedFade = ForeColor.R - (ForeColor.R - BackColor.R) / NUM_FADE_STEPS - 1
                         Case False
                             RedFade = ForeColor.R
                     End Select
@@ -223,7 +225,7 @@ Namespace Display.Controls
                 Case False
                     Select Case (BackColor.G < GreenVal - 30)
                         Case True
-                            GreenFade = ForeColor.G - (ForeColor.G - BackColor.G) / NUM_FADE_STEPS + 1
+                            GreenFade = ForeColor.G - (ForeColor.G - BackColor.G) / NUM_FADE_STEPS - 1
                         Case False
                             GreenFade = ForeColor.G
                     End Select
@@ -235,7 +237,7 @@ Namespace Display.Controls
                 Case False
                     Select Case (BackColor.B < BlueVal - 30)
                         Case True
-                            BlueFade = ForeColor.B - (ForeColor.B - BackColor.B) / NUM_FADE_STEPS + 1
+                            BlueFade = ForeColor.B - (ForeColor.B - BackColor.B) / NUM_FADE_STEPS - 1
                         Case False
                             BlueFade = ForeColor.B
                     End Select
@@ -330,10 +332,14 @@ Namespace Display.Controls
 
                 ' Draw text
                 If _Enabled Then
-                    .DrawString(Text, Font, New SolidBrush(ForeColor), _TextRect, _StringFormat)
+                    Using TextBrush As New SolidBrush(ForeColor)
+                        .DrawString(Text, Font, TextBrush, _TextRect, _StringFormat)
+                    End Using
                 Else
                     ' A disabled control draws its text faded towards the background.
-                    .DrawString(Text, Font, New SolidBrush([Global].FadeColor(ForeColor, BackColor, 100)), _TextRect, _StringFormat)
+                    Using TextBrush As New SolidBrush([Global].FadeColor(ForeColor, BackColor, 100))
+                        .DrawString(Text, Font, TextBrush, _TextRect, _StringFormat)
+                    End Using
                 End If
 
                 ' Draw the focus rectangle
