@@ -90,7 +90,7 @@ Public Class SelectorGroup
 		If Ctl Is Nothing Then Return
 
         For x = 0 To _Selectors.Count - 1
-            If _Selectors.Item(x).control Is Ctl Then
+            If Not Exclusive AndAlso _Selectors.Item(x).control Is Ctl Then
                 Exit Sub
             End If
         Next x
