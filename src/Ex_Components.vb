@@ -131,7 +131,7 @@ Public Class Ex_TreeView
             ' for Y 281 to 299.
             If ClientPos.Y + 20 > Height And ClientPos.Y + 20 < Height + 20 Then
                 Scroll(SCROLLTYPE.DOWN)
-            ElseIf ClientPos.Y < Top + 20 And ClientPos.Y > Top - 20 Then
+            ElseIf ClientPos.Y < 20 And ClientPos.Y > -20 Then
                 Scroll(SCROLLTYPE.UP)
             End If
 
@@ -146,6 +146,7 @@ Public Class Ex_TreeView
             Dim NodeHit As TreeNode = GetNodeAt(ClientPos)
 
             If NodeHit Is Nothing Then
+                m_ExpandTimer.Stop()
                 Exit Sub
             End If
 
@@ -230,12 +231,12 @@ Partial Public Class Ex_ListView
         VERT_UP
         VERT_DOWN
     End Enum
-    Private Declare Function ValidateRect Lib "user32" (ByVal hwnd As Long, ByVal lpRect As RECT) As Long
+    Private Declare Function ValidateRect Lib "user32" (ByVal hwnd As IntPtr, ByRef lpRect As RECT) As Integer
     Private Structure RECT
-        Dim Left As Long
-        Dim Top As Long
-        Dim Right As Long
-        Dim Bottom As Long
+        Dim Left As Integer
+        Dim Top As Integer
+        Dim Right As Integer
+        Dim Bottom As Integer
     End Structure
 
 
@@ -441,13 +442,15 @@ Partial Public Class Ex_ListView
 
                 Case WM_PAINT
                     lvRect = New RECT
-                    lvRect.Top = Me.Top
-                    lvRect.Left = Me.Left
-                    lvRect.Bottom = Me.Top + Me.Height
-                    lvRect.Right = Me.Left + Me.Width
-                    ValidateRect(Me.Handle.ToInt64, lvRect)
+                    lvRect.Top = 0
+                    lvRect.Left = 0
+                    lvRect.Bottom = Me.Height
+                    lvRect.Right = Me.Width
+                    ValidateRect(Me.Handle, lvRect)
                     ' Only the updated item's bounds are marked for repaint.
-                    Me.Invalidate(Items(_UpdateItemIndex).Bounds)
+                    If _UpdateItemIndex >= 0 AndAlso _UpdateItemIndex < Items.Count Then
+                        Me.Invalidate(Items(_UpdateItemIndex).Bounds)
+                    End If
             End Select
         End If
 
