@@ -88,6 +88,15 @@ Public Class Filter
                 Next
         End Select
 
+        ' Unchecked items raise no ItemCheck when added, so the box is set from the whole list.
+        If Me.lstFilter.CheckedItems.Count = 0 Then
+            Me.chkCheckAll.CheckState = CheckState.Unchecked
+        ElseIf Me.lstFilter.CheckedItems.Count = Me.lstFilter.Items.Count Then
+            Me.chkCheckAll.CheckState = CheckState.Checked
+        Else
+            Me.chkCheckAll.CheckState = CheckState.Indeterminate
+        End If
+
     End Sub
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
