@@ -53,14 +53,16 @@ Public Class FunctionManager
             If .ShowDialog = DialogResult.OK Then
 
                 Try
-                    Dim FS As New FileStream(.FileName, FileMode.Open, FileAccess.Read)
-                    Dim SR As New StreamReader(FS)
                     Dim S As String
                     Dim list() As String
 
-                    S = SR.ReadToEnd()
+                    Using FS As New FileStream(.FileName, FileMode.Open, FileAccess.Read)
+                        Using SR As New StreamReader(FS)
+                            S = SR.ReadToEnd()
+                        End Using
+                    End Using
 
-                    list = S.Split(New Char() {Chr(&H2C)})                                      ' decimate string based on comma (ascii , = 2C = 44)
+                    list = S.Split(New Char() {Chr(&H2C), Chr(13), Chr(10)})                    ' decimate string based on comma (ascii , = 2C = 44) and line breaks
 
                     For I = 0 To list.Length - 1
                         ' Empty entries, as from a trailing or doubled comma, are skipped rather
