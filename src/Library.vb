@@ -181,8 +181,8 @@ End Class
                 sender.Text = DefaultValue
             End If
 
-            ' Both bounds are inclusive. Only an out-of-range value sets the result to True.
-            If sender.Text > Max Or sender.Text < Min Then
+            ' Both bounds are inclusive. Only a non-numeric or out-of-range value sets the result to True.
+            If Not IsNumeric(sender.Text) OrElse (sender.Text > Max Or sender.Text < Min) Then
                 MsgBox("The value for " & FieldName & " must be between " & Min & " and " & Max & ".", vbExclamation, "Invalid Value")
                 sender.Text = DefaultValue
                 NotWithinRange = True

@@ -32,7 +32,7 @@ Friend Module [Global]
         If sender.Text = "" Then
             sender.Text = DefaultValue
         End If
-        If sender.Text > Max Or sender.Text < Min Then
+        If Not IsNumeric(sender.Text) OrElse (sender.Text > Max Or sender.Text < Min) Then
             MsgBox("The specified value for " & FieldName & " must be between " & Min & " and " & Max & ".", MsgBoxStyle.Exclamation, "Invalid Value")
             sender.selectall()
             Return True
