@@ -379,6 +379,7 @@ Partial Public Class LogAnalysis
     ''' </summary>
     Private Sub LogAnalysis_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         If Not _HW.ActiveDevice Is Nothing Then _HW.ActiveDevice.Close(False)
+        _LogFile.Close()
         _HW = Nothing
     End Sub
 
@@ -466,6 +467,9 @@ Partial Public Class LogAnalysis
 
         Catch ex As Exception
 
+        Finally
+            If Not objTReader Is Nothing Then objTReader.Close()
+            If Not objFStream Is Nothing Then objFStream.Close()
         End Try
     End Sub
 
@@ -484,6 +488,7 @@ Partial Public Class LogAnalysis
                     'Attempt to load image file
                     newImage = Image.FromFile(objEvent.Image)
 
+                    If Not picCapture.Image Is Nothing Then picCapture.Image.Dispose()
                     picCapture.Image = newImage
                     ToolTip.SetToolTip(picCapture, objEvent.Image)
                     picCapture.Tag = objEvent.Image
