@@ -297,7 +297,7 @@ Public Class Options
                 btnOpenClose.Text = "Close Device"
                 cboDevices.Enabled = False
                 btnRefresh.Enabled = False
-                If _HW.ActiveDevice.Type = "BCDC" Then
+                If _HW.ActiveDevice.Type = "80583" Then
                     btnDisconnectDevice.Enabled = True
                 Else
                     btnDisconnectDevice.Enabled = False
