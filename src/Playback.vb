@@ -318,6 +318,9 @@ Public Class Playback
             End If
         Catch ex As Exception
 
+        Finally
+            If Not Reader Is Nothing Then Reader.Close()
+            If Not File Is Nothing Then File.Close()
         End Try
     End Sub
 
@@ -334,6 +337,7 @@ Public Class Playback
 
                     ' Image.FromFile keeps the file open while the image is in use.
                     UnloadedImage = System.Drawing.Image.FromFile([Event].Image)
+                    If Not picCapture.Image Is Nothing Then picCapture.Image.Dispose()
                     picCapture.Image = UnloadedImage
                     ToolTip.SetToolTip(picCapture, [Event].Image)
                     ' The path is kept in Tag for picCapture_Click.
@@ -360,6 +364,8 @@ Public Class Playback
             Process1.Start()
         Catch
             MsgBox("Error opening image file. Cannot find associated JPG viewer...", MsgBoxStyle.Critical, "Error Opening Image File")
+        Finally
+            Process1.Dispose()
         End Try
     End Sub
 End Class
