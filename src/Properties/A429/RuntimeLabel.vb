@@ -111,14 +111,18 @@ Public Class RuntimeLabel
         lblParity.Text = _Label.Parity.ToString
         lblSpeed.Text = _Label.Speed.ToString
 
-        ' These rows are only ever hidden here, never shown again, so they stay hidden if this
-        ' control later shows an RX label.
+        ' These rows are hidden for a TX label and shown again when this control later shows an
+        ' RX label.
         If (_Label.Flow = FLOW_TYPE.TX) Then
             lblBitCountError.Visible = False
             Label9.Visible = False
             lblEncodingError.Visible = False
             Label10.Visible = False
         Else
+            lblBitCountError.Visible = True
+            Label9.Visible = True
+            lblEncodingError.Visible = True
+            Label10.Visible = True
             lblBitCountError.Text = _Label.BitCountError.ToString
             lblEncodingError.Text = _Label.EncodingError.ToString
         End If
