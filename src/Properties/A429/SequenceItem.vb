@@ -188,8 +188,9 @@ Namespace Properties.A429
 
 		Private Sub txtRaw_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtRaw.Validating
 
-			' The "&H" prefix makes the conversion read the text as hex, so "1A" gives 26.
-			UpdateRawValue(CType("&H" & txtRaw.Text, Long))
+			' The "&H0" prefix makes the conversion read the text as hex, so "1A" gives 26 and an
+			' empty box gives 0.
+			UpdateRawValue(CType("&H0" & txtRaw.Text, Long))
 
 		End Sub
 
