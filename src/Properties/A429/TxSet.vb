@@ -128,10 +128,10 @@ Public Class TxSet
 	End Sub
 
 	Private Sub chkActive_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkActive.CheckedChanged
-		If chkActive.Checked = False Then
-			' Unchecking is undone at once. Setting Checked back to True raises this event again,
+		If chkActive.Checked = False AndAlso _Set.Active Then
+			' Unchecking the channel's active set is undone at once. Setting Checked back to True raises this event again,
 			' but that pass does nothing because the box is checked. A set can be made active here
-			' but never made inactive.
+			' but the active set can never be made inactive.
 			chkActive.Checked = True
 
 			MsgBox("You cannot change the active status of this set as it would mean that this transmitter has no active set. To change the active status of this set, select the set you wish to make active and check the 'Active Set' box.", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "Cannot change Active Set")

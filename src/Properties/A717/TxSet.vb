@@ -82,12 +82,12 @@ Public Partial Class TxSet
     End Sub
 
     ''' <summary>
-    ''' Unticking is undone at once because a transmitter must always keep one active set; the
-    ''' active set changes only by ticking it on another set. Re-checking raises this handler again,
-    ''' but the box is then ticked, so it does not loop.
+    ''' Unticking the active set is undone at once because a transmitter must always keep one
+    ''' active set; the active set changes only by ticking it on another set. Re-checking raises
+    ''' this handler again, but the box is then ticked, so it does not loop.
     ''' </summary>
     Private Sub chkActive_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkActive.CheckedChanged
-        If chkActive.Checked = False Then
+        If chkActive.Checked = False AndAlso _Set.Active Then
             chkActive.Checked = True
             MsgBox("You cannot change the active status of this set as it would mean that this transmitter has no active set. To change the active status of this set, select the set you wish to make active and check the 'Active Set' box.", MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation, "Cannot change Active Set")
         End If
@@ -131,7 +131,7 @@ Public Partial Class TxSet
         _Set.WordRate = CByte(cboWordRate.SelectedIndex)
 		_Set.Comment = ctlNotes.Comment
 
-        ' Only ticking is saved, since the box can never be cleared here.
+        ' Only ticking is saved, since the active set's box can never be cleared here.
         If chkActive.Checked = True Then _Set.Channel.MakeActiveSet(_Set.Number)
     End Sub
 

@@ -138,7 +138,7 @@ Namespace Properties.M1553
         Private Sub chkActive_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkActive.CheckedChanged
 
             'Only allow active status to be on by default
-            If chkActive.Checked = False Then
+            If chkActive.Checked = False AndAlso _Set.Active Then
                 ' Setting Checked back to True raises this handler again, which then sees True and
                 ' does nothing, so the message shows once.
                 chkActive.Checked = True

@@ -60,9 +60,9 @@ Public Class RTSet
         End Select
     End Sub
     Private Sub chkActive_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkActive.CheckedChanged
-        ' Unchecking is undone at once, so the box can go from unchecked to checked but never
-        ' back. Setting it to True raises this event again, which then does nothing.
-        If (chkActive.Checked = False) Then
+        ' Unchecking the active set is undone at once, so its box can never be cleared. Setting
+        ' it to True raises this event again, which then does nothing.
+        If (chkActive.Checked = False) AndAlso _Set.Active Then
             chkActive.Checked = True
             MsgBox("You cannot change the active status of this set as it would mean that this transmitter has no active set. To change the active status of this set, select the set you wish to make active and check the 'Active Set' box.", MsgBoxStyle.Exclamation, "Cannot change Active Set")
         End If
