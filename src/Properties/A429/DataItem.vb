@@ -501,11 +501,11 @@ Public Class DataItem
 
         Dim Min, Max As String
 
-        'Declare A Graphics Object
-        Dim objGraphics As Graphics = Me.CreateGraphics()
-
         'Ensure there is an Item Selected
         If cboConversionType.SelectedItem Is Nothing Then Exit Sub
+
+        'Declare A Graphics Object
+        Dim objGraphics As Graphics = Me.CreateGraphics()
 
         'Declare Required Input Variables
         Zeus_Hardware.Data.Convert.MSB_Pos = DataItemEntry.MSB
@@ -562,6 +562,7 @@ Public Class DataItem
         If ReqData <> Value Then ReqData += "..."
         lblLSBWeight.Text = Trim(ReqData)
         ttpProperties.SetToolTip(lblLSBWeight, Value)
+        objGraphics.Dispose()
 
     End Sub
 

@@ -632,7 +632,7 @@ Namespace Properties.A717
             Dim Min, Max As String
             Dim Text As String
 
-            If cboConversionType.SelectedItem Is Nothing Then Exit Sub
+            If cboConversionType.SelectedItem Is Nothing Then G.Dispose() : Exit Sub
 
             ' Convert holds its inputs as shared settings, so all of them must be set before
             ' GetRange is called.
@@ -710,6 +710,8 @@ Namespace Properties.A717
 
             lblLSBWeight.Text = Trim(Text)
             ttpProperties.SetToolTip(lblLSBWeight, LSBWeight)
+
+            G.Dispose()
 
         End Sub
 
@@ -801,7 +803,7 @@ Namespace Properties.A717
             Dim Row As DataRow
 
             ' Commits any edit still open in the grid so the last typed name is included.
-            grdEnumList.EndEdit(grdEnumList.TableStyles(0).GridColumnStyles(0), grdEnumList.CurrentCell.RowNumber, False)
+            grdEnumList.EndEdit(grdEnumList.TableStyles(0).GridColumnStyles(1), grdEnumList.CurrentCell.RowNumber, False)
 
             If dsEnumList IsNot Nothing Then
 

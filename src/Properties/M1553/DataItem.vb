@@ -583,7 +583,7 @@ Public Class DataItem
         Dim Row As DataRow
         Dim DataRow() As DataRow
         'Do this so that if the cell is dirty it is saved.
-        grdEnumList.EndEdit(grdEnumList.TableStyles(0).GridColumnStyles(0), grdEnumList.CurrentCell.RowNumber, False)
+        grdEnumList.EndEdit(grdEnumList.TableStyles(0).GridColumnStyles(1), grdEnumList.CurrentCell.RowNumber, False)
         If Not dsEnumList Is Nothing Then
             DataRow = dsEnumList.Tables("ListItem").Select()
             For Each Row In DataRow
