@@ -134,7 +134,7 @@ Public Class SequenceItem
 
     Private Sub txtRaw_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtRaw.Validating
         ' The text is read as hex, e.g. "1A3" gives 419.
-        UpdateRawValue(CLng("&H" & txtRaw.Text))
+        UpdateRawValue(CLng("&H0" & txtRaw.Text))
     End Sub
 
 
