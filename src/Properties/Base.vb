@@ -106,7 +106,7 @@ Public Class Base
     <System.ComponentModel.Browsable(False)> _
     Public Property ItemNameEnabled() As Boolean
         Get
-            Return txtName.ReadOnly
+            Return Not txtName.ReadOnly
         End Get
         Set(ByVal Value As Boolean)
             With txtName
@@ -447,7 +447,7 @@ Public Class Base
         Select Case EditMode
             Case EDIT_MODE.NEW
                 strError = "Cannot create this item."
-            Case EDIT_MODE.EDIT
+            Case EDIT_MODE.EDIT, EDIT_MODE.EDIT_RUNTIME
                 strError = "Cannot edit this item."
             Case EDIT_MODE.READONLY
                 strError = "Cannot view this item."
