@@ -118,7 +118,7 @@ Public Class ChangeDataItem : Inherits UserControl : Implements IAction
 
         cboLabel.Visible = True
         Label4.Visible = True
-        cboLabel.SelectedIndex = 0
+        If cboLabel.Items.Count > 0 Then cboLabel.SelectedIndex = 0
 
         If cboSet.Items.Count > 0 Then
             cboSet.Visible = True
