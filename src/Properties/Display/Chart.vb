@@ -40,22 +40,28 @@ Public Class Chart
     End Sub
 
     Private Sub picGridColour_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles picGridColour.Click
-        Dim cdlgColor As New ColorDialog
-        Dim Convert As New ColorConverter
-        ' The swatch's BackColor is the only place the chosen grid colour is held until Save.
-        cdlgColor.Color = sender.BackColor
-        If cdlgColor.ShowDialog() = DialogResult.OK Then
-            sender.BackColor = cdlgColor.Color
-        End If
+        Using cdlgColor As New ColorDialog
+            Dim Convert As New ColorConverter
+            ' The swatch's BackColor is the only place the chosen grid colour is held until Save.
+            cdlgColor.Color = sender.BackColor
+            If cdlgColor.ShowDialog() = DialogResult.OK Then
+                sender.BackColor = cdlgColor.Color
+            End If
+        End Using
     End Sub
 
     Private Sub btnAxisFont_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAxisFont.Click
-        Dim fdlgFont As New FontDialog
-        Dim Convert As New FontConverter
-        fdlgFont.Font = Convert.ConvertFromString(txtAxisFont.Text)
-        If fdlgFont.ShowDialog() = DialogResult.OK Then
-            txtAxisFont.Text = Convert.ConvertToString(fdlgFont.Font)
-        End If
+        Using fdlgFont As New FontDialog
+            Dim Convert As New FontConverter
+            Using CurrentFont As Font = CType(Convert.ConvertFromString(txtAxisFont.Text), Font)
+                fdlgFont.Font = CurrentFont
+                If fdlgFont.ShowDialog() = DialogResult.OK Then
+                    Using ChosenFont As Font = fdlgFont.Font
+                        txtAxisFont.Text = Convert.ConvertToString(ChosenFont)
+                    End Using
+                End If
+            End Using
+        End Using
     End Sub
 
     Private Sub RefreshDisplay()
