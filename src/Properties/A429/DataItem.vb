@@ -732,6 +732,7 @@ Public Class DataItem
                 drvNewRow.Item("Value") = _DataItem.Triggers.Item(I).ComparitorValue
                 drvNewRow.Item("Text") = _DataItem.Triggers.Item(I).Text
             End If
+            drvNewRow.EndEdit()
         Next
         ' Adding and deleting are blocked only once the 16 rows exist, since AddNew needs
         ' AllowNew.

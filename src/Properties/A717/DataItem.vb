@@ -921,6 +921,7 @@ Namespace Properties.A717
                     drv.Item("Text") = _DataItem.Triggers(Tmr).Text
 
                 End If
+                drv.EndEdit()
 
             Next
 

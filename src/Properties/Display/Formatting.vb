@@ -188,6 +188,7 @@ Namespace Properties.Display
                     dRow("Attribute") = GetAttributeString(CInt(_PageItem.Formats.Item(RowCount).Attribute))
                     dRow("Setting") = _PageItem.Formats.Item(RowCount).AttributeValue
                 End If
+                dRow.EndEdit()
             Next
             ' This fixes the row count at sixteen, with no new-row line and no row removal from
             ' the grid.

@@ -740,6 +740,7 @@ Public Class DataItem
                 Trgr.Item("Value") = _DataItem.Triggers.Item(i).ComparitorValue
                 Trgr.Item("Text") = _DataItem.Triggers.Item(i).Text
             End If
+            Trgr.EndEdit()
         Next
         dvFormats.AllowDelete = False
         dvFormats.AllowNew = False
