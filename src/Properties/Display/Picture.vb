@@ -36,18 +36,19 @@ Public Class Picture
 
 #Region "Button Control Functionality"
     Private Sub btnImage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnImage.Click
-        Dim OFD As New OpenFileDialog
+        Using OFD As New OpenFileDialog
 
-        With OFD
-            .Filter = "All Files|*.gif;*.jpg;*.bmp|Gif (*.gif)|*.gif|JPEG (*.jpg)|*.jpg|Bitmap (*.bmp)|*.bmp"
-            .DefaultExt = "gif"
-            .FileName = txtImage.Text
+            With OFD
+                .Filter = "All Files|*.gif;*.jpg;*.bmp|Gif (*.gif)|*.gif|JPEG (*.jpg)|*.jpg|Bitmap (*.bmp)|*.bmp"
+                .DefaultExt = "gif"
+                .FileName = txtImage.Text
 
-            ' Cancelling keeps the current image.
-            If .ShowDialog(Me) <> DialogResult.OK Then Exit Sub
-        End With
+                ' Cancelling keeps the current image.
+                If .ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+            End With
 
-        txtImage.Text = OFD.FileName
+            txtImage.Text = OFD.FileName
+        End Using
     End Sub
 
     Private Sub txtImage_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtImage.KeyDown
