@@ -31,14 +31,15 @@ Public Class Shape
 	End Sub
 
 	Private Sub picFillColour_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles picFillColour.Click
-		Dim fd As New ColorDialog
+		Using fd As New ColorDialog
 
-		fd.Color = sender.BackColor
-		' Cancelling the dialog leaves the colour unchanged.
-		If fd.ShowDialog = DialogResult.OK Then
-			sender.BackColor = fd.Color
-		End If
+			fd.Color = sender.BackColor
+			' Cancelling the dialog leaves the colour unchanged.
+			If fd.ShowDialog = DialogResult.OK Then
+				sender.BackColor = fd.Color
+			End If
 
+		End Using
 	End Sub
 
 	Private Sub RefreshDisplay()
