@@ -113,7 +113,7 @@ Namespace Properties.M1553
         Private Sub txt_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtNoMinorCycles.KeyPress, txtIntermessageGap.KeyPress
 
             'Validate text box input
-            e.Handled = LimitEntry(txtPeriod.Text, e.KeyChar, True, True)
+            e.Handled = LimitEntry(sender.Text, e.KeyChar, True, True)
 
         End Sub
 
