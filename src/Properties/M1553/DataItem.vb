@@ -458,9 +458,8 @@ Public Class DataItem
         Dim MinText As String
         Dim MaxText As String
         Dim tmp As String
-        Dim g As System.Drawing.Graphics = Me.CreateGraphics()
-
         If cboConversionType.SelectedItem Is Nothing Then Exit Sub
+        Dim g As System.Drawing.Graphics = Me.CreateGraphics()
 
         ' Convert keeps this state in shared members, so all of it must be set before GetRange is
         ' called.
@@ -524,6 +523,7 @@ Public Class DataItem
         If tmp <> LSB Then tmp += "..."
         lblLSBWeight.Text = Trim(tmp)
         ttpProperties.SetToolTip(lblLSBWeight, LSB)
+        g.Dispose()
     End Sub
 #End Region
 
@@ -928,7 +928,7 @@ Public Class DataItem
         End If
 
         _DataItem.Name = Me.ItemName
-        _DataItem.ConversionType = cboConversionType.SelectedItem.Type
+        If Not cboConversionType.SelectedItem Is Nothing Then _DataItem.ConversionType = cboConversionType.SelectedItem.Type
         _DataItem.Units = cboUnits.Text
         _DataItem.MSBWeight = CType(txtWeight.Text, Double)
         _DataItem.Precision = CType(txtPrecision.Text, Integer)
