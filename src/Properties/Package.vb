@@ -157,7 +157,7 @@ Partial Public Class Package
         Dim xDesc As String, xSerial As String
 
         Try
-            stream = New System.IO.FileStream(Application.StartupPath & "\" & "Hardware.xml", IO.FileMode.Open)
+            stream = New System.IO.FileStream(Application.StartupPath & "\" & "Hardware.xml", IO.FileMode.Open, IO.FileAccess.Read)
             reader = New System.Xml.XmlTextReader(stream)
         Catch ex As Exception
             ' If Hardware.xml cannot be opened, the list stays empty and no default device is
@@ -165,51 +165,53 @@ Partial Public Class Package
             Exit Sub
         End Try
 
-        With reader
-            .XmlResolver = Nothing
-            ' Whitespace nodes are skipped so that each Read lands on an element; otherwise they
-            ' would show up here with an empty LocalName.
-            .WhitespaceHandling = Xml.WhitespaceHandling.None
-            .MoveToContent()
-            If Not .IsEmptyElement And .IsStartElement() Then
-                .Read()
-                ' Reads sibling elements until the closing Devices tag, so the root element of
-                ' Hardware.xml must be named Devices.
-                While Not .LocalName() = "Devices"
-                    Select Case .LocalName()
-                        Case "Device"
-                            ' With Option Strict Off the Version text is converted to Integer. A
-                            ' missing attribute gives 0, and non-numeric text throws.
-                            Dim device As New Device(.GetAttribute("Name"), .GetAttribute("Type"), .GetAttribute("Version"))
-                            If Not .IsEmptyElement And .IsStartElement Then
-                                .Read()
-                                ' A Device's child elements are read until its closing Device tag.
-                                ' An empty <Device/> skips this loop and is added with no
-                                ' channels.
-                                While Not .LocalName() = "Device"
-                                    Select Case .LocalName()
-                                        Case "ARINC429"
-                                            device.Channels.Add(New Device.ARINC429Channel(.GetAttribute("Type")))
-                                        Case "ARINC717"
-                                            device.Channels.Add(New Device.ARINC717Channel(.GetAttribute("Type")))
-                                        Case "MILSTD1553"
-                                            ' BM, BC and RT are converted from text to Boolean,
-                                            ' and a missing attribute gives False.
-                                            device.Channels.Add(New Device.MILSTD1553Channel(.GetAttribute("BM"), .GetAttribute("BC"), .GetAttribute("RT")))
-                                    End Select
-                                    .Read()
-                                End While
-                            End If
-                            cboDefaultDeviceType.Items.Add(device)
-                    End Select
+        Try
+            With reader
+                .XmlResolver = Nothing
+                ' Whitespace nodes are skipped so that each Read lands on an element; otherwise they
+                ' would show up here with an empty LocalName.
+                .WhitespaceHandling = Xml.WhitespaceHandling.None
+                .MoveToContent()
+                If Not .IsEmptyElement And .IsStartElement() Then
                     .Read()
-                End While
-            End If
-        End With
-
-        ' Closed only when the file opened, since the Catch above exits first.
-        reader.Close()
-        stream.Close()
+                    ' Reads sibling elements until the closing Devices tag, so the root element of
+                    ' Hardware.xml must be named Devices.
+                    While Not .LocalName() = "Devices"
+                        Select Case .LocalName()
+                            Case "Device"
+                                ' With Option Strict Off the Version text is converted to Integer. A
+                                ' missing attribute gives 0, and non-numeric text throws.
+                                Dim device As New Device(.GetAttribute("Name"), .GetAttribute("Type"), .GetAttribute("Version"))
+                                If Not .IsEmptyElement And .IsStartElement Then
+                                    .Read()
+                                    ' A Device's child elements are read until its closing Device tag.
+                                    ' An empty <Device/> skips this loop and is added with no
+                                    ' channels.
+                                    While Not .LocalName() = "Device"
+                                        Select Case .LocalName()
+                                            Case "ARINC429"
+                                                device.Channels.Add(New Device.ARINC429Channel(.GetAttribute("Type")))
+                                            Case "ARINC717"
+                                                device.Channels.Add(New Device.ARINC717Channel(.GetAttribute("Type")))
+                                            Case "MILSTD1553"
+                                                ' BM, BC and RT are converted from text to Boolean,
+                                                ' and a missing attribute gives False.
+                                                device.Channels.Add(New Device.MILSTD1553Channel(.GetAttribute("BM"), .GetAttribute("BC"), .GetAttribute("RT")))
+                                        End Select
+                                        .Read()
+                                    End While
+                                End If
+                                cboDefaultDeviceType.Items.Add(device)
+                        End Select
+                        .Read()
+                    End While
+                End If
+            End With
+        Finally
+            ' Closed only when the file opened, since the Catch above exits first.
+            reader.Close()
+            stream.Close()
+        End Try
 
         If EditMode = EDIT_MODE.NEW Then
             Dim activeDevice As Zeus_Hardware.DEVICE.Device = _Package.HW.ActiveDevice
