@@ -170,9 +170,11 @@ Public Class StartPage
             Case Zeus_Hardware.DEVICE.DEVICE_STATUS.DEVICE_BUSY
                 MsgBox("The currently selected device (" & D.ToString & ") is currently in use." & ControlChars.CrLf & ControlChars.CrLf & _
                 "Please close any other applications that be using this device and reload the ZEUS application.", MsgBoxStyle.Exclamation, "Device In Use")
+                Exit Sub
             Case Zeus_Hardware.DEVICE.DEVICE_STATUS.INIT_ERROR
                 MsgBox("The currently selected device (" & D.ToString & ") has encountered an initialisation problem." & ControlChars.CrLf & ControlChars.CrLf & _
                 "Please unplug and replug in the device and restart the ZEUS application.", MsgBoxStyle.Exclamation, "Device Initialisation Error")
+                Exit Sub
         End Select
 
         'Close the old active device
@@ -203,7 +205,9 @@ Public Class StartPage
     Private Sub lblRefresh_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lblRefresh.LinkClicked
         Me.Cursor = Cursors.WaitCursor
         'First Close it so that all associated UI and open devices are closed
-        _HW.Devices.ActiveDevice.Close(False)
+        If Not (_HW.Devices.ActiveDevice Is Nothing) Then
+            _HW.Devices.ActiveDevice.Close(False)
+        End If
 
         'Now refresh will work, but RefreshPage must be called to add the device to the list
         _HW.Devices.Refresh("")
