@@ -133,6 +133,7 @@ Public Class Zeus
         Else
             Me.Version = NewVersion
         End If
+        BaseKey.Close()
 
 
         LicenseKey = CStr(rootkey.GetValue("License Key", LicenseKey))
