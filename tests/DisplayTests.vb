@@ -94,6 +94,7 @@ Public Class DisplayTests
             Next
             V(6)("Comparitor") = ">" : V(6)("Value") = 2000 : V(6)("Attribute") = "Visible"
             Fm.chkEnableFormatting.Checked = True
+            Fm.grdFormats.CurrentCell = New DataGridCell(15, 1)
             F.btnOK.PerformClick()
         End Using
         Dim T As HD.PageItem.Textbox = Reopen(H).Pages(1).PageItems(0)
