@@ -134,6 +134,8 @@ Public Class A429Tests
                                                                                           D.txtNoMinorCycles.Text = "2"
                                                                                           D.txtInterwordGap.Text = "4"
                                                                                           D.chkActive.Checked = True
+                                                                                          Assert.Empty(Answering(Sub() D.chkActive.Checked = False))
+                                                                                          D.chkActive.Checked = True
                                                                                       End Sub)
         H = Reopen(H)
         Dim Tx As TxChannel = H.A429_TxChannels(0)
@@ -169,6 +171,7 @@ Public Class A429Tests
                                                                                                             Dim Seen As List(Of String) = Answering(Sub() TypeInRow(D.grdTransmitValues, 0, "999999"))
                                                                                                             Assert.Contains(Seen, Function(M) M.StartsWith("Invalid Value"))
                                                                                                             Assert.Equal("61770183", D.txtRaw.Text)
+                                                                                                            D.txtRaw.Text = "" : Raise(D.txtRaw, "OnValidating", New CancelEventArgs())
                                                                                                             TypeInRow(D.grdTransmitValues, 0, "12000")
                                                                                                         End Sub)
         H = Reopen(H)

@@ -17,6 +17,7 @@ Public Class ControlTests
             Assert.Equal({20, 13, 8}, {B.MSB, B.LSB, B.DataLength})
             Raise(Cell(B, 25), "OnClick", EventArgs.Empty)
             Assert.Equal({25, 13, 13}, {B.MSB, B.LSB, B.DataLength})
+            Raise(Cell(B, 13), "OnDragEnter", New DragEventArgs(New DataObject("text"), 0, 0, 0, DragDropEffects.All, DragDropEffects.None))
             B.SIGN = 29
             B.MSB = 29
             B.SIGN = 20
@@ -91,6 +92,8 @@ Public Class ControlTests
             Box.Text = ""
             Assert.False(NotWithinRange(Box, "this channel count", 0, 10, 3))
             Assert.Equal("3", Box.Text)
+            Box.Text = "-"
+            Assert.Single(Answering(Sub() Assert.True(NotWithinRange(Box, "this channel count", 0, 10, 3))))
         End Using
     End Sub
 

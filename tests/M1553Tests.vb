@@ -152,12 +152,18 @@ Public Class M1553Tests
             ' Clicked, as the mouse does: only the field left is validated.
             Assert.Equal("Overlapped Data Item: Yes No", Answering(Sub() Raise(F.btnOK, "OnClick", EventArgs.Empty))(0))
         End Using
+        Msg.DataItems(2).ConversionType = Zeus_Hardware.CONVERSION_TYPE.SIGNED_BCD
+        Using F As New M.DataItem(EDIT.EDIT, Msg.DataItems(2))
+            F.Show()
+            Assert.Equal("Overlapped Data Item: Yes No", Answering(Sub() Raise(F.btnOK, "OnClick", EventArgs.Empty))(0))
+        End Using
         Dim Items As DataItemCollection = Reopen(H).RTs(5).RxMessages(3).DataItems
         Assert.Equal({2, 15, 12, 16}, {Items(0).WordNumber, Items(0).MSBPos, Items(0).Length, Items(0).SignPos})
         Assert.Equal(1024.0, Items(0).MSBWeight)
         Assert.True(Items(1).DoubleWord)
         Assert.Equal({3, 32, 32}, {Items(1).WordNumber, Items(1).MSBPos, Items(1).Length})
         Assert.Equal(3, Items.Count)
+        Assert.Equal(Zeus_Hardware.CONVERSION_TYPE.SIGNED_BCD, Items(2).ConversionType)
     End Sub
 
     <Fact>

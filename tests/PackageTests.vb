@@ -100,7 +100,7 @@ Public Class PackageTests
         Dim File = IO.Path.Combine(Dir, "functions.zpa")
         Dim Hardware As New HW()
         NewPackage(Hardware, "1,0,0,0,0", False).Dispose()
-        IO.File.WriteAllText(IO.Path.Combine(Dir, "ramp.csv"), "1,2,3,4" & vbLf)
+        IO.File.WriteAllText(IO.Path.Combine(Dir, "ramp.csv"), "1,2" & vbCrLf & "3,4" & vbLf)
         IO.File.WriteAllText(IO.Path.Combine(Dir, "bad.csv"), "1,99999999999")
         Using F As New FunctionManager(Hardware)
             F.Show()

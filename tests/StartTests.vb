@@ -43,6 +43,9 @@ Public Class StartTests
             Assert.Equal(1, P.cboDevices.Items.Count)
             Assert.Same(Hardware.ActiveDevice, P.cboDevices.SelectedItem)
             Assert.Equal(Zeus_Hardware.DEVICE.DEVICE_STATUS.Opened, Hardware.ActiveDevice.Status)
+            Hardware.ActiveDevice.Close(False) : Hardware.ActiveDevice.Active = False
+            Raise(P.lblRefresh, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(P.lblRefresh.Links(0)))
+            Assert.Equal(1, P.cboDevices.Items.Count)
         End Using
     End Sub
 
