@@ -501,11 +501,11 @@ Public Class DataItem
 
         Dim Min, Max As String
 
-        'Declare A Graphics Object
-        Dim objGraphics As Graphics = Me.CreateGraphics()
-
         'Ensure there is an Item Selected
         If cboConversionType.SelectedItem Is Nothing Then Exit Sub
+
+        'Declare A Graphics Object
+        Dim objGraphics As Graphics = Me.CreateGraphics()
 
         'Declare Required Input Variables
         Zeus_Hardware.Data.Convert.MSB_Pos = DataItemEntry.MSB
@@ -562,6 +562,7 @@ Public Class DataItem
         If ReqData <> Value Then ReqData += "..."
         lblLSBWeight.Text = Trim(ReqData)
         ttpProperties.SetToolTip(lblLSBWeight, Value)
+        objGraphics.Dispose()
 
     End Sub
 
@@ -731,6 +732,7 @@ Public Class DataItem
                 drvNewRow.Item("Value") = _DataItem.Triggers.Item(I).ComparitorValue
                 drvNewRow.Item("Text") = _DataItem.Triggers.Item(I).Text
             End If
+            drvNewRow.EndEdit()
         Next
         ' Adding and deleting are blocked only once the 16 rows exist, since AddNew needs
         ' AllowNew.

@@ -458,9 +458,8 @@ Public Class DataItem
         Dim MinText As String
         Dim MaxText As String
         Dim tmp As String
-        Dim g As System.Drawing.Graphics = Me.CreateGraphics()
-
         If cboConversionType.SelectedItem Is Nothing Then Exit Sub
+        Dim g As System.Drawing.Graphics = Me.CreateGraphics()
 
         ' Convert keeps this state in shared members, so all of it must be set before GetRange is
         ' called.
@@ -524,6 +523,7 @@ Public Class DataItem
         If tmp <> LSB Then tmp += "..."
         lblLSBWeight.Text = Trim(tmp)
         ttpProperties.SetToolTip(lblLSBWeight, LSB)
+        g.Dispose()
     End Sub
 #End Region
 
@@ -583,7 +583,7 @@ Public Class DataItem
         Dim Row As DataRow
         Dim DataRow() As DataRow
         'Do this so that if the cell is dirty it is saved.
-        grdEnumList.EndEdit(grdEnumList.TableStyles(0).GridColumnStyles(0), grdEnumList.CurrentCell.RowNumber, False)
+        grdEnumList.EndEdit(grdEnumList.TableStyles(0).GridColumnStyles(1), grdEnumList.CurrentCell.RowNumber, False)
         If Not dsEnumList Is Nothing Then
             DataRow = dsEnumList.Tables("ListItem").Select()
             For Each Row In DataRow
@@ -740,6 +740,7 @@ Public Class DataItem
                 Trgr.Item("Value") = _DataItem.Triggers.Item(i).ComparitorValue
                 Trgr.Item("Text") = _DataItem.Triggers.Item(i).Text
             End If
+            Trgr.EndEdit()
         Next
         dvFormats.AllowDelete = False
         dvFormats.AllowNew = False
@@ -927,7 +928,7 @@ Public Class DataItem
         End If
 
         _DataItem.Name = Me.ItemName
-        _DataItem.ConversionType = cboConversionType.SelectedItem.Type
+        If Not cboConversionType.SelectedItem Is Nothing Then _DataItem.ConversionType = cboConversionType.SelectedItem.Type
         _DataItem.Units = cboUnits.Text
         _DataItem.MSBWeight = CType(txtWeight.Text, Double)
         _DataItem.Precision = CType(txtPrecision.Text, Integer)
