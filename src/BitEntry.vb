@@ -901,7 +901,6 @@ Public Class BitEntry
         Dim tempgraphic As Graphics = Graphics.FromImage(tempbitmap)
         Dim drawstring As String
         Dim drawfont As Font
-        Dim drawbrush As SolidBrush
         Dim textsize As SizeF
         Dim textwidth As Integer
         Dim textheight As Integer
@@ -923,9 +922,8 @@ Public Class BitEntry
                 forecolor = Brushes.White
         End Select
 
-        'Create font and brush
+        'Create font
         drawfont = New Font("Microsoft Sans Serif", 8.25, FontStyle.Regular, GraphicsUnit.Point, CType(0, Byte))
-        drawbrush = New SolidBrush(Color.Black)
 
         'Measure string
         textsize = tempgraphic.MeasureString(drawstring, drawfont)
@@ -949,7 +947,6 @@ Public Class BitEntry
         tempgraphic.Dispose()
         borderpen.Dispose()
         drawfont.Dispose()
-        drawbrush.Dispose()
         bitmap.Dispose()
 
         Return (cursor)
