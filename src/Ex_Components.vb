@@ -145,12 +145,7 @@ Public Class Ex_TreeView
         If m_MousePos.Y = ClientPos.Y And m_MousePos.X = ClientPos.X Then
             Dim NodeHit As TreeNode = GetNodeAt(ClientPos)
 
-            If NodeHit Is Nothing Then
-                m_ExpandTimer.Stop()
-                Exit Sub
-            End If
-
-            NodeHit.Expand()
+            If Not NodeHit Is Nothing Then NodeHit.Expand()
         End If
 
         ' Stopping lets the next DragOver record a fresh position and restart the one-second wait.

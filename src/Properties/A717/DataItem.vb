@@ -628,11 +628,11 @@ Namespace Properties.A717
 
             Dim LSBWeight As String
             Dim BitCount As Long
-            Dim G As Graphics = Me.CreateGraphics
             Dim Min, Max As String
             Dim Text As String
 
-            If cboConversionType.SelectedItem Is Nothing Then G.Dispose() : Exit Sub
+            If cboConversionType.SelectedItem Is Nothing Then Exit Sub
+            Dim G As Graphics = Me.CreateGraphics
 
             ' Convert holds its inputs as shared settings, so all of them must be set before
             ' GetRange is called.
