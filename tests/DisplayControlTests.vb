@@ -302,6 +302,15 @@ Public Class DisplayControlTests
             Assert.Equal({New Point(80, 110), New Point(260, 150)}, Group.Selectors.Cast(Of Selector).Select(Function(S) S.Control.Location))
             Drag(Group, -300, -300)
             Assert.Equal({New Point(10, 10), New Point(190, 50)}, Group.Selectors.Cast(Of Selector).Select(Function(S) S.Control.Location))
+            Dim Sel As Selector = Group.Selectors(0), First As DC.Base = Sel.Control
+            Sel.Control = Group.Selectors(1).Control ' the item it held no longer drives it
+            Raise(First, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+            For Each X As Integer In {30, 60}
+                Raise(First, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, X, 5, 0))
+            Next
+            Raise(First, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 60, 5, 0))
+            Assert.Equal(New Point(190, 50), Sel.Control.Location)
+            Sel.Control = First
             Group.SetLocked(True)
             Drag(Group, 100, 100)
             Assert.Equal(New Point(10, 10), Group.Selectors(0).Control.Location)

@@ -128,6 +128,9 @@ Public Class DisplayTests
             For Each I As Integer In {0, 2, 3} ' 429, 717, 1553: picking a channel picks its first label, word or RT
                 D.cboChannel.SelectedIndex = I : D.btnAdd.PerformClick()
             Next
+            H.A717_RxChannels(0).WordRate = Zeus_Hardware.A717.WORD_RATE.WR_EXTERNAL ' its sub-frames hold no words
+            D.cboChannel.SelectedIndex = 2 : Assert.Equal(0, D.cboA717Word.Items.Count)
+            H.A717_RxChannels(0).WordRate = Zeus_Hardware.A717.WORD_RATE.WR_64
             D.cboChannel.SelectedIndex = 0
             D.cboA429Label.SelectedItem = H.A429_RxChannels(0).Labels(&O203)
             D.btnAdd.PerformClick()

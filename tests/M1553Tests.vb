@@ -210,10 +210,17 @@ Public Class M1553Tests
             Assert.Equal("Cannot Save Sequence Item: OK", Answering(Sub() Ok(F)).Single())
             Assert.Null(Cycle.SequenceItems(2).TransmitItem)
         End Using
+        Using F As New M.BCSequenceItem(EDIT.NEW, Cycle.SequenceItems.Add())
+            F.Show()
+            F.cboSourceRT.SelectedIndex = 6 : F.cboSourceMsg.SelectedIndex = 0 : F.cboWordCount.SelectedIndex = 9
+            Assert.Equal("16 TRANSMIT VECTOR WORD", F.cboWordCount.Text)
+            Ok(F)
+        End Using
         Dim Items As BusController.SequenceItemCollection = Reopen(H).BusController.Sets(0).MinorCycles(0).SequenceItems
         Assert.Equal({&H1234US, &HABCDUS}, Items(0).TransmitItem.DataWords.Select(Function(W) W.Raw).ToArray())
         Assert.Same(Items(0).TransmitItem.Set.Channel.RTs(5).RxMessages(3), Items(0).TransmitItem.Destination)
         Assert.Same(Items(0).TransmitItem.Set.Channel.RTs(5).TxMessages(3), Items(1).TransmitItem.Source)
+        Assert.Equal({"16", "1"}, {CStr(CInt(CType(Items(Items.Count - 1).TransmitItem.Source, ModeMessage).ModeCode)), CStr(Items(Items.Count - 1).TransmitItem.WordCount)})
         Using F As New M.BCSequenceItem(EDIT.EDIT, Items(0))
             F.Show()
             Assert.Equal({"05 ", "03 ", "2"}, {F.cboDestinationRT.Text, F.cboDestinationMsg.Text, F.cboWordCount.Text})

@@ -249,6 +249,8 @@ Namespace Display
 
             If Not ctl Is Nothing Then
 
+                ' An item held before is let go first, so its events no longer drive the selector.
+                If Not Me._Control Is Nothing Then Call Me.SetControl(Nothing)
                 Me.Visible = True
 
                 Me._Control = ctl

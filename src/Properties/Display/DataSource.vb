@@ -185,7 +185,7 @@ Public Class DataSource
                 ' otherwise the first label is used.
                 If Idx >= 0 AndAlso Idx < cboA429Label.Items.Count Then
                     cboA429Label.SelectedIndex = Idx
-                Else
+                ElseIf cboA429Label.Items.Count > 0 Then
                     cboA429Label.SelectedIndex = 0
                 End If
 
@@ -208,7 +208,7 @@ Public Class DataSource
                 ' otherwise use the first word.
                 If Idx >= 0 AndAlso Idx < cboA717Word.Items.Count Then
                     cboA717Word.SelectedIndex = Idx
-                Else
+                ElseIf cboA717Word.Items.Count > 0 Then
                     cboA717Word.SelectedIndex = 0
                 End If
 
@@ -229,7 +229,7 @@ Public Class DataSource
                 ' RT.
                 If Idx >= 0 AndAlso Idx < cboM1553RT.Items.Count Then
                     cboM1553RT.SelectedIndex = Idx
-                Else
+                ElseIf cboM1553RT.Items.Count > 0 Then
                     cboM1553RT.SelectedIndex = 0
                 End If
 

@@ -949,9 +949,8 @@ Public Class BCSequenceItem
             ' Mode code entries must start with their two-digit code, so "17 SYNCHRONISE WITH
             ' DATA" gives "17".
             WC = Mid(cboWordCount.Text, 1, 2)
-            ' Of the mode codes offered, only 17, 19 and 20 carry one data word; all others are
-            ' sent with none.
-            If WC = "17" Or WC = "19" Or WC = "20" Then
+            ' The mode codes from 16 up carry one data word; all others are sent with none.
+            If Val(WC) >= 16 Then
                 WordCount = 1
             Else
                 WordCount = 0
