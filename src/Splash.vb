@@ -59,7 +59,7 @@ Public Class Splash
         If AutoCloseTime > 0 Then
 
             ' Seconds become milliseconds: 5 gives 5000. Zero or less leaves the timer off, so
-            ' only a click or Escape closes the splash. It elapses once.
+            ' only a click or Escape closes the splash. The timer elapses once.
             timAutoClose.Interval = 1000 * AutoCloseTime
             timAutoClose.AutoReset = False
             timAutoClose.Enabled = True
